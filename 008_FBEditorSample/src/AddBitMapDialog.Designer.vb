@@ -1,0 +1,328 @@
+Partial Class AddBitMapDialog
+
+    'Form overrides dispose to clean up the component list.
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not components Is Nothing Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    Private WithEvents openFileDialog As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents FbTrackControl As FB_Editor_Sample.fbTrackControl
+    Friend WithEvents groupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents pictureBox As System.Windows.Forms.PictureBox
+    Friend WithEvents loadButton As System.Windows.Forms.Button
+    Friend WithEvents opacityLabel As System.Windows.Forms.Label
+    Friend WithEvents label5 As System.Windows.Forms.Label
+    Friend WithEvents trackBar1 As System.Windows.Forms.TrackBar
+    Friend WithEvents groupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents label3 As System.Windows.Forms.Label
+    Friend WithEvents label4 As System.Windows.Forms.Label
+    Friend WithEvents label2 As System.Windows.Forms.Label
+    Friend WithEvents label1 As System.Windows.Forms.Label
+    Friend WithEvents heightMaskedTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents widthMaskedTextBox3 As System.Windows.Forms.TextBox
+    Friend WithEvents topPositionTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents leftPositionTextBox As System.Windows.Forms.TextBox
+    Friend WithEvents groupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents secondsLabel As System.Windows.Forms.Label
+    Friend WithEvents showDuringLabel As System.Windows.Forms.Label
+    Friend WithEvents showDurationNumericUpDown As System.Windows.Forms.NumericUpDown
+    Friend WithEvents pauseCheckBox As System.Windows.Forms.CheckBox
+    Friend WithEvents insertButton As System.Windows.Forms.Button
+    Friend WithEvents cancelFormButton As System.Windows.Forms.Button
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    Private Sub InitializeComponent()
+        Me.openFileDialog = New System.Windows.Forms.OpenFileDialog
+        Me.FbTrackControl = New FB_Editor_Sample.fbTrackControl
+        Me.groupBox3 = New System.Windows.Forms.GroupBox
+        Me.pictureBox = New System.Windows.Forms.PictureBox
+        Me.loadButton = New System.Windows.Forms.Button
+        Me.opacityLabel = New System.Windows.Forms.Label
+        Me.label5 = New System.Windows.Forms.Label
+        Me.trackBar1 = New System.Windows.Forms.TrackBar
+        Me.groupBox2 = New System.Windows.Forms.GroupBox
+        Me.label3 = New System.Windows.Forms.Label
+        Me.label4 = New System.Windows.Forms.Label
+        Me.label2 = New System.Windows.Forms.Label
+        Me.label1 = New System.Windows.Forms.Label
+        Me.heightMaskedTextBox = New System.Windows.Forms.TextBox
+        Me.widthMaskedTextBox3 = New System.Windows.Forms.TextBox
+        Me.topPositionTextBox = New System.Windows.Forms.TextBox
+        Me.leftPositionTextBox = New System.Windows.Forms.TextBox
+        Me.groupBox1 = New System.Windows.Forms.GroupBox
+        Me.secondsLabel = New System.Windows.Forms.Label
+        Me.showDuringLabel = New System.Windows.Forms.Label
+        Me.showDurationNumericUpDown = New System.Windows.Forms.NumericUpDown
+        Me.pauseCheckBox = New System.Windows.Forms.CheckBox
+        Me.cancelFormButton = New System.Windows.Forms.Button
+        Me.insertButton = New System.Windows.Forms.Button
+        Me.groupBox3.SuspendLayout()
+        CType(Me.trackBar1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.groupBox2.SuspendLayout()
+        Me.groupBox1.SuspendLayout()
+        CType(Me.showDurationNumericUpDown, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'openFileDialog
+        '
+        Me.openFileDialog.Filter = "All graphic files(*.gif,*.jpg,*.jpeg,*.png,*.bmp,*.ico,*.emf,*.wmf)|*.gif;*.jpg;*" & _
+        ".jpeg;*.png;*.bmp;*.ico;*.emf;*.wmf"
+        '
+        'FbTrackControl
+        '
+        Me.FbTrackControl.FrameCount = 11
+        Me.FbTrackControl.Location = New System.Drawing.Point(8, 8)
+        Me.FbTrackControl.MovieRate = 0
+        Me.FbTrackControl.Name = "FbTrackControl"
+        Me.FbTrackControl.SelectedFrame = 0
+        Me.FbTrackControl.Size = New System.Drawing.Size(520, 40)
+        Me.FbTrackControl.TabIndex = 2
+        '
+        'groupBox3
+        '
+        Me.groupBox3.Controls.Add(Me.pictureBox)
+        Me.groupBox3.Controls.Add(Me.loadButton)
+        Me.groupBox3.Location = New System.Drawing.Point(16, 48)
+        Me.groupBox3.Name = "groupBox3"
+        Me.groupBox3.Size = New System.Drawing.Size(293, 238)
+        Me.groupBox3.TabIndex = 3
+        Me.groupBox3.TabStop = False
+        Me.groupBox3.Text = "Image"
+        '
+        'pictureBox
+        '
+        Me.pictureBox.Location = New System.Drawing.Point(8, 16)
+        Me.pictureBox.Name = "pictureBox"
+        Me.pictureBox.Size = New System.Drawing.Size(272, 176)
+        Me.pictureBox.SizeMode = System.Windows.Forms.PictureBoxSizeMode.StretchImage
+        Me.pictureBox.TabIndex = 1
+        Me.pictureBox.TabStop = False
+        '
+        'loadButton
+        '
+        Me.loadButton.Location = New System.Drawing.Point(7, 209)
+        Me.loadButton.Name = "loadButton"
+        Me.loadButton.Size = New System.Drawing.Size(120, 23)
+        Me.loadButton.TabIndex = 0
+        Me.loadButton.Text = "Load Image"
+        '
+        'opacityLabel
+        '
+        Me.opacityLabel.AutoSize = True
+        Me.opacityLabel.Location = New System.Drawing.Point(496, 240)
+        Me.opacityLabel.Name = "opacityLabel"
+        Me.opacityLabel.Size = New System.Drawing.Size(33, 16)
+        Me.opacityLabel.TabIndex = 8
+        Me.opacityLabel.Text = "100%"
+        '
+        'label5
+        '
+        Me.label5.AutoSize = True
+        Me.label5.Location = New System.Drawing.Point(320, 240)
+        Me.label5.Name = "label5"
+        Me.label5.Size = New System.Drawing.Size(43, 16)
+        Me.label5.TabIndex = 6
+        Me.label5.Text = "Opacity"
+        '
+        'trackBar1
+        '
+        Me.trackBar1.Location = New System.Drawing.Point(368, 240)
+        Me.trackBar1.Maximum = 100
+        Me.trackBar1.Name = "trackBar1"
+        Me.trackBar1.Size = New System.Drawing.Size(127, 42)
+        Me.trackBar1.TabIndex = 7
+        Me.trackBar1.TickStyle = System.Windows.Forms.TickStyle.None
+        Me.trackBar1.Value = 99
+        '
+        'groupBox2
+        '
+        Me.groupBox2.Controls.Add(Me.label3)
+        Me.groupBox2.Controls.Add(Me.label4)
+        Me.groupBox2.Controls.Add(Me.label2)
+        Me.groupBox2.Controls.Add(Me.label1)
+        Me.groupBox2.Controls.Add(Me.heightMaskedTextBox)
+        Me.groupBox2.Controls.Add(Me.widthMaskedTextBox3)
+        Me.groupBox2.Controls.Add(Me.topPositionTextBox)
+        Me.groupBox2.Controls.Add(Me.leftPositionTextBox)
+        Me.groupBox2.Location = New System.Drawing.Point(328, 48)
+        Me.groupBox2.Name = "groupBox2"
+        Me.groupBox2.Size = New System.Drawing.Size(199, 71)
+        Me.groupBox2.TabIndex = 4
+        Me.groupBox2.TabStop = False
+        Me.groupBox2.Text = "Show position"
+        '
+        'label3
+        '
+        Me.label3.AutoSize = True
+        Me.label3.Location = New System.Drawing.Point(87, 46)
+        Me.label3.Name = "label3"
+        Me.label3.Size = New System.Drawing.Size(37, 16)
+        Me.label3.TabIndex = 6
+        Me.label3.Text = "Height"
+        '
+        'label4
+        '
+        Me.label4.AutoSize = True
+        Me.label4.Location = New System.Drawing.Point(9, 46)
+        Me.label4.Name = "label4"
+        Me.label4.Size = New System.Drawing.Size(33, 16)
+        Me.label4.TabIndex = 4
+        Me.label4.Text = "Width"
+        '
+        'label2
+        '
+        Me.label2.AutoSize = True
+        Me.label2.Location = New System.Drawing.Point(87, 22)
+        Me.label2.Name = "label2"
+        Me.label2.Size = New System.Drawing.Size(24, 16)
+        Me.label2.TabIndex = 2
+        Me.label2.Text = "Top"
+        '
+        'label1
+        '
+        Me.label1.AutoSize = True
+        Me.label1.Location = New System.Drawing.Point(9, 22)
+        Me.label1.Name = "label1"
+        Me.label1.Size = New System.Drawing.Size(23, 16)
+        Me.label1.TabIndex = 0
+        Me.label1.Text = "Left"
+        '
+        'heightMaskedTextBox
+        '
+        Me.heightMaskedTextBox.Location = New System.Drawing.Point(139, 43)
+        Me.heightMaskedTextBox.Name = "heightMaskedTextBox"
+        Me.heightMaskedTextBox.Size = New System.Drawing.Size(40, 20)
+        Me.heightMaskedTextBox.TabIndex = 7
+        Me.heightMaskedTextBox.Text = "100"
+        '
+        'widthMaskedTextBox3
+        '
+        Me.widthMaskedTextBox3.Location = New System.Drawing.Point(41, 43)
+        Me.widthMaskedTextBox3.Name = "widthMaskedTextBox3"
+        Me.widthMaskedTextBox3.Size = New System.Drawing.Size(40, 20)
+        Me.widthMaskedTextBox3.TabIndex = 5
+        Me.widthMaskedTextBox3.Text = "100"
+        '
+        'topPositionTextBox
+        '
+        Me.topPositionTextBox.Location = New System.Drawing.Point(139, 19)
+        Me.topPositionTextBox.Name = "topPositionTextBox"
+        Me.topPositionTextBox.Size = New System.Drawing.Size(40, 20)
+        Me.topPositionTextBox.TabIndex = 3
+        Me.topPositionTextBox.Text = "0"
+        '
+        'leftPositionTextBox
+        '
+        Me.leftPositionTextBox.Location = New System.Drawing.Point(41, 17)
+        Me.leftPositionTextBox.Name = "leftPositionTextBox"
+        Me.leftPositionTextBox.Size = New System.Drawing.Size(40, 20)
+        Me.leftPositionTextBox.TabIndex = 1
+        Me.leftPositionTextBox.Text = "0"
+        '
+        'groupBox1
+        '
+        Me.groupBox1.Controls.Add(Me.secondsLabel)
+        Me.groupBox1.Controls.Add(Me.showDuringLabel)
+        Me.groupBox1.Controls.Add(Me.showDurationNumericUpDown)
+        Me.groupBox1.Controls.Add(Me.pauseCheckBox)
+        Me.groupBox1.Location = New System.Drawing.Point(328, 136)
+        Me.groupBox1.Name = "groupBox1"
+        Me.groupBox1.Size = New System.Drawing.Size(199, 71)
+        Me.groupBox1.TabIndex = 5
+        Me.groupBox1.TabStop = False
+        Me.groupBox1.Text = "Duration"
+        '
+        'secondsLabel
+        '
+        Me.secondsLabel.AutoSize = True
+        Me.secondsLabel.Location = New System.Drawing.Point(147, 47)
+        Me.secondsLabel.Name = "secondsLabel"
+        Me.secondsLabel.Size = New System.Drawing.Size(46, 16)
+        Me.secondsLabel.TabIndex = 3
+        Me.secondsLabel.Text = "seconds"
+        '
+        'showDuringLabel
+        '
+        Me.showDuringLabel.AutoSize = True
+        Me.showDuringLabel.Location = New System.Drawing.Point(12, 47)
+        Me.showDuringLabel.Name = "showDuringLabel"
+        Me.showDuringLabel.Size = New System.Drawing.Size(58, 16)
+        Me.showDuringLabel.TabIndex = 1
+        Me.showDuringLabel.Text = "Display for"
+        '
+        'showDurationNumericUpDown
+        '
+        Me.showDurationNumericUpDown.DecimalPlaces = 1
+        Me.showDurationNumericUpDown.Location = New System.Drawing.Point(84, 45)
+        Me.showDurationNumericUpDown.Name = "showDurationNumericUpDown"
+        Me.showDurationNumericUpDown.Size = New System.Drawing.Size(57, 20)
+        Me.showDurationNumericUpDown.TabIndex = 2
+        '
+        'pauseCheckBox
+        '
+        Me.pauseCheckBox.Location = New System.Drawing.Point(6, 19)
+        Me.pauseCheckBox.Name = "pauseCheckBox"
+        Me.pauseCheckBox.Size = New System.Drawing.Size(154, 17)
+        Me.pauseCheckBox.TabIndex = 0
+        Me.pauseCheckBox.Text = "Pause till mouse clicked"
+        '
+        'cancelFormButton
+        '
+        Me.cancelFormButton.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.cancelFormButton.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.cancelFormButton.Location = New System.Drawing.Point(456, 312)
+        Me.cancelFormButton.Name = "cancelFormButton"
+        Me.cancelFormButton.Size = New System.Drawing.Size(75, 25)
+        Me.cancelFormButton.TabIndex = 1
+        Me.cancelFormButton.Text = "Cancel"
+        '
+        'insertButton
+        '
+        Me.insertButton.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.insertButton.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.insertButton.Enabled = False
+        Me.insertButton.Location = New System.Drawing.Point(360, 312)
+        Me.insertButton.Name = "insertButton"
+        Me.insertButton.Size = New System.Drawing.Size(75, 25)
+        Me.insertButton.TabIndex = 0
+        Me.insertButton.Text = "Insert"
+        '
+        'AddBitMapDialog
+        '
+        Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
+        Me.ClientSize = New System.Drawing.Size(546, 351)
+        Me.Controls.Add(Me.groupBox3)
+        Me.Controls.Add(Me.opacityLabel)
+        Me.Controls.Add(Me.label5)
+        Me.Controls.Add(Me.trackBar1)
+        Me.Controls.Add(Me.groupBox2)
+        Me.Controls.Add(Me.groupBox1)
+        Me.Controls.Add(Me.cancelFormButton)
+        Me.Controls.Add(Me.insertButton)
+        Me.Controls.Add(Me.FbTrackControl)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "AddBitMapDialog"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.Text = "Add Bitmap at"
+        Me.groupBox3.ResumeLayout(False)
+        CType(Me.trackBar1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.groupBox2.ResumeLayout(False)
+        Me.groupBox1.ResumeLayout(False)
+        CType(Me.showDurationNumericUpDown, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+
+End Class

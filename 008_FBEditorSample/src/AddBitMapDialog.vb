@@ -1,0 +1,100 @@
+Public Class AddBitMapDialog
+    Inherits System.Windows.Forms.Form
+    Dim fbEditor As MidaRa.FBEditorClass
+    Dim fileName As String
+    ''' <summary>
+    ''' -1 means a new bitmap; any other value is the ID of the bitmap being edited.
+    ''' </summary>
+    Dim existingBitMapID As Integer = -1
+
+    Public Sub New(ByVal editor As MidaRa.FBEditorClass, ByVal rate As Integer, ByVal BitMapID As Integer)
+        MyBase.New()
+
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+
+        'Add any initialization after the InitializeComponent() call
+        fbEditor = editor
+        FbTrackControl.FrameCount = fbEditor.GetFrames.Count
+        FbTrackControl.MovieRate = rate
+        FbTrackControl.SelectedFrame = editor.CurrentFrame
+        If (Not BitMapID = -1) Then
+            Dim bitmapProperties As MidaRa.FBBitmapProperties
+            bitmapProperties = New MidaRa.FBBitmapPropertiesClass
+            editor.GetBitmaps.GetPropertiesByID(BitMapID, bitmapProperties)
+            insertButton.Text = "Apply"
+            FbTrackControl.SelectedFrame = bitmapProperties.Frame
+            ' The bitmap's Name holds its file path, so the preview is reloaded from disk.
+            fileName = bitmapProperties.Name
+            pictureBox.Image = System.Drawing.Image.FromFile(fileName)
+            pauseCheckBox.Checked = bitmapProperties.WaitClick
+            insertButton.Enabled = True
+        End If
+        existingBitMapID = BitMapID
+    End Sub
+
+    Private Sub insertButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles insertButton.Click
+        Dim expMovieProperties As MidaRa.FBBitmapProperties
+        expMovieProperties = New MidaRa.FBBitmapPropertiesClass
+        If (Not existingBitMapID = -1) Then
+            ' An existing bitmap is edited by deleting it and inserting a new one built from the
+            ' dialog's values.
+            fbEditor.GetBitmaps.DeleteByID(existingBitMapID)
+        End If
+        ' Defaults fill every property not set below.
+        fbEditor.GetDefaultImageProperties(expMovieProperties)
+
+        ' The spin box holds seconds to one decimal place and Duration takes milliseconds: 2.5 s
+        ' gives 2500.
+        expMovieProperties.Duration = 1000 * showDurationNumericUpDown.Value
+        ' Convert.ToInt32 throws on empty or non-numeric text.
+        expMovieProperties.Height = System.Convert.ToInt32(heightMaskedTextBox.Text)
+        expMovieProperties.Width = System.Convert.ToInt32(widthMaskedTextBox3.Text)
+
+        expMovieProperties.WaitClick = pauseCheckBox.Checked
+        expMovieProperties.OriginX = System.Convert.ToInt32(leftPositionTextBox.Text)
+        expMovieProperties.OriginY = System.Convert.ToInt32(topPositionTextBox.Text)
+        ' The track bar runs 0 to 100 as a percentage.
+        expMovieProperties.Opacity = trackBar1.Value
+        expMovieProperties.Duration = (showDurationNumericUpDown.Value * 1000)
+        expMovieProperties.ShowOptions = False
+        expMovieProperties.Name = fileName
+        Dim oldFrame As Integer
+        oldFrame = fbEditor.CurrentFrame
+        ' The insert goes to the editor's current frame, so it is moved to the chosen frame here
+        ' and restored below.
+        fbEditor.CurrentFrame = FbTrackControl.SelectedFrame
+        If (fbEditor.InsertImage(expMovieProperties)) Then
+            DialogResult = System.Windows.Forms.DialogResult.OK
+        Else
+            DialogResult = System.Windows.Forms.DialogResult.Cancel
+        End If
+        fbEditor.CurrentFrame = oldFrame
+        Close()
+    End Sub
+
+    Private Sub loadButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles loadButton.Click
+        Dim result As System.Windows.Forms.DialogResult
+        result = openFileDialog.ShowDialog
+        If result = System.Windows.Forms.DialogResult.OK Then
+            pictureBox.Image = System.Drawing.Image.FromFile(openFileDialog.FileName)
+            heightMaskedTextBox.Text = pictureBox.Image.Height.ToString
+            widthMaskedTextBox3.Text = pictureBox.Image.Width.ToString
+            insertButton.Enabled = True
+            fileName = openFileDialog.FileName
+        End If
+    End Sub
+
+    Private Sub pauseCheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles pauseCheckBox.CheckedChanged
+        ' Waiting for a click replaces the fixed display time.
+        showDuringLabel.Enabled = Not pauseCheckBox.Checked
+        showDurationNumericUpDown.Enabled = Not pauseCheckBox.Checked
+        showDuringLabel.Enabled = Not pauseCheckBox.Checked
+        secondsLabel.Enabled = Not pauseCheckBox.Checked
+    End Sub
+
+    Private Sub trackBar1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles trackBar1.ValueChanged
+        opacityLabel.Text = trackBar1.Value.ToString & "%"
+    End Sub
+
+End Class
