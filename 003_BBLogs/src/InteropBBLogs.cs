@@ -336,27 +336,23 @@ namespace BBLogs{
 	/// events to IFBLogEvents, so subscribing goes through the event provider's connection-point
 	/// logic.
 	/// </summary>
-	[System.Runtime.InteropServices.ComImport, System.Runtime.InteropServices.Guid("2AE289F8-4649-4A07-BD3A-57086BBCBA39"), System.Runtime.InteropServices.ComSourceInterfaces(typeof(IFBLogEvents)), System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate), System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)]
-	public class FBLogClass : IFBLog, FBLog, IFBLogEvents_Event
+	[System.Runtime.InteropServices.Guid("2AE289F8-4649-4A07-BD3A-57086BBCBA39"), System.Runtime.InteropServices.ComSourceInterfaces(typeof(IFBLogEvents)), System.Runtime.InteropServices.TypeLibType(System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate), System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None)]
+	public partial class FBLogClass : IFBLog, FBLog, IFBLogEvents_Event
 	{
 		// Methods
-		[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=System.Runtime.CompilerServices.MethodCodeType.Runtime)]
-		public virtual extern void AddInfo([System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr), System.Runtime.InteropServices.In] string logstr);
+		public virtual partial void AddInfo([System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr), System.Runtime.InteropServices.In] string logstr);
 		
-		[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=System.Runtime.CompilerServices.MethodCodeType.Runtime)]
-		public virtual extern void AddError([System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr), System.Runtime.InteropServices.In] string logstr);
+		public virtual partial void AddError([System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr), System.Runtime.InteropServices.In] string logstr);
 		
-		[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=System.Runtime.CompilerServices.MethodCodeType.Runtime)]
-		public virtual extern void AddWarning([System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr), System.Runtime.InteropServices.In] string logstr);
+		public virtual partial void AddWarning([System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr), System.Runtime.InteropServices.In] string logstr);
 		
-		[System.Runtime.CompilerServices.MethodImpl(System.Runtime.CompilerServices.MethodImplOptions.InternalCall, MethodCodeType=System.Runtime.CompilerServices.MethodCodeType.Runtime)]
-		public virtual extern void GetObjectPointer([System.Runtime.InteropServices.Out, System.Runtime.InteropServices.In] ref int ppointer);
+		public virtual partial void GetObjectPointer([System.Runtime.InteropServices.Out, System.Runtime.InteropServices.In] ref int ppointer);
 
 		// Events
-		public virtual extern event IFBLogEvents_LogErrorEventHandler LogError;
+		public virtual partial event IFBLogEvents_LogErrorEventHandler LogError;
 
-		public virtual extern event IFBLogEvents_LogInfoEventHandler LogInfo;
+		public virtual partial event IFBLogEvents_LogInfoEventHandler LogInfo;
 
-		public virtual extern event IFBLogEvents_LogWarningEventHandler LogWarning;
+		public virtual partial event IFBLogEvents_LogWarningEventHandler LogWarning;
 	}
 }
