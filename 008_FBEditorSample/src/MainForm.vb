@@ -25,6 +25,60 @@ Public Class MainForm
     Private PlayMode As MoviePlayMode
     Private logs As ArrayList
 #End Region
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+        logs = New ArrayList
+        fbLog = New FBLogClass
+        AddHandler fbLog.LogInfo, AddressOf fbLogSys_LogInfo
+        Try
+            fbEditor = New FBEditorClass
+            fbEditor.SetRuntimeLicence("YOUR_RUNTIME_LICENCE_KEY")
+            TestLicence()
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "BB Flashback Editor")
+            ' No form is created without a usable licence: the program ends.
+            Throw
+        End Try
+        AddHandler fbEditor.PlayEvent, AddressOf fbEditor_PlayEvent
+        AddHandler fbEditor.PauseEvent, AddressOf fbEditor_PauseEvent
+        AddHandler fbEditor.OnClick, AddressOf fbEditor_OnClick
+        AddHandler fbEditor.ProgressorEvent, AddressOf fbEditor_ProgressorEvent
+        AddHandler fbEditor.SetProgressorCaption, AddressOf fbEditor_SetProgressorCaption
+    End Sub
+
+    ''' <summary>
+    ''' Loads the movie into the editor and shows it in movePanel; False when it can't be loaded.
+    ''' </summary>
+    Private Function OpenMovie(ByVal fileName As String) As Boolean
+        Try
+            fbMovie = fbEditor.Load(fileName)
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "BB Flashback Editor")
+            Return False
+        End Try
+        fbEditor.SetPlayerWindow(movePanel.Handle.ToInt64())
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' True keeps the movie open: a changed movie asks whether to save it, and Cancel keeps it.
+    ''' Otherwise the movie is closed and freed.
+    ''' </summary>
+    Private Function CloseMovie() As Boolean
+        If fbMovie Is Nothing Then Return False
+        If fbMovie.IsChanged Then
+            Select Case MessageBox.Show("Save changes to the movie?", "BB Flashback Editor", MessageBoxButtons.YesNoCancel, MessageBoxIcon.Question)
+                Case Windows.Forms.DialogResult.Cancel
+                    Return True
+                Case Windows.Forms.DialogResult.Yes
+                    fbMovie.Save()
+            End Select
+        End If
+        fbEditor.FreeResources()
+        fbMovie = Nothing
+        Return False
+    End Function
     ''' <summary>
     ''' The log is capped by dropping every entry once more than 10000 are held, not only the
     ''' oldest. After that the list restarts with the new line.
@@ -288,22 +342,22 @@ Public Class MainForm
             ' and leaves the size unchanged.
             Select Case senderItem.Text
                 Case "25%"
-                    fbEditor.MovieSize = MovieSizes.fbSize25
+                    fbEditor.MovieSize = MovieSizes.MovieSize_25
                     s = 0.25
                     ' Changing SelectedIndex raises tbtnZoom_SelectedIndexChanged, which calls
                     ' back here with the same item. The index is then unchanged, so the callback
                     ' does not repeat.
                     tbtnZoom.SelectedIndex = 0
                 Case "50%"
-                    fbEditor.MovieSize = MovieSizes.fbSize50
+                    fbEditor.MovieSize = MovieSizes.MovieSize_50
                     s = 0.5
                     tbtnZoom.SelectedIndex = 1
                 Case "75%"
-                    fbEditor.MovieSize = MovieSizes.fbSize75
+                    fbEditor.MovieSize = MovieSizes.MovieSize_75
                     s = 0.75
                     tbtnZoom.SelectedIndex = 2
                 Case "100%"
-                    fbEditor.MovieSize = MovieSizes.fbSize100
+                    fbEditor.MovieSize = MovieSizes.MovieSize_100
                     s = 1
                     tbtnZoom.SelectedIndex = 3
             End Select
@@ -524,7 +578,7 @@ Public Class MainForm
         Dim sounds As FBSounds = fbEditor.GetSounds()
 
         If dlgSaveSounds.ShowDialog() = DialogResult.OK Then
-            Dim res As Integer = sounds.MixAndExtractSounds(dlgSaveSounds.FileName, SoundFormat.fbSoundFormatWav, 0, 0, False)
+            Dim res As Integer = sounds.MixAndExtractSounds(dlgSaveSounds.FileName, SoundFormat.SoundFormat_WAV, 0, 0, False)
             ClearStatusBar()
             ShowExtractSoundReport(res)
 
@@ -538,7 +592,7 @@ Public Class MainForm
 
         If dlgSaveSounds.ShowDialog() = DialogResult.OK Then
             ' The range covers frames 0 to half the frame count. For 300 frames that is 0 to 150.
-            Dim res As Integer = sounds.MixAndExtractSoundsFrames(dlgSaveSounds.FileName, SoundFormat.fbSoundFormatWav, 0, 0, False, 0, 0.5 * fbMovie.Frames)
+            Dim res As Integer = sounds.MixAndExtractSoundsFrames(dlgSaveSounds.FileName, SoundFormat.SoundFormat_WAV, 0, 0, False, 0, 0.5 * fbMovie.Frames)
             ClearStatusBar()
             ShowExtractSoundReport(res)
         End If
