@@ -122,5 +122,53 @@ namespace RendaTra
         [return: MarshalAs(UnmanagedType.BStr)]
         [DispId(0x4e), MethodImpl(MethodImplOptions.InternalCall)]
         string GetVersion();
+        [DispId(-501)] uint BackColor { get; set; }
+        [DispId(-514)] bool Enabled { get; set; }
+        [DispId(-515)] int HWND { get; }
+        [DispId(1)] string Filename { get; set; }
+        [DispId(4)] bool IsToolbarVisible { get; set; }
+        [DispId(5)] bool IsToolbarDocked { get; set; }
+        [DispId(6)] int Length { get; }
+        [DispId(7)] int Frames { get; }
+        [DispId(8)] int MovieWidth { get; }
+        [DispId(9)] int MovieHeight { get; }
+        [DispId(10)] int Zoom { get; set; }
+        [DispId(11)] int FramesPerSec { get; }
+        [DispId(12)] bool IsMovieLoaded { get; }
+        [DispId(13)] bool Pause { get; set; }
+        [DispId(14)] int CurrentFrame { get; }
+        [DispId(15)] int CurrentTime { get; }
+        [DispId(21)] bool Smoothing { get; set; }
+        [DispId(22)] string HTTPFilename { get; set; }
+        [DispId(23)] bool Autoscroll { get; set; }
+        [DispId(24)] string CLSID { get; }
+        [DispId(25)] bool Looped { get; set; }
+        [DispId(26)] bool UnpauseByClick { get; set; }
+        [DispId(27)] int PopupMenuItems { get; set; }
+        [DispId(28)] int MarkersCount { get; }
+        [DispId(32)] string BackgroundText { get; set; }
+        [DispId(42)] int CacheType { get; set; }
+        [DispId(43)] bool CacheEnabled { get; set; }
+        [DispId(44)] int CacheMemoryLimit { get; set; }
+        [DispId(45)] int CacheDiskLimit { get; set; }
+        [DispId(46)] int CacheFramesFrequency { get; set; }
+        [DispId(47)] int CacheCompressionType { get; set; }
+        [DispId(49)] int BackgroundColor { get; set; }
+        [DispId(50)] int BackgroundTextColor { get; set; }
+        [DispId(51)] int ToolbarColor { get; set; }
+        [DispId(55)] bool FullScreen { get; set; }
+        [DispId(56)] bool EnableLogging { get; set; }
+        [DispId(57)] bool HasWebCamVideo { get; }
+        [DispId(58)] int WebCamVideoPositionX { get; set; }
+        [DispId(59)] int WebCamVideoPositionY { get; set; }
+        [DispId(65)] bool ToolbarDisabled { get; set; }
+        [DispId(66)] bool DisableFullScreenDblClick { get; set; }
+        [DispId(67)] int MonitorsCount { get; }
+        [DispId(75)] bool HighlightMouseClicks { get; set; }
+        [DispId(79)] bool UseGDIOnly { get; set; }
+        [DispId(80)] double MovieSpeed { get; set; }
+        [DispId(81)] bool MuteSound { get; set; }
+        [DispId(82)] bool DisablePopupMenu { get; set; }
+        [DispId(83)] int EventsDataBufferSize { get; set; }
     }
 }

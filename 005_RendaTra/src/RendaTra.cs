@@ -318,149 +318,110 @@ namespace RendaTra
     /// to the COM method with the listed DispId. ComSourceInterfaces names the event interface
     /// whose events the provider above exposes.
     /// </summary>
-    [ComImport]
     [TypeLibType(TypeLibTypeFlags.FCanCreate)]
     [ClassInterface(ClassInterfaceType.None)]
     [Guid("4BA9089C-DDFC-4206-B937-74484B06D305")]
     [ComSourceInterfaces("RendaTra._IFBPlayerEvents\0\0")]
-    public class FBPlayerClass : IFBPlayer, FBPlayer, _IFBPlayerEvents_Event
+    public partial class FBPlayerClass : IFBPlayer, FBPlayer, _IFBPlayerEvents_Event
     {
         [DispId(2)]
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern bool LoadFile();
+        public virtual partial bool LoadFile();
         [DispId(3)]
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern bool Play();
+        public virtual partial bool Play();
         [DispId(16)]
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern void FirstFrame();
+        public virtual partial void FirstFrame();
         [DispId(17)]
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern void LastFrame();
+        public virtual partial void LastFrame();
         [DispId(18)]
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern void Stop();
+        public virtual partial void Stop();
         [DispId(19)]
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern void UnloadFile();
+        public virtual partial void UnloadFile();
         [DispId(20)]
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern void GotoFrame([In] int frame);
+        public virtual partial void GotoFrame([In] int frame);
         [DispId(29)]
-        [MethodImpl(MethodImplOptions.InternalCall)]
         [return: MarshalAs(UnmanagedType.BStr)]
-        public virtual extern string GetMarkerText([In] int index);
+        public virtual partial string GetMarkerText([In] int index);
         [DispId(30)]
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern void GotoMarker([MarshalAs(UnmanagedType.BStr), In] string text);
+        public virtual partial void GotoMarker([MarshalAs(UnmanagedType.BStr), In] string text);
         [DispId(31)]
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern void GotoMarkerNum([In] int index);
+        public virtual partial void GotoMarkerNum([In] int index);
         [DispId(33)]
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern bool FrameWithMarker([In] int FrameNum);
+        public virtual partial bool FrameWithMarker([In] int FrameNum);
         [DispId(34)]
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern bool FrameWithPause([In] int FrameNum);
+        public virtual partial bool FrameWithPause([In] int FrameNum);
         [DispId(35)]
-        [MethodImpl(MethodImplOptions.InternalCall)]
         [return: MarshalAs(UnmanagedType.BStr)]
-        public virtual extern string GetFrameMarkerText([In] int FrameNum);
+        public virtual partial string GetFrameMarkerText([In] int FrameNum);
         [DispId(36)]
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern int GetMarkerFrameNum([In] int MarkerNum);
+        public virtual partial int GetMarkerFrameNum([In] int MarkerNum);
         [DispId(37)]
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern void SetUserPause([In] int FrameNum, [In] int PauseID);
+        public virtual partial void SetUserPause([In] int FrameNum, [In] int PauseID);
         [DispId(38)]
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern void RemoveUserPause([In] int FrameNum);
+        public virtual partial void RemoveUserPause([In] int FrameNum);
         [DispId(39)]
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern void RemoveUserPauses();
+        public virtual partial void RemoveUserPauses();
         [DispId(40)]
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern bool FrameWithUserPause([In] int FrameNum);
+        public virtual partial bool FrameWithUserPause([In] int FrameNum);
         [DispId(41)]
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern int GetFrameUserPauseId([In] int FrameNum);
+        public virtual partial int GetFrameUserPauseId([In] int FrameNum);
         /// <summary>
         /// The parent window handle is passed as an int.
         /// </summary>
         [DispId(48)]
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern void CreatePlayerWindow([In] int ParentWindow);
+        public virtual partial void CreatePlayerWindow([In] int ParentWindow);
         /// <summary>
         /// The device context handle is passed as an int, and the bool result reports whether the
         /// copy was made.
         /// </summary>
         [DispId(52)]
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern bool CopyCurrentFrameBitmap([In] int hDC);
+        public virtual partial bool CopyCurrentFrameBitmap([In] int hDC);
         [DispId(53)]
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern bool GotoMarkerID([In] int ID);
+        public virtual partial bool GotoMarkerID([In] int ID);
         [DispId(54)]
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern int GetMarkerID([In] int index);
+        public virtual partial int GetMarkerID([In] int index);
         [DispId(60)]
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern void UpdateSize();
+        public virtual partial void UpdateSize();
         [DispId(61)]
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern void CreateMarkersList();
+        public virtual partial void CreateMarkersList();
         /// <summary>
         /// Success comes back through MethodResult, not a return value. ID, frame and text are out
         /// values filled by the player.
         /// </summary>
         [DispId(62)]
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern void GetMarkerInfoFromList([In] int index, out int ID, out int frame, [MarshalAs(UnmanagedType.BStr)] out string text, out bool MethodResult);
+        public virtual partial void GetMarkerInfoFromList([In] int index, out int ID, out int frame, [MarshalAs(UnmanagedType.BStr)] out string text, out bool MethodResult);
         [DispId(63)]
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern void FreeMarkersList();
+        public virtual partial void FreeMarkersList();
         [DispId(64)]
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern void GetMarkersCountInList(out int count);
+        public virtual partial void GetMarkersCountInList(out int count);
         /// <summary>
         /// The monitor is chosen by index. Its name, flags and rectangle edges all come back as out
         /// values.
         /// </summary>
         [DispId(68)]
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern void GetMonitorInfoA([In] int index, [MarshalAs(UnmanagedType.BStr)] out string DeviceName, out int Flags, out int Left, out int Top, out int Right, out int Bottom);
+        public virtual partial void GetMonitorInfoA([In] int index, [MarshalAs(UnmanagedType.BStr)] out string DeviceName, out int Flags, out int Left, out int Top, out int Right, out int Bottom);
         [DispId(69)]
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern void SetFullScreenMonitor([In] int index);
+        public virtual partial void SetFullScreenMonitor([In] int index);
         [DispId(70)]
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern void GetFullScreenMonitor(out int index);
+        public virtual partial void GetFullScreenMonitor(out int index);
         [DispId(71)]
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern int GetMovieLengthFromFile([In, MarshalAs(UnmanagedType.BStr)] string Filename);
+        public virtual partial int GetMovieLengthFromFile([In, MarshalAs(UnmanagedType.BStr)] string Filename);
         /// <summary>
         /// The realtime value is a 64-bit long, and the bool result tells whether the frame had a
         /// time to report.
         /// </summary>
         [DispId(72)]
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern bool GetFrameRealTime([In] int FrameNum, out long realtime_value, out int realtime_zone);
+        public virtual partial bool GetFrameRealTime([In] int FrameNum, out long realtime_value, out int realtime_zone);
         [DispId(73)]
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern bool GotoFrameRealTime([In] long realtime_value);
+        public virtual partial bool GotoFrameRealTime([In] long realtime_value);
         [DispId(74)]
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern bool GetRealTimeZone(out int zone, out int daylight);
+        public virtual partial bool GetRealTimeZone(out int zone, out int daylight);
         [DispId(76)]
-        [MethodImpl(MethodImplOptions.InternalCall)]
-        public virtual extern void SetPlayerWindow([In] int HWND);
+        public virtual partial void SetPlayerWindow([In] int HWND);
         [DispId(77)]
-        [MethodImpl(MethodImplOptions.InternalCall)]
         [return: MarshalAs(UnmanagedType.BStr)]
-        public virtual extern string GetSDKVersion();
+        public virtual partial string GetSDKVersion();
         [DispId(78)]
-        [MethodImpl(MethodImplOptions.InternalCall)]
         [return: MarshalAs(UnmanagedType.BStr)]
-        public virtual extern string GetVersion();
+        public virtual partial string GetVersion();
     }
 }

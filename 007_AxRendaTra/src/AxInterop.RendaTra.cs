@@ -1047,9 +1047,7 @@ namespace AxRendaTra
 		private _IFBPlayerEvents_OnCurrentFrameChangedEventHandler _IFBPlayerEvents_OnCurrentFrameChangedEvent_OnCurrentFrameChanged;
 
 		/// <summary>
-		/// Out parameters are zeroed or nulled before the call because the COM method takes them by
-		/// ref, and C# requires out values to be assigned. If the player does not write them,
-		/// callers see these defaults.
+		/// Out parameters are zeroed or nulled before the call; the player's method then writes them.
 		/// </summary>
 		public virtual void GetMonitorInfoA(int index, out string deviceName, out int flags, out int left, out int top, out int right, out int bottom)
 		{
@@ -1063,7 +1061,7 @@ namespace AxRendaTra
 			top = 0;
 			right = 0;
 			bottom = 0;
-			this.ocx.GetMonitorInfoA(index, ref deviceName, ref flags, ref left, ref top, ref right, ref bottom);
+			this.ocx.GetMonitorInfoA(index, out deviceName, out flags, out left, out top, out right, out bottom);
 		}
 
 		public virtual void SetFullScreenMonitor(int index)
@@ -1083,7 +1081,7 @@ namespace AxRendaTra
 			}
 			// index stays 0 if the player does not write it.
 			index = 0;
-			this.ocx.GetFullScreenMonitor(ref index);
+			this.ocx.GetFullScreenMonitor(out index);
 		}
 
 		public virtual int GetMovieLengthFromFile(string filename)
@@ -1107,7 +1105,7 @@ namespace AxRendaTra
 			}
 			realtime_value = 0;
 			realtime_zone = 0;
-			bool result = this.ocx.GetFrameRealTime(frameNum, ref realtime_value, ref realtime_zone);
+			bool result = this.ocx.GetFrameRealTime(frameNum, out realtime_value, out realtime_zone);
 			return result;
 		}
 
@@ -1129,7 +1127,7 @@ namespace AxRendaTra
 			}
 			zone = 0;
 			daylight = 0;
-			bool result = this.ocx.GetRealTimeZone(ref zone, ref daylight);
+			bool result = this.ocx.GetRealTimeZone(out zone, out daylight);
 			return result;
 		}
 
@@ -1233,7 +1231,7 @@ namespace AxRendaTra
 			frame = 0;
 			text = null;
 			methodResult = false;
-			this.ocx.GetMarkerInfoFromList(index, ref iD, ref frame, ref text, ref methodResult);
+			this.ocx.GetMarkerInfoFromList(index, out iD, out frame, out text, out methodResult);
 		}
 
 		public virtual void FreeMarkersList()
@@ -1255,7 +1253,7 @@ namespace AxRendaTra
 				throw new AxHost.InvalidActiveXStateException("GetMarkersCountInList", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
 			count = 0;
-			this.ocx.GetMarkersCountInList(ref count);
+			this.ocx.GetMarkersCountInList(out count);
 		}
 
 		public virtual string GetMarkerText(int index)

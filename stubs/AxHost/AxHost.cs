@@ -21,6 +21,13 @@ public class AxHost : System.Windows.Forms.Control, ISupportInitialize
 	[Browsable(false), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
 	public System.Windows.Forms.AxHost.State OcxState { get; set; }
 
+	/// <summary>Virtual here as in Windows Forms' AxHost, so a wrapper can hand it to its object.</summary>
+	public new virtual bool Enabled
+	{
+		get { return base.Enabled; }
+		set { base.Enabled = value; }
+	}
+
 	public void BeginInit() { }
 
 	public void EndInit()
