@@ -224,14 +224,14 @@ namespace MidaRa {
         /// editor. Count and current are supplied by the editor.
         /// </summary>
         [System.Runtime.InteropServices.DispIdAttribute(3)]
-        void ProgressorEvent([System.Runtime.InteropServices.In()] int Count, [System.Runtime.InteropServices.In()] int current, out bool cancel);
+        void ProgressorEvent([System.Runtime.InteropServices.In()] int Count, [System.Runtime.InteropServices.In()] int current, ref bool cancel);
         
         /// <summary>
         /// The handler must assign EventResult, which the editor receives as the message outcome.
         /// type is an int passed through from the native side.
         /// </summary>
         [System.Runtime.InteropServices.DispIdAttribute(4)]
-        void ShowMessage([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string text, [System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string caption, [System.Runtime.InteropServices.In()] int type, out int EventResult);
+        void ShowMessage([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string text, [System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] string caption, [System.Runtime.InteropServices.In()] int type, ref int EventResult);
         
         /// <summary>
         /// current and Count arrive in this order here, which is the reverse of ProgressorEvent.
@@ -245,7 +245,7 @@ namespace MidaRa {
         /// the editor receives.
         /// </summary>
         [System.Runtime.InteropServices.DispIdAttribute(6)]
-        void PauseEvent(out bool DoPause);
+        void PauseEvent(ref bool DoPause);
         
         [System.Runtime.InteropServices.DispIdAttribute(7)]
         void OnClick();
@@ -274,7 +274,7 @@ namespace MidaRa {
         /// the declaration position, but each id must stay with its method.
         /// </summary>
         [System.Runtime.InteropServices.DispIdAttribute(11)]
-        void ProgressorEventEx([System.Runtime.InteropServices.In()] int Count, [System.Runtime.InteropServices.In()] int current, out bool cancel, [System.Runtime.InteropServices.In()] FBProgressorEventIDs id);
+        void ProgressorEventEx([System.Runtime.InteropServices.In()] int Count, [System.Runtime.InteropServices.In()] int current, ref bool cancel, [System.Runtime.InteropServices.In()] FBProgressorEventIDs id);
     }
     
     /// <summary>
@@ -339,6 +339,7 @@ namespace MidaRa {
         /// </summary>
         [System.Runtime.InteropServices.TypeLibFuncAttribute(System.Runtime.InteropServices.TypeLibFuncFlags.FRestricted | System.Runtime.InteropServices.TypeLibFuncFlags.FHidden)]
         void GetObjectPointer([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] ref int ppointer);
+        bool ShowOptions { get; set; }
     }
     
     [System.Runtime.InteropServices.ComImportAttribute()]
@@ -353,6 +354,7 @@ namespace MidaRa {
         /// </summary>
         [System.Runtime.InteropServices.TypeLibFuncAttribute(System.Runtime.InteropServices.TypeLibFuncFlags.FRestricted | System.Runtime.InteropServices.TypeLibFuncFlags.FHidden)]
         void GetObjectPointer(out int pointer);
+        bool ShowOptions { get; set; }
     }
     
     [System.Runtime.InteropServices.ComImportAttribute()]
@@ -363,6 +365,20 @@ namespace MidaRa {
         
         [System.Runtime.InteropServices.TypeLibFuncAttribute(System.Runtime.InteropServices.TypeLibFuncFlags.FRestricted | System.Runtime.InteropServices.TypeLibFuncFlags.FHidden)]
         void GetObjectPointer(out int pointer);
+        bool ShowOptions { get; set; }
+        int OutputSizeX { get; set; }
+        int OutputSizeY { get; set; }
+        float OutputSizePercentXFloat { get; set; }
+        float OutputSizePercentYFloat { get; set; }
+        bool OutputSizeKeepAspectRatio { get; set; }
+        int Quality { get; set; }
+        int KeyFrameRate { get; set; }
+        int FrameRateCustom { get; set; }
+        bool UseBestFormat { get; set; }
+        int FLVBitrate { get; set; }
+        bool UseQMinQMax { get; set; }
+        int QMin { get; set; }
+        int QMax { get; set; }
     }
     
     [System.Runtime.InteropServices.ComImportAttribute()]
@@ -396,6 +412,22 @@ namespace MidaRa {
         
         [System.Runtime.InteropServices.TypeLibFuncAttribute(System.Runtime.InteropServices.TypeLibFuncFlags.FRestricted | System.Runtime.InteropServices.TypeLibFuncFlags.FHidden)]
         void GetObjectPointer([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] ref int ppointer);
+        bool ShowOptions { get; set; }
+        int OutputSizeX { get; set; }
+        int OutputSizeY { get; set; }
+        float OutputSizePercentXFloat { get; set; }
+        float OutputSizePercentYFloat { get; set; }
+        bool OutputSizeKeepAspectRatio { get; set; }
+        bool ScaleToPercents { get; set; }
+        FBScreenScaleMode ScaleMode { get; set; }
+        FBControlBarPosMode ControlBarPosMode { get; set; }
+        int BitsCount { get; set; }
+        int ColorFormat { get; set; }
+        int JPEGQuality { get; set; }
+        int CompressLevel { get; set; }
+        bool SingleSwf { get; set; }
+        bool ShowMousePointer { get; set; }
+        bool ShowFBLogo { get; set; }
     }
     
     [System.Runtime.InteropServices.ComImportAttribute()]
@@ -406,6 +438,7 @@ namespace MidaRa {
         
         [System.Runtime.InteropServices.TypeLibFuncAttribute(System.Runtime.InteropServices.TypeLibFuncFlags.FRestricted | System.Runtime.InteropServices.TypeLibFuncFlags.FHidden)]
         void GetObjectPointer([System.Runtime.InteropServices.In()] [System.Runtime.InteropServices.Out()] ref int ppointer);
+        bool ShowOptions { get; set; }
     }
     
     [System.Runtime.InteropServices.ComImportAttribute()]

@@ -40,6 +40,7 @@ namespace MidaRa
         int MixAndExtractSounds([In, MarshalAs(UnmanagedType.BStr)] string filenameParameter, [In] SoundFormat compressformat, [In] int format, [In] int mp3profile, [In] bool UseBestFormat);
         [MethodImpl(MethodImplOptions.InternalCall)]
         int MixAndExtractSoundsFrames([In, MarshalAs(UnmanagedType.BStr)] string filenameParam, [In] SoundFormat compressformat, [In] int format, [In] int mp3profile, [In] bool UseBestFormat, [In] int fromframe, [In] int toframe);
+        int Count { get; }
     }
 
     [ComImport, Guid("F631CAF5-E469-42A7-AF35-CEBA42AB3A74"), InterfaceType(ComInterfaceType.InterfaceIsIUnknown), TypeLibType(TypeLibTypeFlags.FOleAutomation)]
@@ -47,6 +48,18 @@ namespace MidaRa
     {
         [TypeLibFunc(TypeLibFuncFlags.FRestricted | TypeLibFuncFlags.FHidden), MethodImpl(MethodImplOptions.InternalCall)]
         void GetObjectPointer([In, Out] ref int ppointer);
+        bool ShowOptions { get; set; }
+        int Width { get; set; }
+        int Height { get; set; }
+        int OriginX { get; set; }
+        int OriginY { get; set; }
+        int Opacity { get; set; }
+        bool WaitClick { get; set; }
+        int TextTime { get; set; }
+        string TextBoxText { get; set; }
+        string FontName { get; set; }
+        int FontSize { get; set; }
+        int FontStyle { get; set; }
     }
 
     [ComImport, TypeLibType(TypeLibTypeFlags.FOleAutomation), Guid("D431893C-DC58-4AAB-933B-774B529AD355"), InterfaceType(ComInterfaceType.InterfaceIsIUnknown)]
@@ -81,6 +94,7 @@ namespace MidaRa
         bool DeleteByID([In] int id);
         [MethodImpl(MethodImplOptions.InternalCall)]
         void DistributeTextBoxes();
+        int Count { get; }
     }
 
     [ComImport, InterfaceType(ComInterfaceType.InterfaceIsIUnknown), TypeLibType(TypeLibTypeFlags.FOleAutomation), Guid("26ED2D46-F0F8-47CF-A1F6-41342986B44B")]
