@@ -951,6 +951,7 @@ namespace KeyLogExport
 			tbMouseFrame.Text = "0";
 
 			GetEvent();
+			GetCursor();
 			UpdateState();
 		}
 

@@ -56,7 +56,14 @@ namespace MidaRa
 
 		public void GetFrameAction(int framenum, int index, ref object data, out int size, out int type)
 		{
-			MovieFile.MovieAction action = Frame(framenum).Actions[index];
+			var actions = Frame(framenum).Actions;
+			if (index < 0 || index >= actions.Count)
+			{
+				// No such event: size 0.
+				size = type = 0;
+				return;
+			}
+			MovieFile.MovieAction action = actions[index];
 			byte[] bytes = action.ToBytes();
 			data = bytes;
 			size = bytes.Length;
