@@ -4,13 +4,13 @@ Imports System.IO
 
 Public Partial Class MainForm
 
-    Private recorderLog As FBLog
+    Private WithEvents recorderLog As FBLog = New FBLogClass()
 
     ''' <summary>
     ''' Every source from every device. The source and mic combo boxes show filtered views of this
     ''' list.
     ''' </summary>
-    Dim soundSources As List(Of SoundSource)
+    Dim soundSources As New List(Of SoundSource)
 
     Public Sub New()
         InitializeComponent()
@@ -30,7 +30,7 @@ Public Partial Class MainForm
 
     End Sub
 
-    Private Sub MainForm_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MainForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             axFBRecorder.RuntimeLicence = "YOUR_RUNTIME_LICENCE_KEY"
 
@@ -104,7 +104,7 @@ Public Partial Class MainForm
     ''' Opens, appends to and closes samplelog.txt in the current directory for every line. This
     ''' per-line cost is what the File Log warning refers to.
     ''' </summary>
-    Private Sub fblog_LogInfo(ByVal logstr As System.String)
+    Private Sub fblog_LogInfo(ByVal logstr As System.String) Handles recorderLog.LogInfo
         If chkFileLog.Checked Then
             Using w As StreamWriter = File.AppendText("samplelog.txt")
                 w.WriteLine(logstr)
@@ -127,6 +127,10 @@ Public Partial Class MainForm
             axFBRecorder.Filename = tbFilePath.Text
             pgRecorder.Refresh()
         End If
+    End Sub
+
+    Private Sub btnRegion_Click(ByVal sender As Object, ByVal e As EventArgs)
+        LogInfo("btnRegion_Click")
     End Sub
 
     Private Sub btnClose_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnClose.Click
@@ -337,8 +341,7 @@ Public Partial Class MainForm
         Select Case e.ChangedItem.Label
             Case "Filename"
                 tbFilePath.Text = axFBRecorder.Filename
-            Case "RecordMode"
-            Case "CompatibilityMode"
+            Case "RecordMode", "CompatibilityMode"
                 ' Setting SelectedIndex runs cbRecordMode_SelectedIndexChanged, which writes the
                 ' same mode values back. A CompatibilityMode outside 0 to 2 leaves the combo box
                 ' unchanged.
