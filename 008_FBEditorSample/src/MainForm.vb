@@ -610,10 +610,12 @@ Public Class MainForm
         Using g As Graphics = Graphics.FromImage(dstBmp)
 
             If Not fbEditor.CopyCurrentFrame(g.GetHdc.ToInt32) Then
-
+                g.ReleaseHdc()
                 MessageBox.Show("CopyCurrentFrame failed.", "BB Flashback Editor")
                 Return
             End If
+            ' Mono's Graphics.Dispose fails while the device context is still held.
+            g.ReleaseHdc()
         End Using
 
         dstBmp.Save(dlgSaveFrame.FileName, System.Drawing.Imaging.ImageFormat.Jpeg)
