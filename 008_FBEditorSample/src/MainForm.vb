@@ -51,12 +51,11 @@ Public Class MainForm
     ''' Loads the movie into the editor and shows it in movePanel; False when it can't be loaded.
     ''' </summary>
     Private Function OpenMovie(ByVal fileName As String) As Boolean
-        Try
-            fbMovie = fbEditor.Load(fileName)
-        Catch ex As Exception
-            MessageBox.Show(ex.Message, "BB Flashback Editor")
+        fbMovie = fbEditor.Load(fileName)
+        If fbMovie Is Nothing Then
+            MessageBox.Show("Couldn't open the movie.", "BB Flashback Editor")
             Return False
-        End Try
+        End If
         fbEditor.SetPlayerWindow(movePanel.Handle.ToInt64())
         Return True
     End Function
@@ -486,6 +485,45 @@ Public Class MainForm
         Else
             MessageBox.Show("The export has failed", "Export", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Asks for the target file, runs the export of that type in ExportDialog and reports its outcome.
+    ''' </summary>
+    Private Sub ExportMovie(ByVal type As ExportDialog.ExportType, ByVal filter As String)
+        Dim dlg As New SaveFileDialog With {.Filter = filter}
+        If dlg.ShowDialog() <> Windows.Forms.DialogResult.OK Then Return
+        _export = New ExportDialog
+        _export.InitParams(dlg.FileName, type, fbMovie, fbEditor)
+        ShowExportReport(_export.ShowDialog())
+    End Sub
+
+    Private Sub miExportToAvi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miExportToAvi.Click
+        ExportMovie(ExportDialog.ExportType.ExportToAvi, "AVI files (*.avi)|*.avi")
+    End Sub
+
+    Private Sub miExportToWMV_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miExportToWMV.Click
+        ExportMovie(ExportDialog.ExportType.ExportToWmv, "WMV files (*.wmv)|*.wmv")
+    End Sub
+
+    Private Sub miExportToExe_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miExportToExe.Click
+        ExportMovie(ExportDialog.ExportType.ExportToExe, "EXE files (*.exe)|*.exe")
+    End Sub
+
+    Private Sub miExportToFlash_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miExportToFlash.Click
+        ExportMovie(ExportDialog.ExportType.ExportToFlash, "Flash files (*.swf)|*.swf")
+    End Sub
+
+    Private Sub miExportToFlash2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miExportToFlash2.Click
+        ExportMovie(ExportDialog.ExportType.ExportToFlash2, "Flash files (*.swf)|*.swf")
+    End Sub
+
+    Private Sub miExportToFlash3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miExportToFlash3.Click
+        ExportMovie(ExportDialog.ExportType.ExportToFlash3, "Flash files (*.swf)|*.swf")
+    End Sub
+
+    Private Sub miExportToFLV_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miExportToFLV.Click
+        ExportMovie(ExportDialog.ExportType.ExportToFLV, "FLV files (*.flv)|*.flv")
     End Sub
 
     ''' <summary>

@@ -1,6 +1,6 @@
 // The stand-ins' own movie file (.fbr): a zip archive of plain-text entries and PNG frame images,
 // read and written here for every stand-in that touches movies. Layout (see README):
-//   movie.txt    "width W", "height H", "fps F" lines
+//   movie.txt    "width W", "height H", "fps F" lines (and "format NAME" once saved in a named format)
 //   frames.txt   per frame a line "frame X Y" (cursor position), then its actions as lines
 //                "action ID TIME HEXDATA"
 //   frameN.png   optional image of frame N (from 0)
@@ -22,6 +22,8 @@ namespace Stubs
 		public int Width = 640;
 		public int Height = 480;
 		public int FramesPerSec = 10;
+		/// <summary>The file format the movie was last saved in, or null.</summary>
+		public string Format;
 		public List<Frame> Frames = new List<Frame>();
 		/// <summary>Objects by kind (the entry's name without ".txt"), each a set of fields.</summary>
 		public Dictionary<string, List<Dictionary<string, string>>> Objects = new Dictionary<string, List<Dictionary<string, string>>>();
@@ -107,6 +109,7 @@ namespace Stubs
 				if (w[0] == "width") movie.Width = Int(w[1]);
 				else if (w[0] == "height") movie.Height = Int(w[1]);
 				else if (w[0] == "fps") movie.FramesPerSec = Int(w[1]);
+				else if (w[0] == "format") movie.Format = w[1];
 			}
 			foreach (string[] w in Lines(byName["frames.txt"]))
 			{
@@ -135,7 +138,7 @@ namespace Stubs
 		public void Save(string path)
 		{
 			var entries = new List<KeyValuePair<string, byte[]>>();
-			entries.Add(Text("movie.txt", string.Format("width {0}\nheight {1}\nfps {2}\n", Width, Height, FramesPerSec)));
+			entries.Add(Text("movie.txt", string.Format("width {0}\nheight {1}\nfps {2}\n", Width, Height, FramesPerSec) + (Format == null ? "" : "format " + Format + "\n")));
 			var frames = new StringBuilder();
 			foreach (Frame f in Frames)
 			{
