@@ -7,7 +7,16 @@ Partial Public Class ExportDialog
         StartExport()
     End Sub
 
+    ''' <summary>
+    ''' Mono closes a modal dialog as soon as the Cancel button sets DialogResult, before its click
+    ''' handler runs: the dialog then stays (still hooked) until the export has stopped and
+    ''' StartExport sets the result again.
+    ''' </summary>
     Private Sub ExportDialog_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+        If DialogResult = DialogResult.Cancel AndAlso Not processCancel Then
+            e.Cancel = True
+            Return
+        End If
         RemoveHandler editor.ProgressorEvent, AddressOf editor_ProgressorEvent
     End Sub
 End Class
