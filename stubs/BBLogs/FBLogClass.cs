@@ -6,7 +6,7 @@ using Stubs;
 
 namespace BBLogs
 {
-	public partial class FBLogClass : IConnectionPointContainer, IDisposable
+	public partial class FBLogClass : IConnectionPointContainer
 	{
 		private readonly ConnectionPoints points = new ConnectionPoints(typeof(IFBLogEvents));
 		private IFBLogEvents_EventProvider provider;
@@ -55,11 +55,6 @@ namespace BBLogs
 		{
 			add { Events.LogWarning += value; }
 			remove { Events.LogWarning -= value; }
-		}
-
-		public void Dispose()
-		{
-			provider?.Dispose();
 		}
 
 		public void FindConnectionPoint(ref Guid riid, out IConnectionPoint ppCP)
