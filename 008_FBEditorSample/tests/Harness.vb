@@ -59,11 +59,22 @@ Public Module Harness
         Try
             Dim form As New MainForm()
             form.Show()
+            StartIn(form, Path.GetTempPath())
             Return form
         Finally
             FBEditorClass.TestLicenceType = Nothing
         End Try
     End Function
+
+    ''' <summary>
+    ''' Points every file dialog of a form at an existing folder (the one the program names may not
+    ''' exist, and Mono's dialog then falls back to a Desktop folder that may not exist either).
+    ''' </summary>
+    Public Sub StartIn(form As Form, folder As String)
+        For Each f In form.GetType().GetFields(BindingFlags.NonPublic Or BindingFlags.Instance).Where(Function(x) GetType(FileDialog).IsAssignableFrom(x.FieldType))
+            CType(f.GetValue(form), FileDialog).InitialDirectory = folder
+        Next
+    End Sub
 
     ''' <summary>File > Open with the file chosen in the dialog.</summary>
     Public Sub Open(form As MainForm, file As String)

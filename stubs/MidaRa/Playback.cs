@@ -154,7 +154,7 @@ namespace MidaRa
 			{
 				other = MovieFile.Load(filenameParameter);
 			}
-			catch (Exception e) when (e is IOException || e is UnauthorizedAccessException || e is ArgumentException)
+			catch (Exception e) when (e is InvalidDataException || e is IOException || e is UnauthorizedAccessException || e is ArgumentException)
 			{
 				return 0;
 			}
