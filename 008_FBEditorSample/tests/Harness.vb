@@ -59,7 +59,7 @@ Public Module Harness
         Try
             Dim form As New MainForm()
             form.Show()
-            StartIn(form, Path.GetTempPath())
+            StartIn(form, Directory.CreateDirectory(Path.Combine(Path.GetTempPath(), "fbeditor-dialogs")).FullName)
             Return form
         Finally
             FBEditorClass.TestLicenceType = Nothing
@@ -67,8 +67,9 @@ Public Module Harness
     End Function
 
     ''' <summary>
-    ''' Points every file dialog of a form at an existing folder (the one the program names may not
-    ''' exist, and Mono's dialog then falls back to a Desktop folder that may not exist either).
+    ''' Points every file dialog of a form at an existing, near-empty folder (the one the program names
+    ''' may not exist, and Mono's dialog then falls back to a Desktop folder that may not exist either;
+    ''' a long listing may still run when the dialog has closed, which Mono's dialog doesn't survive).
     ''' </summary>
     Public Sub StartIn(form As Form, folder As String)
         For Each f In form.GetType().GetFields(BindingFlags.NonPublic Or BindingFlags.Instance).Where(Function(x) GetType(FileDialog).IsAssignableFrom(x.FieldType))
