@@ -15,6 +15,8 @@ public static class Modal
 
 	static Modal()
 	{
+		// Mono's file dialog falls back to the Desktop folder and refuses every name while it is missing.
+		System.IO.Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Desktop));
 		timer.Tick += (s, e) =>
 		{
 			Form f = Application.OpenForms.Cast<Form>().LastOrDefault(x => x.Modal);

@@ -10,6 +10,11 @@ Public Module Modal
     Private WithEvents timer As New Timer With {.Interval = 50}
     Public ReadOnly Shown As New List(Of String)
 
+    Sub New()
+        ' Mono's file dialog falls back to the Desktop folder and refuses every name while it is missing.
+        IO.Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Desktop))
+    End Sub
+
     ''' <summary>Queues an action on the next modal form (its text is recorded in Shown).</summary>
     Public Sub OnNext(answer As Action(Of Form))
         answers.Enqueue(answer)
