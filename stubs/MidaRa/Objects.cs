@@ -16,6 +16,9 @@ namespace MidaRa
 {
 	public partial class FBEditorClass
 	{
+		/// <summary>The last id given to a movie object.</summary>
+		internal int LastObjectId;
+
 		/// <summary>The fields of a new object of each kind, before its properties are set.</summary>
 		private static readonly Dictionary<string, Dictionary<string, string>> Defaults = new[] {
 			"markers name=Marker pause=False",
@@ -87,9 +90,15 @@ namespace MidaRa
 			{
 				var list = editor.Movie.File.GetObjects(kind);
 				foreach (var o in list.Where(o => !o.ContainsKey("id")))
-					o["id"] = (list.Max(x => Int(x, "id")) + 1).ToString(CultureInfo.InvariantCulture);
+					o["id"] = NewId(list).ToString(CultureInfo.InvariantCulture);
 				return list;
 			}
+		}
+
+		/// <summary>An id above those of the list and those the editor has handed out (none comes back after a delete).</summary>
+		private int NewId(List<Dictionary<string, string>> list)
+		{
+			return editor.LastObjectId = Math.Max(editor.LastObjectId, list.Select(o => Int(o, "id")).DefaultIfEmpty(0).Max()) + 1;
 		}
 
 		private static int Int(Dictionary<string, string> o, string key)
@@ -110,7 +119,7 @@ namespace MidaRa
 		internal int Insert(Dictionary<string, string> fields, int frame)
 		{
 			var list = List;
-			int id = list.Select(o => Int(o, "id")).DefaultIfEmpty(0).Max() + 1;
+			int id = NewId(list);
 			fields["id"] = id.ToString(CultureInfo.InvariantCulture);
 			fields["frame"] = frame.ToString(CultureInfo.InvariantCulture);
 			list.Insert(list.FindLastIndex(o => Int(o, "frame") <= frame) + 1, fields);
