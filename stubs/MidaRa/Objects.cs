@@ -4,7 +4,7 @@
 // "textboxes", "images", "sounds" or "zoompans": id=N, frame=N, each property by its lower-case name
 // (name, pause, textboxtext, waitclick, filename ...) and, for an image or sound, file=ENTRY, the
 // movie's own copy of the file it was made from. The stand-in has no options dialogs: ShowOptions
-// inserts the default values, EditProperties answers whether the object is there.
+// inserts the default values, EditPropertiesByID answers whether the object is there.
 using System;
 using System.Collections.Generic;
 using System.Globalization;
