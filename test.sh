@@ -5,9 +5,11 @@ cd "$(dirname "$0")"
 dotnet build Samples.slnx || exit 1
 packages=$(dotnet nuget locals global-packages -l | sed 's/^global-packages: *//')
 runner="$packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
+# Mono's file dialogs keep their state under HOME: each run starts from a fresh one.
+home=$(mktemp -d)
 passed=0 failed=0 status=0
 for dll in $(find . -path '*/tests/bin/Debug/net48/*.Tests.dll' | sort); do
-  out=$(MONO_IOMAP=all timeout 900 xvfb-run -a mono "$runner" "$dll" -parallel none -noshadow 2>&1) || status=1
+  out=$(HOME=$home MONO_IOMAP=all timeout 900 xvfb-run -a mono "$runner" "$dll" -parallel none -noshadow 2>&1) || status=1
   echo "$out"
   summary=$(echo "$out" | grep -o 'Total: [0-9]*, Errors: [0-9]*, Failed: [0-9]*, Skipped: [0-9]*' | tail -1)
   [ -n "$summary" ] || { status=1; continue; }

@@ -491,10 +491,10 @@ Public Class MainForm
     ''' Asks for the target file, runs the export of that type in ExportDialog and reports its outcome.
     ''' </summary>
     Private Sub ExportMovie(ByVal type As ExportDialog.ExportType, ByVal filter As String)
-        Dim dlg As New SaveFileDialog With {.Filter = filter}
-        If dlg.ShowDialog() <> Windows.Forms.DialogResult.OK Then Return
+        exportFileDialog.Filter = filter
+        If exportFileDialog.ShowDialog() <> Windows.Forms.DialogResult.OK Then Return
         _export = New ExportDialog
-        _export.InitParams(dlg.FileName, type, fbMovie, fbEditor)
+        _export.InitParams(exportFileDialog.FileName, type, fbMovie, fbEditor)
         ShowExportReport(_export.ShowDialog())
     End Sub
 
