@@ -6,10 +6,16 @@ namespace TalteBex.BB_FlashBack_Editor
 {
 	public partial class ExportDialog
 	{
-		/// <summary>Hooks the editor's progress to the dialog and runs the export as the dialog loads.</summary>
+		/// <summary>Hooks the editor's progress to the dialog as it loads; the export starts once it is shown.</summary>
 		private void ExportDialog_Load(object sender, EventArgs e)
 		{
 			editor.ProgressorEvent += editor_ProgressorEvent;
+			Shown += ExportDialog_Shown;
+		}
+
+		/// <summary>Runs the export once the dialog is on screen, so its progress shows and Cancel can be clicked.</summary>
+		private void ExportDialog_Shown(object sender, EventArgs e)
+		{
 			StartExport();
 		}
 

@@ -85,21 +85,35 @@ public class ExportDialogTests : IDisposable
 		Assert.Empty(steps);
 	}
 
-	/// <summary>Cancel clicked while step 5 pumps messages reaches the export on step 6, which stops it.</summary>
+	/// <summary>The dialog is on screen from the first step; Cancel clicked while step 5 pumps messages
+	/// reaches the export on step 6, which stops it.</summary>
 	[Fact]
 	public void CancelIsHandedBackOnTheNextProgressStep()
 	{
+		bool onScreenAtFirstStep = false;
 		editor.ProgressorEvent += (int count, int current, out bool cancel) =>
 		{
 			cancel = false;
-			if (current != 5)
-				return;
 			var dialog = Application.OpenForms.OfType<ExportDialog>().Single();
-			dialog.BeginInvoke(new MethodInvoker(() => Modal.All(dialog).OfType<Button>().Single().PerformClick()));
+			if (current == 1)
+				onScreenAtFirstStep = Modal.OnScreen(dialog);
+			if (current == 5)
+				dialog.BeginInvoke(new MethodInvoker(() => Modal.All(dialog).OfType<Button>().Single().PerformClick()));
 		};
 		Assert.Equal(DialogResult.Cancel, Export(ExportDialog.ExportType.ExportToAvi, out ExportDialog shown));
+		Assert.True(onScreenAtFirstStep);
 		Assert.Equal(Enumerable.Range(1, 6), steps);
 		Assert.False(File.Exists(Path.Combine(dir, "out")));
 		Assert.Contains("Completed 20%", Modal.Texts(shown));
+	}
+
+	[Fact]
+	public void ExportIntoAMissingFolderShowsTheErrorAndFails()
+	{
+		Modal.Answer(DialogResult.OK);
+		var dialog = new ExportDialog();
+		dialog.InitParams(Path.Combine(dir, "missing", "out"), ExportDialog.ExportType.ExportToWmv, movie, editor);
+		Assert.Equal(DialogResult.Cancel, dialog.ShowDialog());
+		Assert.Contains(Path.Combine(dir, "missing"), Modal.Shown.Last());
 	}
 }

@@ -1,9 +1,15 @@
 Partial Public Class ExportDialog
     ''' <summary>
-    ''' Hooks the editor's progress to the dialog and runs the export as the dialog loads.
+    ''' Hooks the editor's progress to the dialog as it loads.
     ''' </summary>
     Private Sub ExportDialog_Load(ByVal sender As Object, ByVal e As EventArgs)
         AddHandler editor.ProgressorEvent, AddressOf editor_ProgressorEvent
+    End Sub
+
+    ''' <summary>
+    ''' Runs the export once the dialog is on screen, so its progress shows and Cancel can be clicked.
+    ''' </summary>
+    Private Sub ExportDialog_Shown(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Shown
         StartExport()
     End Sub
 

@@ -94,19 +94,35 @@ Public Class ExportTests
         Assert.Empty(steps)
     End Sub
 
-    ''' <summary>Cancel clicked while step 5 pumps messages reaches the export on step 6, which stops it.</summary>
+    ''' <summary>The dialog is on screen from the first step; Cancel clicked while step 5 pumps messages
+    ''' reaches the export on step 6, which stops it.</summary>
     <Fact>
     Public Sub CancelIsHandedBackOnTheNextProgressStep()
+        Dim onScreenAtFirstStep As Boolean
         AddHandler EditorOf(form).ProgressorEvent,
             Sub(count As Integer, current As Integer, ByRef cancel As Boolean)
-                If current <> 5 Then Return
                 Dim dlg = Application.OpenForms.OfType(Of ExportDialog)().Single()
-                dlg.BeginInvoke(New MethodInvoker(Sub() Modal.All(dlg).OfType(Of Button)().Single().PerformClick()))
+                If current = 1 Then onScreenAtFirstStep = Modal.OnScreen(dlg)
+                If current = 5 Then dlg.BeginInvoke(New MethodInvoker(Sub() Modal.All(dlg).OfType(Of Button)().Single().PerformClick()))
             End Sub
         Dim file = Export("Avi")
+        Assert.True(onScreenAtFirstStep)
         Assert.Equal(Enumerable.Range(1, 6), steps)
         Assert.False(IO.File.Exists(file))
         Assert.Contains("Completed 20%", DialogTexts)
+        Assert.Contains("The export has failed", Modal.Shown.Last())
+    End Sub
+
+    <Fact>
+    Public Sub ExportIntoAMissingFolderShowsTheErrorAndFails()
+        ' The folder is there when chosen and gone when the export writes.
+        Dim folder = Directory.CreateDirectory(Path.Combine(dir, "gone")).FullName
+        AddHandler EditorOf(form).ProgressorEvent, Sub(count As Integer, current As Integer, ByRef cancel As Boolean) If current = 1 Then Directory.Delete(folder)
+        Modal.ChooseFile(Path.Combine(folder, "out.wmv"))
+        AnswerReport()
+        AnswerReport()
+        form.miExportToWMV.PerformClick()
+        Assert.Contains(folder, Modal.Shown(Modal.Shown.Count - 2))
         Assert.Contains("The export has failed", Modal.Shown.Last())
     End Sub
 End Class

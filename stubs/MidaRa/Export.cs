@@ -3,11 +3,11 @@
 // an export writes the chosen frames and the export parameters as a movie file (stubs/Shared/
 // MovieFile.cs) whose entry export.txt holds the parameters (format=AVI|WMV|EXE|SWF|FLV and each
 // property of the params object), raising ProgressorEvent once a frame; a handler's cancel stops
-// it and the export fails (no file). ShowOptions asks for the SDK's options page: there is none.
+// it and the export fails (no file); a file that can't be written throws. ShowOptions asks for
+// the SDK's options page: there is none.
 using System;
 using System.Collections.Generic;
 using System.Globalization;
-using System.IO;
 using System.Linq;
 using Stubs;
 
@@ -94,15 +94,8 @@ namespace MidaRa
 				if (cancel)
 					return false;
 			}
-			try
-			{
-				movie.Save(fileName);
-				return true;
-			}
-			catch (Exception e) when (e is IOException || e is UnauthorizedAccessException || e is ArgumentException || e is NotSupportedException)
-			{
-				return false;
-			}
+			movie.Save(fileName);
+			return true;
 		}
 	}
 

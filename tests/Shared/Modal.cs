@@ -57,6 +57,14 @@ public static class Modal
 		return (message == null ? "" : message.GetValue(f)) + "\n" + string.Join("\n", All(f).Select(c => c.Text));
 	}
 
+	/// <summary>Whether the form's window is mapped on the X display (Mono's own record of it).</summary>
+	public static bool OnScreen(Form f)
+	{
+		var hwnd = typeof(Form).Assembly.GetType("System.Windows.Forms.Hwnd");
+		object window = hwnd.GetMethod("ObjectFromHandle").Invoke(null, new object[] { f.Handle });
+		return (bool)hwnd.GetProperty("Mapped").GetValue(window, null);
+	}
+
 	public static IEnumerable<Control> All(Control c)
 	{
 		return c.Controls.Cast<Control>().SelectMany(x => new[] { x }.Concat(All(x)));

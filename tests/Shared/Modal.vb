@@ -41,6 +41,12 @@ Public Module Modal
         Return String.Join(vbLf, If(message Is Nothing, "", message.GetValue(f)), String.Join(vbLf, All(f).Select(Function(c) c.Text)))
     End Function
 
+    ''' <summary>Whether the form's window is mapped on the X display (Mono's own record of it).</summary>
+    Public Function OnScreen(f As Form) As Boolean
+        Dim hwnd = GetType(Form).Assembly.GetType("System.Windows.Forms.Hwnd")
+        Return CBool(hwnd.GetProperty("Mapped").GetValue(hwnd.GetMethod("ObjectFromHandle").Invoke(Nothing, {f.Handle}), Nothing))
+    End Function
+
     Public Function All(c As Control) As IEnumerable(Of Control)
         Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(All(x)))
     End Function
