@@ -110,7 +110,12 @@ public class ExportDialogTests : IDisposable
 	[Fact]
 	public void ExportIntoAMissingFolderShowsTheErrorAndFails()
 	{
-		Modal.Answer(DialogResult.OK);
+		// Answers the error's message box, not the export dialog (modal too) while it exports.
+		void AnswerError(Form f)
+		{
+			if (f is ExportDialog) Modal.OnNext(AnswerError); else f.DialogResult = DialogResult.OK;
+		}
+		Modal.OnNext(AnswerError);
 		var dialog = new ExportDialog();
 		dialog.InitParams(Path.Combine(dir, "missing", "out"), ExportDialog.ExportType.ExportToWmv, movie, editor);
 		Assert.Equal(DialogResult.Cancel, dialog.ShowDialog());
