@@ -159,6 +159,24 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
+    Public Sub P5_LoopedPlaysOnFromTheFirstFrame()
+        Choose(Movie("three.fbr", 3, 50))
+        form.tcMain.SelectedTab = form.tpOptions
+        EditInGrid("Looped", True)
+        Dim frames As New List(Of Integer)
+        AddHandler form.axFBPlayer.OnCurrentFrameChanged, Sub(s, e) frames.Add(e.frame)
+        form.btnStart.PerformClick()
+        Dim until = Date.Now.AddSeconds(10)
+        While frames.Count < 5 AndAlso Date.Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(5)
+        End While
+        Assert.Equal({1, 2, 0, 1, 2}, frames.Take(5))
+        AssertButtons(False, True, True)
+        form.btnStop.PerformClick()
+    End Sub
+
+    <Fact>
     Public Sub P4_TheZoomListSetsThePlayersZoomAlsoAfterALoad()
         Zoom.SelectedItem = 50
         Assert.Equal(50, form.axFBPlayer.Zoom)

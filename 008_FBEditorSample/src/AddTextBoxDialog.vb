@@ -120,7 +120,8 @@ Public Class AddTextBoxDialog
     End Sub
 
     Private Sub leftPositionTextBox_MouseClick(ByVal sender As Object, _
-        ByVal e As System.Windows.Forms.MouseEventArgs)
+        ByVal e As System.Windows.Forms.MouseEventArgs) _
+        Handles leftPositionTextBox.MouseClick
 
         CType(sender, TextBox).SelectAll()
     End Sub

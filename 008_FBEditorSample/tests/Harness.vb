@@ -38,6 +38,18 @@ Public Module Harness
         Return file
     End Function
 
+    ''' <summary>A 16-bit mono PCM WAV at 1000 Hz holding the given samples.</summary>
+    Public Function Wav(ParamArray samples() As Short) As Byte()
+        Dim m As New MemoryStream()
+        Using w As New BinaryWriter(m)
+            w.Write(System.Text.Encoding.ASCII.GetBytes("RIFF")) : w.Write(36 + 2 * samples.Length) : w.Write(System.Text.Encoding.ASCII.GetBytes("WAVEfmt "))
+            w.Write(16) : w.Write(1S) : w.Write(1S) : w.Write(1000) : w.Write(2000) : w.Write(2S) : w.Write(16S)
+            w.Write(System.Text.Encoding.ASCII.GetBytes("data")) : w.Write(2 * samples.Length)
+            For Each s In samples : w.Write(s) : Next
+        End Using
+        Return m.ToArray()
+    End Function
+
     ''' <summary>An entry's text; Nothing when the movie has no such entry.</summary>
     Public Function Entry(file As String, name As String) As String
         Using zip = ZipFile.OpenRead(file)

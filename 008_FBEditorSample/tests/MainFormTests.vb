@@ -144,6 +144,7 @@ Public Class MainFormTests
         form.miPlay.PerformClick()
         WaitFor(Function() form.statusBarPanel1.Text = "Paused")
         Assert.Equal(1, form.FbTrackCotrol.SelectedFrame)
+        Assert.Equal(1, EditorOf(form).CurrentFrame)
         Assert.True(form.miPlay.Enabled)
         Assert.False(form.miPause.Enabled OrElse form.miStop.Enabled OrElse form.miFirstFrame.Enabled OrElse form.miLastFrame.Enabled)
 
@@ -224,18 +225,6 @@ Public Class MainFormTests
         form.miApplyEffects.PerformClick()
         Assert.False(form.miApplyEffects.Checked OrElse EditorOf(form).ApplyEffects)
     End Sub
-
-    ''' <summary>A 16-bit mono PCM WAV at 1000 Hz holding the given samples.</summary>
-    Private Shared Function Wav(ParamArray samples() As Short) As Byte()
-        Dim m As New MemoryStream()
-        Using w As New BinaryWriter(m)
-            w.Write(System.Text.Encoding.ASCII.GetBytes("RIFF")) : w.Write(36 + 2 * samples.Length) : w.Write(System.Text.Encoding.ASCII.GetBytes("WAVEfmt "))
-            w.Write(16) : w.Write(1S) : w.Write(1S) : w.Write(1000) : w.Write(2000) : w.Write(2S) : w.Write(16S)
-            w.Write(System.Text.Encoding.ASCII.GetBytes("data")) : w.Write(2 * samples.Length)
-            For Each s In samples : w.Write(s) : Next
-        End Using
-        Return m.ToArray()
-    End Function
 
     <Fact>
     Public Sub ExtractSoundsWritesTheMovieOrItsFirstHalfAsWav()
@@ -360,17 +349,19 @@ Public Class MainFormTests
         Assert.StartsWith("frame 12 22", Entry(second, "frames.txt"))
     End Sub
 
-    <Fact>
-    Public Sub InsertAnAudioStreamAddsTheSound()
+    <Theory>
+    <InlineData(True, "The audio stream has been added.", 1)>
+    <InlineData(False, "Couldn't insert the audio stream.", 0)>
+    Public Sub InsertAnAudioStreamAddsASoundOnly(isSound As Boolean, message As String, count As Integer)
         Dim sound = Path.Combine(dir, "s.wav")
-        File.WriteAllBytes(sound, Wav(1S, 2S))
+        File.WriteAllBytes(sound, If(isSound, Wav(1S, 2S), System.Text.Encoding.ASCII.GetBytes("not a sound")))
         form = Editor()
         Open(form, movie)
         Modal.ChooseFile(sound)
         Modal.Answer(DialogResult.OK)
         form.miInsertAudio.PerformClick()
-        Assert.Contains("The audio stream has been added.", LastShown())
-        Assert.Equal(1, DirectCast(EditorOf(form).GetSounds(), FBSoundsClass).Count)
+        Assert.Contains(message, LastShown())
+        Assert.Equal(count, DirectCast(EditorOf(form).GetSounds(), FBSoundsClass).Count)
     End Sub
 
     <Fact>

@@ -22,7 +22,7 @@ Public Class ObjectsTests
         Using b As New Bitmap(4, 3)
             b.Save(png, Imaging.ImageFormat.Png)
         End Using
-        File.WriteAllBytes(wav, {82, 73, 70, 70})
+        File.WriteAllBytes(wav, Harness.Wav(1S))
         Open(form, movie)
     End Sub
 
@@ -172,6 +172,16 @@ Public Class ObjectsTests
                                       End Sub)
         Assert.Single(Modal.Shown, Function(t) t.Contains("Press OK for stop playing"))
         Assert.Equal(inserted, EditorOf(form).GetSounds().Count)
+    End Sub
+
+    ''' <summary>The preview's commands, as its own Declare passes them to winmm.dll: open, play, stop
+    ''' and close the picked file; an alias closed or a file missing gives MCI's error.</summary>
+    <Fact>
+    Public Sub ThePreviewCommandsReachTheSoundDevice()
+        Dim send = Function(command As String) AddSoundDialog.mciSendString(command, Nothing, 0, IntPtr.Zero)
+        Assert.Equal({0L, 0L, 0L, 0L}, {"open """ & wav & """ type mpegvideo alias MediaFile", "play MediaFile REPEAT", "stop MediaFile", "close MediaFile"}.Select(send))
+        Assert.Equal(263L, send("play MediaFile REPEAT"))
+        Assert.Equal(275L, send("open """ & wav & ".gone"" type mpegvideo alias MediaFile"))
     End Sub
 
     ''' <summary>The Add dialogs insert at the frame chosen on their track bar and give the editor

@@ -177,6 +177,18 @@ public class MainFormTests : IDisposable
 	}
 
 	[Fact]
+	public void AFramePastTheLastShowsNoEventAndNoError()
+	{
+		Load(first);
+		C<TextBox>("tbFrame").Focus();
+		C<TextBox>("tbFrame").Text = "9";
+		C<TextBox>("tbAction").Focus();
+		Assert.Equal("Event number (max 0):", Text("lbAction"));
+		Assert.Equal("", Text("tbData"));
+		Assert.Empty(Modal.Shown);
+	}
+
+	[Fact]
 	public void EventHeaderIsDecodedFromTheActionBytes()
 	{
 		Load(first);

@@ -51,7 +51,8 @@ namespace MidaRa
 
 		public void GetFrameActionsCount(int framenum, out int count)
 		{
-			count = Frame(framenum).Actions.Count;
+			// No such frame: no events.
+			count = framenum >= 0 && framenum < Count ? Frame(framenum).Actions.Count : 0;
 		}
 
 		public void GetFrameAction(int framenum, int index, ref object data, out int size, out int type)

@@ -28,7 +28,8 @@ namespace MidaRa
 			.Select(s => s.Split(' ')).ToDictionary(w => w[0], w => w.Skip(1).Select(f => f.Split('=')).ToDictionary(f => f[0], f => f[1]));
 
 		/// <summary>Inserts an object at CurrentFrame; fileField names the field holding the path of
-		/// the file it is made from (false when that file is not there).</summary>
+		/// the file it is made from (false when that file is not there, or for a sound, not one the
+		/// mixer reads).</summary>
 		private bool Insert(string kind, object properties, string fileField)
 		{
 			if (Movie == null)
@@ -38,7 +39,7 @@ namespace MidaRa
 				fields = new Dictionary<string, string>(Defaults[kind]);
 			fields.Remove("showoptions");
 			string path = fileField == null ? "" : fields[fileField];
-			if (path != "" && !File.Exists(path))
+			if (path != "" && (!File.Exists(path) || kind == "sounds" && FBSoundsClass.Wave.Read(File.ReadAllBytes(path)) == null))
 				return false;
 			int id = new MovieObjects(this, kind).Insert(fields, CurrentFrame);
 			if (path != "")

@@ -1,8 +1,9 @@
 // Stand-in for the SDK editor's playback, frame and movie-saving members (FBEditor, FBMovie,
 // FBGDIBitmap) and its sound mixing (FBSounds), used by the editor sample.
 // Playback: a Windows Forms timer shows one frame a tick in the player window (SetPlayerWindow) and
-// raises PlayEvent(frame, count); after a frame holding a marker with pause=True or a text box with
-// waitclick=True it raises PauseEvent and, if asked to pause, waits; a click on the window raises OnClick.
+// raises PlayEvent(frame, count); at a frame holding a marker with pause=True or a text box with
+// waitclick=True it raises PauseEvent and, if asked to pause, waits there (Play goes on with the next
+// frame); a click on the window raises OnClick.
 using System;
 using System.Collections.Generic;
 using System.Drawing;
@@ -35,6 +36,9 @@ namespace MidaRa
 				timer = new Timer();
 				timer.Tick += Tick;
 			}
+			// Paused till a click at the current frame: playing resumes with the next one.
+			if (waitingForClick)
+				CurrentFrame++;
 			waitingForClick = false;
 			timer.Interval = Math.Max(1, 1000 / Math.Max(1, Movie.FramesPerSec));
 			timer.Start();
@@ -61,7 +65,6 @@ namespace MidaRa
 				timer.Stop();
 				return;
 			}
-			CurrentFrame = frame + 1;
 			bool pause = false;
 			if (Movie.File.Objects.Where(k => k.Key == "markers" || k.Key == "textboxes").SelectMany(k => k.Value)
 				.Any(o => FBMovieClass.FrameOf(o) == frame && (Flag(o, "pause") || Flag(o, "waitclick"))))
@@ -70,7 +73,9 @@ namespace MidaRa
 			{
 				timer.Stop();
 				waitingForClick = true;
+				return;
 			}
+			CurrentFrame = frame + 1;
 		}
 
 		private static bool Flag(Dictionary<string, string> o, string key)
@@ -356,7 +361,7 @@ namespace MidaRa
 		}
 
 		/// <summary>A 16-bit PCM WAV's rate, channels and samples.</summary>
-		private sealed class Wave
+		internal sealed class Wave
 		{
 			public int Rate, Channels;
 			public short[] Samples;

@@ -68,15 +68,16 @@ namespace RendaTra
 			timer.Start();
 		}
 
-		/// <summary>Advances a frame; the last frame pauses playback (OnPause there).</summary>
+		/// <summary>Advances a frame; the last frame pauses playback (OnPause there), or when Looped
+		/// playing goes on from the first frame.</summary>
 		private void Tick(object sender, EventArgs e)
 		{
-			if (currentFrame < Frames - 1)
+			if (currentFrame < Frames - 1 || Looped)
 			{
-				int frame = ++currentFrame;
+				int frame = currentFrame = (currentFrame + 1) % Frames;
 				points.Raise<_IFBPlayerEvents>(s => s.OnCurrentFrameChanged(frame));
 			}
-			if (playing && currentFrame >= Frames - 1)
+			if (playing && !Looped && currentFrame >= Frames - 1)
 				Pause = true;
 		}
 

@@ -28,33 +28,6 @@ static int find(const char *alias)
 	return -1;
 }
 
-/* UTF-16 (what the caller passes) to UTF-8. */
-static void to_utf8(const uint16_t *in, char *out, size_t size)
-{
-	size_t n = 0;
-	for (; *in && n + 4 < size; in++) {
-		uint32_t c = *in;
-		if (c >= 0xD800 && c < 0xDC00 && in[1] >= 0xDC00 && in[1] < 0xE000)
-			c = 0x10000 + ((c - 0xD800) << 10) + (*++in - 0xDC00);
-		if (c < 0x80)
-			out[n++] = (char)c;
-		else if (c < 0x800) {
-			out[n++] = (char)(0xC0 | c >> 6);
-			out[n++] = (char)(0x80 | (c & 0x3F));
-		} else if (c < 0x10000) {
-			out[n++] = (char)(0xE0 | c >> 12);
-			out[n++] = (char)(0x80 | (c >> 6 & 0x3F));
-			out[n++] = (char)(0x80 | (c & 0x3F));
-		} else {
-			out[n++] = (char)(0xF0 | c >> 18);
-			out[n++] = (char)(0x80 | (c >> 12 & 0x3F));
-			out[n++] = (char)(0x80 | (c >> 6 & 0x3F));
-			out[n++] = (char)(0x80 | (c & 0x3F));
-		}
-	}
-	out[n] = 0;
-}
-
 /* Splits the command into words in place; a quoted word may hold spaces. */
 static int split(char *s, char **words, int max)
 {
@@ -79,14 +52,16 @@ static int split(char *s, char **words, int max)
 	return n;
 }
 
-unsigned int mciSendStringW(const uint16_t *command, uint16_t *ret, unsigned int retLength, void *callback)
+/* The command arrives as 8-bit (UTF-8) text: that is how Mono passes the editor's Declare (a VB ByVal
+   String, marshalled as VBByRefStr), whatever the W in the name. */
+unsigned int mciSendStringW(const char *command, uint16_t *ret, unsigned int retLength, void *callback)
 {
 	char text[MAX_TEXT], *w[32];
 	if (ret && retLength > 0)
 		ret[0] = 0;
 	if (!command)
 		return MCIERR_MISSING_PARAMETER;
-	to_utf8(command, text, sizeof text);
+	snprintf(text, sizeof text, "%s", command);
 	int n = split(text, w, 32);
 	if (n < 2)
 		return n == 0 ? MCIERR_UNRECOGNIZED_COMMAND : MCIERR_MISSING_PARAMETER;
