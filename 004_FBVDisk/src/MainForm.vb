@@ -172,7 +172,7 @@ Public Class MainForm
 
         If f.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Dim nfile = Disk.CreateFile(f.tbFilename.Text, FILE_FLAGS.FILE_DEFAULT)
-            Dim count As Integer = f.tbText.Text.Length
+            Dim count As Integer = System.Text.Encoding.Default.GetByteCount(f.tbText.Text)
             Dim buffer As Byte() = System.Text.Encoding.Default.GetBytes(f.tbText.Text)
             nfile.Write(buffer(0), count)
             nfile.Close()
@@ -210,10 +210,10 @@ Public Class MainForm
             file.Read(buffer(0), CInt(file.Size))
             f.tbText.Text = System.Text.Encoding.Default.GetString(buffer)
             If f.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                ' Writing restarts at offset 0 of the same virtual file that was read.
-                file.Seek(VFILE_SEEK_BASIS.SK_SET, 0)
+                ' The text is written to the virtual file made anew, so nothing of the old text stays.
+                file = Disk.CreateFile(vfname, FILE_FLAGS.FILE_DEFAULT)
                 Dim wbuff = System.Text.Encoding.Default.GetBytes(f.tbText.Text)
-                file.Write(wbuff(0), f.tbText.Text.Length)
+                file.Write(wbuff(0), wbuff.Length)
                 file.Close()
             End If
             f.Dispose()

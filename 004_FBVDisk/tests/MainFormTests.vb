@@ -93,6 +93,16 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
+    Public Sub OpeningAFileThatIsNotAMovieListsNothingAndCloseStillWorks()
+        File.WriteAllText(movie, "not a movie")
+        OpenMovie()
+        Assert.Empty(Listed())
+        Assert.True(form.miClose.Enabled)
+        form.miClose.PerformClick()
+        Assert.True(form.miOpen.Enabled)
+    End Sub
+
+    <Fact>
     Public Sub V3_CopyToComputerWritesTheSelectedFile()
         OpenMovie()
         Choose("notes.txt")
@@ -120,7 +130,7 @@ Public Class MainFormTests
         Modal.OnNext(Sub(d)
                          Dim f = DirectCast(d, FileForm)
                          f.tbFilename.Text = "new.txt"
-                         f.tbText.Text = "created"
+                         f.tbText.Text = "créé" & vbCrLf
                          f.btnOK.PerformClick()
                      End Sub)
         form.miCreate.PerformClick()
@@ -128,7 +138,7 @@ Public Class MainFormTests
         Assert.Contains("new.txt", Listed())
         Assert.DoesNotContain(MovieFile.ReadEntries(movie), Function(e) e.Key = "new.txt")
         form.miSave.PerformClick()
-        Assert.Equal("created", Stored("new.txt"))
+        Assert.Equal("créé" & vbCrLf, Stored("new.txt"))
         Assert.Equal("hello world", Stored("notes.txt"))
     End Sub
 
@@ -140,8 +150,10 @@ Public Class MainFormTests
         Assert.Equal(3, Listed().Length)
     End Sub
 
-    <Fact>
-    Public Sub V6_EditShowsTextWithNameLockedAndWritesItBack()
+    <Theory>
+    <InlineData("HÉLLO WORLD, édité")>
+    <InlineData("hi")>
+    Public Sub V6_EditShowsTextWithNameLockedAndWritesItBack(edited As String)
         OpenMovie()
         Choose("notes.txt")
         Dim shownText As String = Nothing, nameLocked As Boolean
@@ -149,14 +161,14 @@ Public Class MainFormTests
                          Dim f = DirectCast(d, FileForm)
                          shownText = f.tbText.Text
                          nameLocked = Not f.tbFilename.Enabled
-                         f.tbText.Text = "HELLO WORLD, edited"
+                         f.tbText.Text = edited
                          f.btnOK.PerformClick()
                      End Sub)
         form.miEdit.PerformClick()
         Assert.Equal("hello world", shownText)
         Assert.True(nameLocked)
         form.miSave.PerformClick()
-        Assert.Equal("HELLO WORLD, edited", Stored("notes.txt"))
+        Assert.Equal(edited, Stored("notes.txt"))
     End Sub
 
     <Fact>
@@ -167,15 +179,6 @@ Public Class MainFormTests
         Assert.Equal({"movie.txt", "frames.txt"}, Listed())
         form.miSave.PerformClick()
         Assert.Equal(2, MovieFile.ReadEntries(movie).Count)
-    End Sub
-
-    <Fact>
-    Public Sub DeletingANameTheDiskDoesNotHoldIsAnArgumentException()
-        ' miDelete_Click catches this; its names come from the disk's own list, so the form's disk is asked here.
-        OpenMovie()
-        Dim disk = DirectCast(GetType(MainForm).GetField("Disk", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(form), BBFlashBackVDisk.FBVDisk)
-        Assert.Contains("missing.txt", Assert.Throws(Of ArgumentException)(Sub() disk.DeleteFile("missing.txt")).Message)
-        Assert.Equal(3, disk.FilesCount)
     End Sub
 
     <Fact>

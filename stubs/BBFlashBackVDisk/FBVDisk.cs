@@ -10,7 +10,6 @@ namespace BBFlashBackVDisk
 {
 	public enum VDISK_FLAGS { VDISK_OPEN_READ_WRITE }
 	public enum FILE_FLAGS { FILE_DEFAULT }
-	public enum VFILE_SEEK_BASIS { SK_SET }
 
 	public interface FBVDisk
 	{
@@ -46,10 +45,19 @@ namespace BBFlashBackVDisk
 			return true;
 		}
 
+		/// <summary>A file that is not a movie archive sets error (1) and leaves the disk empty and closed.</summary>
 		public void Open(string path, VDISK_FLAGS flags, ref int error)
 		{
-			files.Clear();
-			files.AddRange(MovieFile.ReadEntries(path));
+			Close();
+			try
+			{
+				files.AddRange(MovieFile.ReadEntries(path));
+			}
+			catch (InvalidDataException)
+			{
+				error = 1;
+				return;
+			}
 			this.path = path;
 			error = 0;
 		}
@@ -128,8 +136,6 @@ namespace BBFlashBackVDisk
 		}
 
 		public int Size { get { return (int)data.Length; } }
-
-		public void Seek(VFILE_SEEK_BASIS basis, int offset) { data.Position = offset; }
 
 		/// <summary>Reads up to count bytes into the memory from first on (a byte array's element).</summary>
 		public unsafe int Read(ref byte first, int count)
