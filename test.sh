@@ -8,8 +8,11 @@ runner="$packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 # Mono's file dialogs keep their state under HOME: each run starts from a fresh one.
 home=$(mktemp -d)
 passed=0 failed=0 status=0
+server=99
 for dll in $(find . -path '*/tests/bin/Debug/net48/*.Tests.dll' | sort); do
-  out=$(HOME=$home MONO_IOMAP=all timeout 900 xvfb-run -a mono "$runner" "$dll" -parallel none -noshadow 2>&1) || status=1
+  # Each run takes the next display number: the last run's X server may still be shutting down.
+  server=$((server + 1))
+  out=$(HOME=$home MONO_IOMAP=all timeout 900 xvfb-run -a -n $server mono "$runner" "$dll" -parallel none -noshadow 2>&1) || status=1
   echo "$out"
   summary=$(echo "$out" | grep -o 'Total: [0-9]*, Errors: [0-9]*, Failed: [0-9]*, Skipped: [0-9]*' | tail -1)
   [ -n "$summary" ] || { status=1; continue; }
