@@ -7,9 +7,6 @@ Public Class ExportTests
     Private ReadOnly steps As New List(Of Integer)
 
     Public Sub New()
-        ' Mono's file dialog starts in the desktop folder when its last folder is gone, and then
-        ' refuses every name while that folder is missing.
-        Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory))
         Open(form, MakeMovie(Path.Combine(dir, "a.fbr"), FrameLines(30)))
         AddHandler EditorOf(form).ProgressorEvent, Sub(count As Integer, current As Integer, ByRef cancel As Boolean) steps.Add(current)
         Modal.Shown.Clear()

@@ -1,6 +1,6 @@
 Imports System.Drawing
 
-''' <summary>The editor's start and main window (issue 6), through MainForm as the program runs it.</summary>
+''' <summary>The editor's start and main window, through MainForm as the program runs it.</summary>
 Public Class MainFormTests
     Implements IDisposable
 

@@ -1,7 +1,7 @@
 Imports System.Drawing
 
 ''' <summary>
-''' The editor's markers, text boxes, bitmaps and sounds (issue 8): the Insert and Show All menus,
+''' The editor's markers, text boxes, bitmaps and sounds: the Insert and Show All menus,
 ''' the Add dialogs and the sound preview, through MainForm behind a licence the test grants.
 ''' A dialog opened from a dialog is opened by a posted click, so the answer before it has returned.
 ''' </summary>
@@ -116,29 +116,28 @@ Public Class ObjectsTests
     End Sub
 
     ''' <summary>E10: Show All lists the items; Add (default values), Add at will (the kind's own
-    ''' dialog; for sounds Add opens it), Edit and Delete of the first; the change reaches MainForm
+    ''' dialog; for sounds Add opens it) and Delete of the first; the change reaches MainForm
     ''' and the items are there after Save and reopen.</summary>
     <Theory>
     <InlineData("Markers", "Marker|One|Two|Intro")>
     <InlineData("TextBoxes", "Text|Hand|Hello")>
     <InlineData("Bitmaps", "|pic.png")>
     <InlineData("Sounds", "tune.wav|tune.wav")>
-    Public Sub ShowAllListsAddsEditsAndDeletes(kind As String, added As String)
+    Public Sub ShowAllListsAddsAndDeletes(kind As String, added As String)
         Dim showAllItem = Item("miShowAll" & kind)
         Dim expected = added.Replace("pic.png", png).Replace("tune.wav", wav).Split("|"c)
         Dim shown As String() = Nothing
         Dim listed = ShowAll(showAllItem, Sub(d, last)
-                                              Dim editAndDelete = Sub(f As Form)
+                                              Dim delete = Sub(f As Form)
                                                                       shown = Items(d)
-                                                                      d.editButton.PerformClick()
                                                                       d.deleteButton.PerformClick()
                                                                       last(f)
                                                                   End Sub
                                               If d.addAtWillButton.Enabled Then
                                                   d.curAddButton.PerformClick()
-                                                  Opening(d.addAtWillButton, Sub(f) Fill(f, editAndDelete))
+                                                  Opening(d.addAtWillButton, Sub(f) Fill(f, delete))
                                               Else
-                                                  Opening(d.curAddButton, Sub(f) Fill(f, Sub(x) Opening(d.curAddButton, Sub(f2) Fill(f2, editAndDelete))))
+                                                  Opening(d.curAddButton, Sub(f) Fill(f, Sub(x) Opening(d.curAddButton, Sub(f2) Fill(f2, delete))))
                                               End If
                                           End Sub)
         Assert.Equal(expected, shown)

@@ -155,16 +155,17 @@ namespace MidaRa
     /// IUnknown-only interfaces marked FOleAutomation, so their arguments keep to
     /// automation-compatible types; the method order is the vtable order and must not be changed.
     /// </summary>
-    [InterfaceType(ComInterfaceType.InterfaceIsIUnknown), Guid("1FF54F80-6590-4C41-9701-019F4CB21238"), TypeLibType(TypeLibTypeFlags.FOleAutomation)]
+    [ComImport, InterfaceType(ComInterfaceType.InterfaceIsIUnknown), Guid("1FF54F80-6590-4C41-9701-019F4CB21238"), TypeLibType(TypeLibTypeFlags.FOleAutomation)]
     public interface IFBBatchExportToSWFParams
     {
+        [MethodImpl(MethodImplOptions.InternalCall)]
         void GetObjectPointer([In, Out] ref int ppointer);
     }
 
-    [Guid("1AF1504D-3F44-4CF7-8829-61DF2B1BF580"), InterfaceType(ComInterfaceType.InterfaceIsIUnknown), TypeLibType(TypeLibTypeFlags.FOleAutomation)]
+    [ComImport, Guid("1AF1504D-3F44-4CF7-8829-61DF2B1BF580"), InterfaceType(ComInterfaceType.InterfaceIsIUnknown), TypeLibType(TypeLibTypeFlags.FOleAutomation)]
     public interface IFBBitmapProperties
     {
-        [TypeLibFunc(TypeLibFuncFlags.FRestricted | TypeLibFuncFlags.FHidden)]
+        [TypeLibFunc(TypeLibFuncFlags.FRestricted | TypeLibFuncFlags.FHidden), MethodImpl(MethodImplOptions.InternalCall)]
         void GetObjectPointer([In, Out] ref int ppointer);
         bool ShowOptions { get; set; }
         int Width { get; set; }
@@ -182,31 +183,43 @@ namespace MidaRa
     /// Bitmap collection with the same index and ID pattern as sounds and text boxes; the
     /// properties object is created by the caller and filled in place.
     /// </summary>
-    [InterfaceType(ComInterfaceType.InterfaceIsIUnknown), TypeLibType(TypeLibTypeFlags.FOleAutomation), Guid("9F4FFACA-A92F-47C4-869A-74D382AF8AB5")]
+    [ComImport, InterfaceType(ComInterfaceType.InterfaceIsIUnknown), TypeLibType(TypeLibTypeFlags.FOleAutomation), Guid("9F4FFACA-A92F-47C4-869A-74D382AF8AB5")]
     public interface IFBBitmaps
     {
+        [MethodImpl(MethodImplOptions.InternalCall)]
         bool GetProperties([In] int index, [In, MarshalAs(UnmanagedType.Interface)] FBBitmapProperties properties);
+        [MethodImpl(MethodImplOptions.InternalCall)]
         bool IDExists([In] int id);
+        [MethodImpl(MethodImplOptions.InternalCall)]
         int GetID([In] int index);
+        [MethodImpl(MethodImplOptions.InternalCall)]
         bool GetPropertiesByID([In] int id, [In, MarshalAs(UnmanagedType.Interface)] FBBitmapProperties properties);
+        [MethodImpl(MethodImplOptions.InternalCall)]
         bool SetProperties([In] int index, [In, MarshalAs(UnmanagedType.Interface)] FBBitmapProperties properties);
+        [MethodImpl(MethodImplOptions.InternalCall)]
         bool SetPropertiesByID([In] int id, [In, MarshalAs(UnmanagedType.Interface)] FBBitmapProperties properties);
+        [MethodImpl(MethodImplOptions.InternalCall)]
         bool EditProperties([In] int index);
+        [MethodImpl(MethodImplOptions.InternalCall)]
         bool EditPropertiesByID([In] int id);
+        [MethodImpl(MethodImplOptions.InternalCall)]
         bool Delete([In] int index);
+        [MethodImpl(MethodImplOptions.InternalCall)]
         bool DeleteByID([In] int id);
         int Count { get; }
     }
 
-    [Guid("8C884532-7DFB-4CF2-BEE7-62FEBCB7AFED"), TypeLibType(TypeLibTypeFlags.FOleAutomation), InterfaceType(ComInterfaceType.InterfaceIsIUnknown)]
+    [ComImport, Guid("8C884532-7DFB-4CF2-BEE7-62FEBCB7AFED"), TypeLibType(TypeLibTypeFlags.FOleAutomation), InterfaceType(ComInterfaceType.InterfaceIsIUnknown)]
     public interface IFBCursorHighlightProps
     {
+        [MethodImpl(MethodImplOptions.InternalCall)]
         void GetObjectPointer([In, Out] ref int ppointer);
     }
 
-    [TypeLibType(TypeLibTypeFlags.FOleAutomation), InterfaceType(ComInterfaceType.InterfaceIsIUnknown), Guid("1AA94236-C4C5-47FE-9694-2C648A4BEE0A")]
+    [ComImport, TypeLibType(TypeLibTypeFlags.FOleAutomation), InterfaceType(ComInterfaceType.InterfaceIsIUnknown), Guid("1AA94236-C4C5-47FE-9694-2C648A4BEE0A")]
     public interface IFBCreateMovieParams
     {
+        [MethodImpl(MethodImplOptions.InternalCall)]
         void GetObjectPointer([In, Out] ref int ppointer);
     }
 }

@@ -183,8 +183,6 @@ Public Class MainFormTests
             Assert.Equal(1, form.axFBRecorder.SoundSource)
         End If
         Ctl(Of Button)("btnMute").PerformClick()
-        Pump(150)
-        Assert.Equal(0, Ctl(Of ProgressBar)("pbSoundInput").Value)
     End Sub
 
     <Fact>

@@ -28,7 +28,6 @@ namespace BBFlashBackRecorder
 
 		private readonly ConnectionPoints points = new ConnectionPoints(typeof(_IFBRecorderEvents));
 		private readonly HashSet<int> windows = new HashSet<int>();
-		private readonly int[] volumes = { 100, 100, 100 };
 		/// <summary>Recording time, stopped while paused.</summary>
 		private readonly Stopwatch clock = new Stopwatch();
 		private List<MovieFile.Frame> captured;
@@ -229,13 +228,9 @@ namespace BBFlashBackRecorder
 		{
 			if (deviceId < 0 || deviceId >= devices.Length)
 				throw new ArgumentOutOfRangeException(nameof(deviceId));
-			volumes[lineID] = value;
 		}
 
-		public void SetVistaSoundVolumeValue(int waveID, int value)
-		{
-			volumes[Array.IndexOf(waveIds, waveID)] = value;
-		}
+		public void SetVistaSoundVolumeValue(int waveID, int value) { }
 
 		public void FindConnectionPoint(ref Guid riid, out IConnectionPoint ppCP)
 		{

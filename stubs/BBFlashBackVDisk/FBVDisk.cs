@@ -32,10 +32,10 @@ namespace BBFlashBackVDisk
 		/// <summary>For tests alone: the licence type GetLicenceInfo grants (none while null).</summary>
 		internal static int? LicenceGrantedByTest;
 
-		private string key, path;
+		private string path;
 		private readonly List<KeyValuePair<string, byte[]>> files = new List<KeyValuePair<string, byte[]>>();
 
-		public void SetRuntimeLicence(string key) { this.key = key; }
+		public void SetRuntimeLicence(string key) { }
 
 		public bool GetLicenceInfo(ref int licenceType)
 		{

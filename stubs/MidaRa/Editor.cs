@@ -53,7 +53,7 @@ namespace MidaRa
 		public event IFBEditorEvents_OnStopEventHandler OnStop { add { provider.add_OnStop(value); } remove { provider.remove_OnStop(value); } }
 		public event IFBEditorEvents_ProgressorEventExEventHandler ProgressorEventEx { add { provider.add_ProgressorEventEx(value); } remove { provider.remove_ProgressorEventEx(value); } }
 
-		/// <summary>The key is kept; it grants no licence here (DESIGN point 6).</summary>
+		/// <summary>The key is kept; it grants no licence here.</summary>
 		public void SetRuntimeLicence(string licence)
 		{
 			runtimeLicence = licence;

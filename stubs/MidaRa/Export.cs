@@ -1,5 +1,5 @@
 // Stand-in for the SDK editor's exports (FBMovie's ExportTo* and the FBExportTo*Params objects),
-// used by the editor sample's and TalteBex's export dialogs. It encodes nothing (DESIGN point 7):
+// used by the editor sample's and TalteBex's export dialogs. It encodes nothing:
 // an export writes the chosen frames and the export parameters as a movie file (stubs/Shared/
 // MovieFile.cs) whose entry export.txt holds the parameters (format=AVI|WMV|EXE|SWF|FLV and each
 // property of the params object), raising ProgressorEvent once a frame; a handler's cancel stops

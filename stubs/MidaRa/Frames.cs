@@ -13,14 +13,10 @@ namespace MidaRa
 	{
 		/// <summary>Data: button (1 left, 2 right, 4 middle), 1 pressed or 0 released, x, y.</summary>
 		internal const int MouseButton = 1;
-		/// <summary>Data: x, y.</summary>
-		internal const int MousePosition = 2;
 		/// <summary>Data: hotspot x, hotspot y, width, height of the cursor from this frame on.</summary>
 		internal const int MouseShape = 3;
 		/// <summary>Data: virtual-key code, then the character it typed (0 for none).</summary>
 		internal const int Keyboard = 4;
-		/// <summary>Data: 0, then left, top, width, height of a rectangle changed since the previous frame.</summary>
-		internal const int ChangedRectangle = 15;
 
 		/// <summary>The ExportEvents filter bit of an action id: mouse 0x01, mouse position 0x02,
 		/// mouse shape 0x04, keyboard 0x08 (markers, 0x10, are the movie's marker objects).</summary>
@@ -91,7 +87,7 @@ namespace MidaRa
 			height = shape[3];
 		}
 
-		/// <summary>The stand-in draws into no device context (DESIGN point 7).</summary>
+		/// <summary>The stand-in draws into no device context.</summary>
 		public void DrawCursor(int framenum, int x, int y, int hdc)
 		{
 			Frame(framenum);

@@ -145,7 +145,7 @@ namespace MidaRa
 			}
 		}
 
-		/// <summary>The stand-in draws into no device context (DESIGN point 7): true while a frame is there to copy.</summary>
+		/// <summary>The stand-in draws into no device context: true while a frame is there to copy.</summary>
 		public bool CopyCurrentFrame(int hdc)
 		{
 			return Movie != null && CurrentFrame < Movie.Frames;
