@@ -59,20 +59,9 @@ Public Class MainFormTests
         End Get
     End Property
 
-    ''' <summary>Edits a property in the Options tab's grid as its editor does (the grid raises PropertyValueChanged).</summary>
     Private Sub EditInGrid(label As String, value As Object)
-        Dim item = form.pgPlayer.SelectedGridItem
-        While item.Parent IsNot Nothing
-            item = item.Parent
-        End While
-        Dim entry = Flatten(item).First(Function(i) i.Label = label)
-        Dim args = {value, Nothing}
-        Assert.True(CBool(entry.GetType().GetMethod("SetValue").Invoke(entry, args)), CStr(args(1)))
+        Modal.EditInGrid(form.pgPlayer, label, value)
     End Sub
-
-    Private Shared Function Flatten(item As GridItem) As IEnumerable(Of GridItem)
-        Return {item}.Concat(item.GridItems.Cast(Of GridItem)().SelectMany(AddressOf Flatten))
-    End Function
 
     Private Sub AssertButtons(start As Boolean, pause As Boolean, [stop] As Boolean)
         Assert.Equal({start, pause, [stop]}, {form.btnStart.Enabled, form.btnPause.Enabled, form.btnStop.Enabled})

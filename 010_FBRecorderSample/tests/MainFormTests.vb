@@ -41,20 +41,9 @@ Public Class MainFormTests
         End While
     End Sub
 
-    ''' <summary>Edits a property in the grid as its editor does (the grid raises PropertyValueChanged).</summary>
     Private Sub EditInGrid(label As String, value As Object)
-        Dim item = form.pgRecorder.SelectedGridItem
-        While item.Parent IsNot Nothing
-            item = item.Parent
-        End While
-        Dim entry = Flatten(item).First(Function(i) i.Label = label)
-        Dim args = {value, Nothing}
-        Assert.True(CBool(entry.GetType().GetMethod("SetValue").Invoke(entry, args)), CStr(args(1)))
+        Modal.EditInGrid(form.pgRecorder, label, value)
     End Sub
-
-    Private Shared Function Flatten(item As GridItem) As IEnumerable(Of GridItem)
-        Return {item}.Concat(item.GridItems.Cast(Of GridItem)().SelectMany(AddressOf Flatten))
-    End Function
 
     Private Function NewFile(name As String) As String
         Dim file = Path.Combine(dir, name)

@@ -47,6 +47,21 @@ Public Module Modal
         Return CBool(hwnd.GetProperty("Mapped").GetValue(hwnd.GetMethod("ObjectFromHandle").Invoke(Nothing, {f.Handle}), Nothing))
     End Function
 
+    ''' <summary>Edits a property in the grid as its editor does (the grid raises PropertyValueChanged).</summary>
+    Public Sub EditInGrid(grid As PropertyGrid, label As String, value As Object)
+        Dim item = grid.SelectedGridItem
+        While item.Parent IsNot Nothing
+            item = item.Parent
+        End While
+        Dim entry = Flatten(item).First(Function(i) i.Label = label)
+        Dim args = {value, Nothing}
+        Xunit.Assert.True(CBool(entry.GetType().GetMethod("SetValue").Invoke(entry, args)), CStr(args(1)))
+    End Sub
+
+    Private Function Flatten(item As GridItem) As IEnumerable(Of GridItem)
+        Return {item}.Concat(item.GridItems.Cast(Of GridItem)().SelectMany(AddressOf Flatten))
+    End Function
+
     Public Function All(c As Control) As IEnumerable(Of Control)
         Return c.Controls.Cast(Of Control)().SelectMany(Function(x) {x}.Concat(All(x)))
     End Function
