@@ -114,7 +114,7 @@ Public Class MainForm
         If openFileDialog.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Dim error_ As Integer
             Disk.Open(openFileDialog.FileName, VDISK_FLAGS.VDISK_OPEN_READ_WRITE, error_)
-            isOpen = True
+            isOpen = (error_ = 0)
             RefreshList()
             RefreshMenu()
         End If
@@ -174,7 +174,7 @@ Public Class MainForm
             Dim nfile = Disk.CreateFile(f.tbFilename.Text, FILE_FLAGS.FILE_DEFAULT)
             Dim count As Integer = System.Text.Encoding.Default.GetByteCount(f.tbText.Text)
             Dim buffer As Byte() = System.Text.Encoding.Default.GetBytes(f.tbText.Text)
-            nfile.Write(buffer(0), count)
+            If count > 0 Then nfile.Write(buffer(0), count)
             nfile.Close()
             RefreshList()
         End If
@@ -208,12 +208,13 @@ Public Class MainForm
             ' The first element is passed by reference, so the read lands in the buffer from index
             ' 0 onward.
             file.Read(buffer(0), CInt(file.Size))
+            file.Close()
             f.tbText.Text = System.Text.Encoding.Default.GetString(buffer)
             If f.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 ' The text is written to the virtual file made anew, so nothing of the old text stays.
                 file = Disk.CreateFile(vfname, FILE_FLAGS.FILE_DEFAULT)
                 Dim wbuff = System.Text.Encoding.Default.GetBytes(f.tbText.Text)
-                file.Write(wbuff(0), wbuff.Length)
+                If wbuff.Length > 0 Then file.Write(wbuff(0), wbuff.Length)
                 file.Close()
             End If
             f.Dispose()

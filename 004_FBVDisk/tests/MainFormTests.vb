@@ -93,13 +93,12 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
-    Public Sub OpeningAFileThatIsNotAMovieListsNothingAndCloseStillWorks()
+    Public Sub OpeningAFileThatIsNotAMovieLeavesTheDiskClosed()
         File.WriteAllText(movie, "not a movie")
         OpenMovie()
         Assert.Empty(Listed())
-        Assert.True(form.miClose.Enabled)
-        form.miClose.PerformClick()
         Assert.True(form.miOpen.Enabled)
+        Assert.False(form.miClose.Enabled Or form.miSave.Enabled Or form.miCreate.Enabled)
     End Sub
 
     <Fact>
@@ -124,13 +123,15 @@ Public Class MainFormTests
         Assert.Equal("abc", Stored(source))
     End Sub
 
-    <Fact>
-    Public Sub V5_V8_CreateFileThenSaveCommitsIt()
+    <Theory>
+    <InlineData("créé" & vbCrLf)>
+    <InlineData("")>
+    Public Sub V5_V8_CreateFileThenSaveCommitsIt(text As String)
         OpenMovie()
         Modal.OnNext(Sub(d)
                          Dim f = DirectCast(d, FileForm)
                          f.tbFilename.Text = "new.txt"
-                         f.tbText.Text = "créé" & vbCrLf
+                         f.tbText.Text = text
                          f.btnOK.PerformClick()
                      End Sub)
         form.miCreate.PerformClick()
@@ -138,7 +139,7 @@ Public Class MainFormTests
         Assert.Contains("new.txt", Listed())
         Assert.DoesNotContain(MovieFile.ReadEntries(movie), Function(e) e.Key = "new.txt")
         form.miSave.PerformClick()
-        Assert.Equal("créé" & vbCrLf, Stored("new.txt"))
+        Assert.Equal(text, Stored("new.txt"))
         Assert.Equal("hello world", Stored("notes.txt"))
     End Sub
 
@@ -153,6 +154,7 @@ Public Class MainFormTests
     <Theory>
     <InlineData("HÉLLO WORLD, édité")>
     <InlineData("hi")>
+    <InlineData("")>
     Public Sub V6_EditShowsTextWithNameLockedAndWritesItBack(edited As String)
         OpenMovie()
         Choose("notes.txt")
