@@ -764,9 +764,16 @@ namespace KeyLogExport
 		{	
 			if (fbEditor != null)
 			{
-				int nFrameActions = 0;
-				fbFrames.GetFrameActionsCount(int.Parse(tbFrame.Text), out nFrameActions);
-				lbAction.Text = "Event number (max " + nFrameActions.ToString() + "):";
+				try
+				{
+					int nFrameActions = 0;
+					fbFrames.GetFrameActionsCount(int.Parse(tbFrame.Text), out nFrameActions);
+					lbAction.Text = "Event number (max " + (nFrameActions - 1).ToString() + "):";
+				}
+				catch (Exception ex)
+				{
+					MessageBox.Show(ex.Message);
+				}
 			}
 		}
 
@@ -834,17 +841,23 @@ namespace KeyLogExport
 
 				// The bitmap is whitened first so the previous frame's cursor does not remain
 				// under the new one.
-				canvas.FillRectangle(new SolidBrush(Color.White), 0, 0, mousebmp.Width, mousebmp.Height);
+				canvas.FillRectangle(Brushes.White, 0, 0, mousebmp.Width, mousebmp.Height);
 
 				// While the HDC is held, no GDI+ drawing may be done on canvas. ReleaseHdc must
 				// run before the bitmap is used again.
 				IntPtr hdc = canvas.GetHdc();
 
 				// The cursor is drawn at offset 30,30 inside the 100x100 bitmap.
-				fbFrames.DrawCursor(frame, 30, 30, hdc.ToInt32());
-
-				canvas.ReleaseHdc(hdc);
+				try
+				{
+					fbFrames.DrawCursor(frame, 30, 30, hdc.ToInt32());
+				}
+				finally
+				{
+					canvas.ReleaseHdc(hdc);
+				}
 				
+				canvas.Dispose();
 				canvas = null;
 
 				// Repaint
@@ -1020,7 +1033,7 @@ namespace KeyLogExport
 			fbFrames.GetFrameActionsCount(nframe, out nFrameActions);
 
 			tbFrame.Text  = nframe.ToString();
-			tbAction.Text = (nFrameActions - 1).ToString();
+			tbAction.Text = Math.Max(nFrameActions - 1, 0).ToString();
 
 			GetEvent();
 			UpdateState();
@@ -1133,8 +1146,8 @@ namespace KeyLogExport
 		private void panCursor_Paint(object sender, System.Windows.Forms.PaintEventArgs e)
 		{
 			// The whole panel is whitened, so any area beyond the 100x100 bitmap stays blank.
-			Graphics g = Graphics.FromHwnd(panCursor.Handle);
-			g.FillRectangle(new SolidBrush(Color.White), 0, 0, panCursor.Width, panCursor.Height);
+			Graphics g = e.Graphics;
+			g.FillRectangle(Brushes.White, 0, 0, panCursor.Width, panCursor.Height);
 			g.DrawImage(mousebmp, 0, 0);
 			g = null;
 		}

@@ -177,15 +177,22 @@ public class MainFormTests : IDisposable
 	}
 
 	[Fact]
-	public void AFramePastTheLastShowsNoEventAndNoError()
+	public void AFramePastTheLastShowsNoEventAndNoErrorAndAFrameThatIsNoNumberWarns()
 	{
 		Load(first);
 		C<TextBox>("tbFrame").Focus();
 		C<TextBox>("tbFrame").Text = "9";
 		C<TextBox>("tbAction").Focus();
-		Assert.Equal("Event number (max 0):", Text("lbAction"));
+		Assert.Equal("Event number (max -1):", Text("lbAction"));
 		Assert.Equal("", Text("tbData"));
 		Assert.Empty(Modal.Shown);
+		// Cleared: the change and then leaving the box each show the parse error.
+		Modal.Answer(DialogResult.OK);
+		Modal.Answer(DialogResult.OK);
+		C<TextBox>("tbFrame").Focus();
+		C<TextBox>("tbFrame").Text = "";
+		C<TextBox>("tbAction").Focus();
+		Assert.Equal(2, Modal.Shown.Count);
 	}
 
 	[Fact]
