@@ -28,6 +28,12 @@ Public Class AddBitMapDialog
             fileName = bitmapProperties.Name
             pictureBox.Image = System.Drawing.Image.FromFile(fileName)
             pauseCheckBox.Checked = bitmapProperties.WaitClick
+            leftPositionTextBox.Text = bitmapProperties.OriginX.ToString
+            topPositionTextBox.Text = bitmapProperties.OriginY.ToString
+            widthMaskedTextBox3.Text = bitmapProperties.Width.ToString
+            heightMaskedTextBox.Text = bitmapProperties.Height.ToString
+            trackBar1.Value = bitmapProperties.Opacity
+            showDurationNumericUpDown.Value = bitmapProperties.Duration / 1000
             insertButton.Enabled = True
         End If
         existingBitMapID = BitMapID
@@ -36,29 +42,37 @@ Public Class AddBitMapDialog
     Private Sub insertButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles insertButton.Click
         Dim expMovieProperties As MidaRa.FBBitmapProperties
         expMovieProperties = New MidaRa.FBBitmapPropertiesClass
-        If (Not existingBitMapID = -1) Then
-            ' An existing bitmap is edited by deleting it and inserting a new one built from the
-            ' dialog's values.
-            fbEditor.GetBitmaps.DeleteByID(existingBitMapID)
-        End If
         ' Defaults fill every property not set below.
         fbEditor.GetDefaultImageProperties(expMovieProperties)
 
         ' The spin box holds seconds to one decimal place and Duration takes milliseconds: 2.5 s
         ' gives 2500.
         expMovieProperties.Duration = 1000 * showDurationNumericUpDown.Value
-        ' Convert.ToInt32 throws on empty or non-numeric text.
-        expMovieProperties.Height = System.Convert.ToInt32(heightMaskedTextBox.Text)
-        expMovieProperties.Width = System.Convert.ToInt32(widthMaskedTextBox3.Text)
+        ' Convert.ToInt32 throws on empty or non-numeric text: nothing is changed and the dialog
+        ' stays open to correct it.
+        Try
+            expMovieProperties.Height = System.Convert.ToInt32(heightMaskedTextBox.Text)
+            expMovieProperties.Width = System.Convert.ToInt32(widthMaskedTextBox3.Text)
 
-        expMovieProperties.WaitClick = pauseCheckBox.Checked
-        expMovieProperties.OriginX = System.Convert.ToInt32(leftPositionTextBox.Text)
-        expMovieProperties.OriginY = System.Convert.ToInt32(topPositionTextBox.Text)
+            expMovieProperties.WaitClick = pauseCheckBox.Checked
+            expMovieProperties.OriginX = System.Convert.ToInt32(leftPositionTextBox.Text)
+            expMovieProperties.OriginY = System.Convert.ToInt32(topPositionTextBox.Text)
+        Catch ex As FormatException
+            MessageBox.Show(ex.Message)
+            Return
+        End Try
         ' The track bar runs 0 to 100 as a percentage.
         expMovieProperties.Opacity = trackBar1.Value
         expMovieProperties.Duration = (showDurationNumericUpDown.Value * 1000)
         expMovieProperties.ShowOptions = False
         expMovieProperties.Name = fileName
+        Dim oldProperties As MidaRa.FBBitmapProperties = New MidaRa.FBBitmapPropertiesClass
+        If (Not existingBitMapID = -1) Then
+            ' An existing bitmap is edited by deleting it and inserting a new one built from the
+            ' dialog's values; the old one is put back if the editor refuses the new one.
+            fbEditor.GetBitmaps.GetPropertiesByID(existingBitMapID, oldProperties)
+            fbEditor.GetBitmaps.DeleteByID(existingBitMapID)
+        End If
         Dim oldFrame As Integer
         oldFrame = fbEditor.CurrentFrame
         ' The insert goes to the editor's current frame, so it is moved to the chosen frame here
@@ -67,6 +81,11 @@ Public Class AddBitMapDialog
         If (fbEditor.InsertImage(expMovieProperties)) Then
             DialogResult = System.Windows.Forms.DialogResult.OK
         Else
+            If (Not existingBitMapID = -1) Then
+                fbEditor.CurrentFrame = oldProperties.Frame
+                oldProperties.ShowOptions = False
+                fbEditor.InsertImage(oldProperties)
+            End If
             DialogResult = System.Windows.Forms.DialogResult.Cancel
         End If
         fbEditor.CurrentFrame = oldFrame
@@ -77,6 +96,7 @@ Public Class AddBitMapDialog
         Dim result As System.Windows.Forms.DialogResult
         result = openFileDialog.ShowDialog
         If result = System.Windows.Forms.DialogResult.OK Then
+            If pictureBox.Image IsNot Nothing Then pictureBox.Image.Dispose()
             pictureBox.Image = System.Drawing.Image.FromFile(openFileDialog.FileName)
             heightMaskedTextBox.Text = pictureBox.Image.Height.ToString
             widthMaskedTextBox3.Text = pictureBox.Image.Width.ToString

@@ -42,10 +42,12 @@ Partial Public Class AddMarkerDialog
 
     Private Sub insertButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles insertButton.Click
         Dim mProps As MidaRa.FBMarkerProperties = New MidaRa.FBMarkerPropertiesClass
+        Dim oldProps As MidaRa.FBMarkerProperties = New MidaRa.FBMarkerPropertiesClass
         ' If marker deleted
         If Not currentMarkerID = -1 Then
             ' Editing replaces the marker: the old one is deleted and a new one is inserted with
-            ' the edited values.
+            ' the edited values; the old one is put back if the editor refuses the new one.
+            fbEditor.GetMarkers.GetPropertiesByID(Me.currentMarkerID, oldProps)
             fbEditor.GetMarkers.DeleteByID(Me.currentMarkerID)
         End If
 
@@ -60,6 +62,11 @@ Partial Public Class AddMarkerDialog
         If fbEditor.InsertMarker(mProps) Then
             Me.DialogResult = DialogResult.OK
         Else ' We need cancel editing
+            If Not currentMarkerID = -1 Then
+                fbEditor.CurrentFrame = oldProps.Frame
+                oldProps.ShowOptions = False
+                fbEditor.InsertMarker(oldProps)
+            End If
             Me.DialogResult = DialogResult.Cancel
         End If
         fbEditor.CurrentFrame = currFrame

@@ -27,7 +27,7 @@ Partial Public Class AddSoundDialog
         If soundFileNameTextBox.Text <> "" Then
             ' The quotes keep paths with spaces intact; the mpegvideo device plays both .wav and
             ' .mp3, and later commands use the MediaFile alias.
-            Dim cmd As String = "open """ & openFileDialog.FileName & """ type mpegvideo alias MediaFile"
+            Dim cmd As String = "open """ & soundFileNameTextBox.Text & """ type mpegvideo alias MediaFile"
             Call mciSendString(cmd, Nothing, 0, IntPtr.Zero)
             Call mciSendString("play MediaFile REPEAT", Nothing, 0, IntPtr.Zero)
             ' The message box blocks until OK, so the sound repeats until then; closing frees the

@@ -70,12 +70,19 @@ Public Class AddTextBoxDialog
         'Font style
         properties.FontStyle = CType(Me.fontDialog.Font.Style, Integer)
 
-        'width and height
-        properties.Width = Convert.ToInt32(Me.widthMaskedTextBox3.Text)
-        properties.Height = Convert.ToInt32(Me.heightMaskedTextBox.Text)
-        'left and top
-        properties.OriginX = Convert.ToInt32(Me.leftPositionTextBox.Text)
-        properties.OriginY = Convert.ToInt32(Me.topPositionTextBox.Text)
+        Try
+            'width and height
+            properties.Width = Convert.ToInt32(Me.widthMaskedTextBox3.Text)
+            properties.Height = Convert.ToInt32(Me.heightMaskedTextBox.Text)
+            'left and top
+            properties.OriginX = Convert.ToInt32(Me.leftPositionTextBox.Text)
+            properties.OriginY = Convert.ToInt32(Me.topPositionTextBox.Text)
+        Catch ex As FormatException
+            ' A size or position that is not a number: the dialog stays open to correct it.
+            MessageBox.Show(ex.Message)
+            Me.fbEditor.CurrentFrame = frm
+            Return
+        End Try
 
         'Opacity
         properties.Opacity = Me.trackBar1.Value

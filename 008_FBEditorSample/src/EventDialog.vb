@@ -248,6 +248,7 @@ Public Class EventDialog
             'If something changed
             If (fbMovie.IsChanged = True) Then
                 result = DialogResult.OK
+                UpdateUI()
             End If
         Catch ex As Exception
             MessageBox.Show(ex.ToString())

@@ -91,11 +91,13 @@ Partial Public Class ExportDialog
                     movie.GetDefaultFLVParams(FLVParams)
                     FLVParams.ShowOptions = False
                     ' The options form fills FLVParams. The export runs only when the form returns
-                    ' OK.
+                    ' OK; else the dialog ends as cancelled.
                     Dim opt As New FlvExportOptionsForm(movie, FLVParams, editor)
                     If (opt.ShowDialog() = DialogResult.OK) Then
                         infoString = "Exporting to FLV... "
                         movie.ExportToFLV(fileName, FLVParams)
+                    Else
+                        processCancel = True
                     End If
             End Select
 
@@ -114,7 +116,8 @@ Partial Public Class ExportDialog
     End Sub
     ''' <summary>
     ''' With showFBOptions True the options page is requested through ShowOptions. With False the
-    ''' sample's own options form is shown instead, and declining it skips the export.
+    ''' sample's own options form is shown instead, and declining it skips the export and cancels
+    ''' the dialog.
     ''' </summary>
     Private Sub ExportToFlash(ByVal showFBOptions As Boolean)
         Dim FlashParams As New MidaRa.FBExportToSWFParamsClass
@@ -126,6 +129,7 @@ Partial Public Class ExportDialog
             ' first show old form
             Dim exportOptions As New FlashExportOptionsForm(movie, FlashParams)
             If Not exportOptions.ShowDialog() = DialogResult.OK Then
+                processCancel = True
                 Return
             End If
         End If

@@ -71,8 +71,9 @@ Public Class FlashExportOptionsForm
     End Property
 
     Private Sub FlashExportOptionsForm_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' The first item is "Top"; the saved position is not loaded.
-        cbToolbarPosition.SelectedIndex = 0
+        ' The first item is "Top", the second "Bottom".
+        cbToolbarPosition.SelectedIndex = If(fbExportParams.ControlBarPosMode = FBControlBarPosMode.FBControlBarPosMode_Bottom, 1, 0)
+        chkScaleMode.Checked = (fbExportParams.ScaleMode = FBScreenScaleMode.FBScreenScaleMode_ShowAll)
 
         UpdateControls()
         UpdateSizeControls()
@@ -87,8 +88,9 @@ Public Class FlashExportOptionsForm
         chkKeepAspectRatio.Checked = fbExportParams.OutputSizeKeepAspectRatio
 
         ' Setting rbLossless to the value it already has raises no CheckedChanged, so the list is
-        ' refilled explicitly.
+        ' refilled explicitly, then the saved BitsCount selected where the list holds it.
         UpdateBitsCount()
+        lbBitsCount.SelectedIndex = Math.Max(0, lbBitsCount.Items.IndexOf(fbExportParams.BitsCount))
     End Sub
 
     Private Sub UpdateControls()
@@ -101,7 +103,7 @@ Public Class FlashExportOptionsForm
     End Sub
 
     ''' <summary>
-    ''' Refilling resets the selection to the first entry, so the saved BitsCount is never restored.
+    ''' Refilling resets the selection to the first entry.
     ''' </summary>
     Private Sub UpdateBitsCount()
         lbBitsCount.Items.Clear()
@@ -206,9 +208,10 @@ Public Class FlashExportOptionsForm
 
             nudWidth.DecimalPlaces = 0
             nudHeight.DecimalPlaces = 0
-            ' movie.Width and movie.Height must lie in 100..2000, or assigning Value throws.
-            nudWidth.Value = movie.Width
-            nudHeight.Value = movie.Height
+            ' Assigning a Value outside Minimum..Maximum throws, so the movie size is clamped
+            ' first: a 2560x80 movie shows as 2000x100.
+            nudWidth.Value = Math.Max(nudWidth.Minimum, Math.Min(nudWidth.Maximum, CDec(movie.Width)))
+            nudHeight.Value = Math.Max(nudHeight.Minimum, Math.Min(nudHeight.Maximum, CDec(movie.Height)))
         End If
     End Sub
 End Class

@@ -219,6 +219,8 @@ Public Class MainForm
         ' The frame-change handler is attached only while a movie exists, so GotoFrame is not
         ' reached without one.
         If movieExists Then
+            ' Removed first, so that a movie that stays open keeps one handler.
+            RemoveHandler FbTrackCotrol.OnTrackBarValueChanged, AddressOf fbTrackCotrol_OnTrackBarValueChanged
             AddHandler FbTrackCotrol.OnTrackBarValueChanged, AddressOf fbTrackCotrol_OnTrackBarValueChanged
         Else : RemoveHandler FbTrackCotrol.OnTrackBarValueChanged, AddressOf fbTrackCotrol_OnTrackBarValueChanged
         End If
@@ -650,6 +652,8 @@ Public Class MainForm
             If Not fbEditor.CopyCurrentFrame(g.GetHdc.ToInt32) Then
                 g.ReleaseHdc()
                 MessageBox.Show("CopyCurrentFrame failed.", "BB Flashback Editor")
+                fbEditor.DrawMouseCursor = True
+                dstBmp.Dispose()
                 Return
             End If
             ' Mono's Graphics.Dispose fails while the device context is still held.
@@ -657,6 +661,7 @@ Public Class MainForm
         End Using
 
         dstBmp.Save(dlgSaveFrame.FileName, System.Drawing.Imaging.ImageFormat.Jpeg)
+        dstBmp.Dispose()
 
         ' Restores cursor drawing for normal display after the frame is saved.
         fbEditor.DrawMouseCursor = True
@@ -697,6 +702,9 @@ Public Class MainForm
 
             dstG.DrawImage(capBmp, 0, 0)
             dstBmp.Save(dlgSaveCursor.FileName, System.Drawing.Imaging.ImageFormat.Gif)
+            capBmp.Dispose()
+            dstG.Dispose()
+            dstBmp.Dispose()
         End If
 
     End Sub

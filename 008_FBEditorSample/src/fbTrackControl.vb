@@ -20,10 +20,11 @@ Public Class fbTrackControl
         End Get
         Set(ByVal Value As Integer)
             Try
+                Dim unchanged As Boolean = (trackBar.Value = Value)
                 trackBar.Value = Value
-                If trackBar.Enabled Then
+                If trackBar.Enabled And unchanged Then
                     ' Setting Value raises ValueChanged only when the value differs. This call
-                    ' updates the label and raises the event even when the frame is unchanged.
+                    ' updates the label and raises the event when the frame is unchanged.
                     trackBar_ValueChanged(Me, Nothing)
                 End If
             Catch ex As NullReferenceException

@@ -67,10 +67,13 @@ Public Class ExportTests
         Assert.Contains("The export has successfully finished", Modal.Shown.Last())
     End Sub
 
-    <Fact>
-    Public Sub FlashOptionsFormChoicesReachTheExport()
-        Dim file = Export("Flash", DialogResult.OK, Sub(f) CType(f, FlashExportOptionsForm).rbLossy.Checked = True)
-        Assert.Contains("ColorFormat=4", Entry(file, "export.txt"))
+    ''' <summary>Pixels on this 80x60 movie: the size fields start at their lowest, 100.</summary>
+    <Theory>
+    <InlineData("rbLossy", "ColorFormat=4")>
+    <InlineData("rbPixels", "OutputSizeX=100")>
+    Public Sub FlashOptionsFormChoicesReachTheExport(choice As String, expected As String)
+        Dim file = Export("Flash", DialogResult.OK, Sub(f) Modal.All(f).OfType(Of RadioButton)().Single(Function(r) r.Name = choice).Checked = True)
+        Assert.Contains(expected, Entry(file, "export.txt"))
     End Sub
 
     ''' <summary>The set of ranges is {0, Frames/4, Frames/2, Frames/4, 0} with 2 pairs (first, length),

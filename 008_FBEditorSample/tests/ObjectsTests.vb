@@ -115,6 +115,13 @@ Public Class ObjectsTests
         Assert.Equal(2, EditorOf(form).GetSounds().Count)
     End Sub
 
+    ''' <summary>Each insert refreshes the controls; the track bar's frame change still has one handler.</summary>
+    <Fact>
+    Public Sub TheFrameChangeHandlerIsAttachedOnce()
+        Item("miInsertMarker").PerformClick()
+        Assert.Single(Field(Of [Delegate])(form.FbTrackCotrol, "OnTrackBarValueChangedEvent").GetInvocationList())
+    End Sub
+
     ''' <summary>E10: Show All lists the items; Add (default values), Add at will (the kind's own
     ''' dialog; for sounds Add opens it) and Delete of the first; the change reaches MainForm
     ''' and the items are there after Save and reopen.</summary>
@@ -198,6 +205,41 @@ Public Class ObjectsTests
         Assert.Equal(3, editor.CurrentFrame)
         Field(Of FBMovie)(form, "fbMovie").Save()
         Assert.Contains("frame=7", Entry(movie, kind & ".txt").Split(ChrW(10)).Last(Function(l) l <> "").Split(ChrW(9)))
+    End Sub
+
+    ''' <summary>A size that is no number is reported; the dialog stays open, the editor keeps its frame.</summary>
+    <Fact>
+    Public Sub ATextBoxSizeThatIsNoNumberIsReported()
+        Dim editor = EditorOf(form)
+        editor.CurrentFrame = 3
+        Dim dlg As New AddTextBoxDialog(editor, 50)
+        Dim frameAfterError As Integer
+        Modal.OnNext(Sub(f)
+                         dlg.fbTrackCotrol1.SelectedFrame = 7
+                         dlg.widthMaskedTextBox3.Text = ""
+                         Opening(dlg.insertButton, Sub(box) box.DialogResult = DialogResult.OK, Sub(x)
+                                                                                               frameAfterError = editor.CurrentFrame
+                                                                                               dlg.widthMaskedTextBox3.Text = "120"
+                                                                                               dlg.insertButton.PerformClick()
+                                                                                           End Sub)
+                     End Sub)
+        Assert.Equal(DialogResult.OK, dlg.ShowDialog())
+        Assert.Single(Modal.Shown, Function(t) t.Contains("Input string was not in a correct format."))
+        Assert.Equal(3, frameAfterError)
+        Assert.Equal(2, editor.GetTextBoxes().Count)
+    End Sub
+
+    ''' <summary>AddBitMapDialog given a bitmap's ID shows its values, so Apply keeps them.</summary>
+    <Fact>
+    Public Sub EditingABitmapKeepsItsValues()
+        Dim editor = EditorOf(form)
+        editor.InsertImage(New FBBitmapPropertiesClass With {.Name = png, .OriginX = 5, .OriginY = 6, .Width = 40, .Height = 30, .Opacity = 50, .Duration = 2500})
+        Dim dlg As New AddBitMapDialog(editor, 50, editor.GetBitmaps().GetID(0))
+        Modal.OnNext(Sub(f) dlg.insertButton.PerformClick())
+        Assert.Equal(DialogResult.OK, dlg.ShowDialog())
+        Dim edited As New FBBitmapPropertiesClass
+        editor.GetBitmaps().GetProperties(0, edited)
+        Assert.Equal({5, 6, 40, 30, 50, 2500}, {edited.OriginX, edited.OriginY, edited.Width, edited.Height, edited.Opacity, edited.Duration})
     End Sub
 
     ''' <summary>AddMarkerDialog given a marker's ID edits it: the old one is deleted and one with
