@@ -111,13 +111,17 @@ namespace TalteBex.BB_FlashBack_Editor
 						movie.GetDefaultFLVParams(paramsFlv);
 						paramsFlv.ShowOptions=false;
                         
-						// If this form does not return OK, no export runs and the dialog still
-						// closes.
-						FlvExportOptionsForm optionsForm=new FlvExportOptionsForm(movie,paramsFlv,editor);
-						if(optionsForm.ShowDialog()==DialogResult.OK)
+						// If this form does not return OK, no export runs and the dialog closes as
+						// cancelled.
+						using(FlvExportOptionsForm optionsForm=new FlvExportOptionsForm(movie,paramsFlv,editor))
 						{
-							infoString="Exporting to FLV... ";
-							movie.ExportToFLV(fileName,paramsFlv);
+							if(optionsForm.ShowDialog()==DialogResult.OK)
+							{
+								infoString="Exporting to FLV... ";
+								movie.ExportToFLV(fileName,paramsFlv);
+							}
+							else
+								processCancel=true;
 						}
 						break;
 				}
@@ -138,7 +142,8 @@ namespace TalteBex.BB_FlashBack_Editor
 
 		/// <summary>
 		/// showFBOptions=true lets the library show its own options. With false, this dialog's
-		/// FlashExportOptionsForm asks instead, and anything but OK skips the export.
+		/// FlashExportOptionsForm asks instead, and anything but OK skips the export and cancels the
+		/// dialog.
 		/// </summary>
 		private void ExportToFlash(bool showFBOptions)
 		{
@@ -149,9 +154,12 @@ namespace TalteBex.BB_FlashBack_Editor
 			infoString="Exporting to Flash... ";
 			if(!showFBOptions)
 			{
-				FlashExportOptionsForm optionsForm=new FlashExportOptionsForm(movie,paramsSwf);
-				if(optionsForm.ShowDialog()!=DialogResult.OK)
-					return;
+				using(FlashExportOptionsForm optionsForm=new FlashExportOptionsForm(movie,paramsSwf))
+					if(optionsForm.ShowDialog()!=DialogResult.OK)
+					{
+						processCancel=true;
+						return;
+					}
 			}
 			movie.ExportToSWF(fileName,paramsSwf);
 		}

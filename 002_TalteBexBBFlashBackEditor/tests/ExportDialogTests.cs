@@ -80,7 +80,7 @@ public class ExportDialogTests : IDisposable
 	[InlineData(ExportDialog.ExportType.ExportToFLV)]
 	public void DecliningTheOptionsFormSkipsTheExport(ExportDialog.ExportType type)
 	{
-		Assert.Equal(DialogResult.OK, Export(type, out _, DialogResult.Cancel));
+		Assert.Equal(DialogResult.Cancel, Export(type, out _, DialogResult.Cancel));
 		Assert.False(File.Exists(Path.Combine(dir, "out")));
 		Assert.Empty(steps);
 	}
