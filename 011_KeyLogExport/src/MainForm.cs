@@ -1059,7 +1059,7 @@ namespace KeyLogExport
 				nframe -= 1;
 
 				fbFrames.GetFrameActionsCount(nframe, out nFrameActions);
-				naction = nFrameActions - 1;
+				naction = Math.Max(nFrameActions - 1, 0);
 			}
 			else if (naction >= nFrameActions)
 			{
@@ -1074,7 +1074,7 @@ namespace KeyLogExport
 				nframe -= 1;
 
 				fbFrames.GetFrameActionsCount(nframe, out nFrameActions);
-				naction = nFrameActions - 1;
+				naction = Math.Max(nFrameActions - 1, 0);
 			}
 			else
 			{

@@ -172,7 +172,7 @@ public class MainFormTests : IDisposable
 			Click("btnPrevEvent");
 			path.Add(At());
 		}
-		Assert.Equal(new[] { "1/-1", "0/1", "0/0" }, path);
+		Assert.Equal(new[] { "1/0", "0/1", "0/0" }, path);
 		Assert.Empty(Modal.Shown);
 	}
 
