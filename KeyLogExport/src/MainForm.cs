@@ -163,7 +163,7 @@ namespace KeyLogExport
 			this.btnClose.Name = "btnClose";
 			this.btnClose.TabIndex = 5;
 			this.btnClose.Text = "Close";
-			this.btnClose.Click += new System.EventHandler(this.button4_Click);
+			this.btnClose.Click += new System.EventHandler(this.btnClose_Click);
 			// 
 			// dlgOpenFile
 			// 
@@ -450,7 +450,7 @@ namespace KeyLogExport
 			this.tbMouseFrame.Size = new System.Drawing.Size(48, 20);
 			this.tbMouseFrame.TabIndex = 1;
 			this.tbMouseFrame.Text = "";
-			this.tbMouseFrame.TextChanged += new System.EventHandler(this.tbFrame2_TextChanged);
+			this.tbMouseFrame.TextChanged += new System.EventHandler(this.tbMouseFrame_TextChanged);
 			// 
 			// lbMouseFrame
 			// 
@@ -503,7 +503,7 @@ namespace KeyLogExport
 			this.btnExport.Size = new System.Drawing.Size(112, 23);
 			this.btnExport.TabIndex = 8;
 			this.btnExport.Text = "Export";
-			this.btnExport.Click += new System.EventHandler(this.btnFirstEvent5_Click);
+			this.btnExport.Click += new System.EventHandler(this.btnExport_Click);
 			// 
 			// cbMarkers
 			// 
@@ -568,7 +568,7 @@ namespace KeyLogExport
 			this.btnOpen.Size = new System.Drawing.Size(24, 20);
 			this.btnOpen.TabIndex = 0;
 			this.btnOpen.Text = "...";
-			this.btnOpen.Click += new System.EventHandler(this.btnFirstEvent6_Click);
+			this.btnOpen.Click += new System.EventHandler(this.btnOpen_Click);
 			// 
 			// tbFBRFile
 			// 
@@ -595,7 +595,7 @@ namespace KeyLogExport
 			this.btnLoad.Size = new System.Drawing.Size(96, 23);
 			this.btnLoad.TabIndex = 1;
 			this.btnLoad.Text = "Load Movie";
-			this.btnLoad.Click += new System.EventHandler(this.btnFirstEvent7_Click);
+			this.btnLoad.Click += new System.EventHandler(this.btnLoad_Click);
 			// 
 			// btnUnload
 			// 
@@ -650,7 +650,7 @@ namespace KeyLogExport
 			Application.Run(new MainForm());
 		}
 
-		private void button4_Click(object sender, System.EventArgs e)
+		private void btnClose_Click(object sender, System.EventArgs e)
 		{
 			Close();
 		}
@@ -870,7 +870,7 @@ namespace KeyLogExport
 			}		
 		}
 
-		private void tbFrame2_TextChanged(object sender, System.EventArgs e)
+		private void tbMouseFrame_TextChanged(object sender, System.EventArgs e)
 		{
 			GetCursor();
 		}
@@ -885,7 +885,7 @@ namespace KeyLogExport
 			}
 		}
 
-		private void btnFirstEvent5_Click(object sender, System.EventArgs e)
+		private void btnExport_Click(object sender, System.EventArgs e)
 		{
 			if (this.tbEventsExport.Text.Length == 0)
 			{
@@ -928,7 +928,7 @@ namespace KeyLogExport
 				MessageBox.Show("Events have not been exported.", "Failure");
 		}
 
-		private void btnFirstEvent7_Click(object sender, System.EventArgs e)
+		private void btnLoad_Click(object sender, System.EventArgs e)
 		{
 			// An empty path also fails this check.
 			if (!System.IO.File.Exists(this.tbFBRFile.Text))
@@ -968,7 +968,7 @@ namespace KeyLogExport
 			UpdateState();
 		}
 
-		private void btnFirstEvent6_Click(object sender, System.EventArgs e)
+		private void btnOpen_Click(object sender, System.EventArgs e)
 		{
 			this.dlgOpenFile.FileName = this.tbFBRFile.Text;
 
