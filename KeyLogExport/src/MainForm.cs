@@ -12,11 +12,11 @@ namespace KeyLogExport
 	{
 		private System.Windows.Forms.TabPage tabPage1;
 		private System.Windows.Forms.TabPage tabPage2;
-		private System.Windows.Forms.Button button5;
-		private System.Windows.Forms.Button button3;
+		private System.Windows.Forms.Button btnShowKeyLog;
+		private System.Windows.Forms.Button btnExportKeyLog;
 		private System.Windows.Forms.RadioButton rbRaw;
 		private System.Windows.Forms.RadioButton rbSentence;
-		private System.Windows.Forms.Button button2;
+		private System.Windows.Forms.Button btnBrowseKeyLog;
 		private System.Windows.Forms.TextBox tbOut;
 		private System.Windows.Forms.Label label2;
 		private System.Windows.Forms.TextBox tbData;
@@ -117,11 +117,11 @@ namespace KeyLogExport
 			this.lbAction = new System.Windows.Forms.Label();
 			this.lbFrame = new System.Windows.Forms.Label();
 			this.tabPage1 = new System.Windows.Forms.TabPage();
-			this.button5 = new System.Windows.Forms.Button();
-			this.button3 = new System.Windows.Forms.Button();
+			this.btnShowKeyLog = new System.Windows.Forms.Button();
+			this.btnExportKeyLog = new System.Windows.Forms.Button();
 			this.rbRaw = new System.Windows.Forms.RadioButton();
 			this.rbSentence = new System.Windows.Forms.RadioButton();
-			this.button2 = new System.Windows.Forms.Button();
+			this.btnBrowseKeyLog = new System.Windows.Forms.Button();
 			this.tbOut = new System.Windows.Forms.TextBox();
 			this.label2 = new System.Windows.Forms.Label();
 			this.tabPage3 = new System.Windows.Forms.TabPage();
@@ -294,11 +294,11 @@ namespace KeyLogExport
 			// 
 			// tabPage1
 			// 
-			this.tabPage1.Controls.Add(this.button5);
-			this.tabPage1.Controls.Add(this.button3);
+			this.tabPage1.Controls.Add(this.btnShowKeyLog);
+			this.tabPage1.Controls.Add(this.btnExportKeyLog);
 			this.tabPage1.Controls.Add(this.rbRaw);
 			this.tabPage1.Controls.Add(this.rbSentence);
-			this.tabPage1.Controls.Add(this.button2);
+			this.tabPage1.Controls.Add(this.btnBrowseKeyLog);
 			this.tabPage1.Controls.Add(this.tbOut);
 			this.tabPage1.Controls.Add(this.label2);
 			this.tabPage1.Location = new System.Drawing.Point(4, 22);
@@ -307,23 +307,23 @@ namespace KeyLogExport
 			this.tabPage1.TabIndex = 0;
 			this.tabPage1.Text = "KeyLog";
 			// 
-			// button5
+			// btnShowKeyLog
 			// 
-			this.button5.Location = new System.Drawing.Point(144, 120);
-			this.button5.Name = "button5";
-			this.button5.Size = new System.Drawing.Size(112, 23);
-			this.button5.TabIndex = 6;
-			this.button5.Text = "Show KeyLog";
-			this.button5.Click += new System.EventHandler(this.button5_Click);
+			this.btnShowKeyLog.Location = new System.Drawing.Point(144, 120);
+			this.btnShowKeyLog.Name = "btnShowKeyLog";
+			this.btnShowKeyLog.Size = new System.Drawing.Size(112, 23);
+			this.btnShowKeyLog.TabIndex = 6;
+			this.btnShowKeyLog.Text = "Show KeyLog";
+			this.btnShowKeyLog.Click += new System.EventHandler(this.btnShowKeyLog_Click);
 			// 
-			// button3
+			// btnExportKeyLog
 			// 
-			this.button3.Location = new System.Drawing.Point(16, 120);
-			this.button3.Name = "button3";
-			this.button3.Size = new System.Drawing.Size(112, 23);
-			this.button3.TabIndex = 5;
-			this.button3.Text = "Export";
-			this.button3.Click += new System.EventHandler(this.button3_Click);
+			this.btnExportKeyLog.Location = new System.Drawing.Point(16, 120);
+			this.btnExportKeyLog.Name = "btnExportKeyLog";
+			this.btnExportKeyLog.Size = new System.Drawing.Size(112, 23);
+			this.btnExportKeyLog.TabIndex = 5;
+			this.btnExportKeyLog.Text = "Export";
+			this.btnExportKeyLog.Click += new System.EventHandler(this.btnExportKeyLog_Click);
 			// 
 			// rbRaw
 			// 
@@ -341,15 +341,15 @@ namespace KeyLogExport
 			this.rbSentence.TabStop = true;
 			this.rbSentence.Text = "Sentence mode";
 			// 
-			// button2
+			// btnBrowseKeyLog
 			// 
-			this.button2.Anchor = ((System.Windows.Forms.AnchorStyles)(System.Windows.Forms.AnchorStyles.Top | System.Windows.Forms.AnchorStyles.Right));
-			this.button2.Location = new System.Drawing.Point(400, 16);
-			this.button2.Name = "button2";
-			this.button2.Size = new System.Drawing.Size(24, 20);
-			this.button2.TabIndex = 2;
-			this.button2.Text = "...";
-			this.button2.Click += new System.EventHandler(this.button2_Click);
+			this.btnBrowseKeyLog.Anchor = ((System.Windows.Forms.AnchorStyles)(System.Windows.Forms.AnchorStyles.Top | System.Windows.Forms.AnchorStyles.Right));
+			this.btnBrowseKeyLog.Location = new System.Drawing.Point(400, 16);
+			this.btnBrowseKeyLog.Name = "btnBrowseKeyLog";
+			this.btnBrowseKeyLog.Size = new System.Drawing.Size(24, 20);
+			this.btnBrowseKeyLog.TabIndex = 2;
+			this.btnBrowseKeyLog.Text = "...";
+			this.btnBrowseKeyLog.Click += new System.EventHandler(this.btnBrowseKeyLog_Click);
 			// 
 			// tbOut
 			// 
@@ -655,7 +655,7 @@ namespace KeyLogExport
 			Close();
 		}
 
-		private void button2_Click(object sender, System.EventArgs e)
+		private void btnBrowseKeyLog_Click(object sender, System.EventArgs e)
 		{	
 			// The dialog opens on the current output path.
 			this.dlgSaveFile.FileName = this.tbOut.Text;
@@ -666,7 +666,7 @@ namespace KeyLogExport
 			}
 		}
 
-		private void button3_Click(object sender, System.EventArgs e)
+		private void btnExportKeyLog_Click(object sender, System.EventArgs e)
 		{
 			if (this.tbOut.Text.Length == 0)
 			{
@@ -691,7 +691,7 @@ namespace KeyLogExport
 				MessageBox.Show("A KeyLog has not been exported.", "Failure");
 		}
 
-		private void button5_Click(object sender, System.EventArgs e)
+		private void btnShowKeyLog_Click(object sender, System.EventArgs e)
 		{
 			fbEditor.DisplayKeyLogDialog();
 		}

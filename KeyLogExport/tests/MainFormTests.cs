@@ -228,17 +228,17 @@ public class MainFormTests : IDisposable
 	{
 		Load(first);
 		Modal.Answer(DialogResult.OK);
-		Click("button3");
+		Click("btnExportKeyLog");
 		Assert.Contains("Please select an output file.", Modal.Shown.Single());
 		string path = Path.Combine(dir, "keys.rtf");
 		Modal.ChooseFile(path);
-		Click("button2");
+		Click("btnBrowseKeyLog");
 		Modal.Answer(DialogResult.OK);
-		Click("button3");
+		Click("btnExportKeyLog");
 		Assert.Equal("Hi\r\no", File.ReadAllText(path));
 		C<RadioButton>("rbRaw").Checked = true;
 		Modal.Answer(DialogResult.OK);
-		Click("button3");
+		Click("btnExportKeyLog");
 		Assert.Equal(new[] { "frame 2, 200 ms: H", "frame 2, 220 ms: I", "frame 2, 240 ms: Enter", "frame 4, 400 ms: X", "frame 4, 420 ms: Back", "frame 4, 440 ms: O" }, File.ReadAllLines(path));
 		Assert.Contains("A KeyLog has been exported.", Modal.Shown.Last());
 	}
@@ -248,7 +248,7 @@ public class MainFormTests : IDisposable
 	{
 		Load(second);
 		Modal.Answer(DialogResult.OK);
-		Click("button5");
+		Click("btnShowKeyLog");
 		Assert.StartsWith("Key log\n", Modal.Shown.Single());
 		Assert.Contains("frame 1, 90 ms: K", Modal.Shown.Single());
 	}
