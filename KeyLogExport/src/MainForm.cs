@@ -28,7 +28,7 @@ namespace KeyLogExport
 		private System.Windows.Forms.TextBox tbCursor;
 		private System.Windows.Forms.Panel panCursor;
 		private System.Windows.Forms.TabPage tabPage4;
-		private System.Windows.Forms.Button btnFirstEvent3;
+		private System.Windows.Forms.Button btnBrowseEvents;
 		private System.Windows.Forms.Label label5;
 		private System.Windows.Forms.CheckBox cbMouse;
 		private System.Windows.Forms.CheckBox cbKeyboard;
@@ -140,7 +140,7 @@ namespace KeyLogExport
 			this.cbMarkers = new System.Windows.Forms.CheckBox();
 			this.cbKeyboard = new System.Windows.Forms.CheckBox();
 			this.cbMouse = new System.Windows.Forms.CheckBox();
-			this.btnFirstEvent3 = new System.Windows.Forms.Button();
+			this.btnBrowseEvents = new System.Windows.Forms.Button();
 			this.tbEventsExport = new System.Windows.Forms.TextBox();
 			this.label5 = new System.Windows.Forms.Label();
 			this.btnOpen = new System.Windows.Forms.Button();
@@ -468,7 +468,7 @@ namespace KeyLogExport
 			this.tabPage4.Controls.Add(this.cbMarkers);
 			this.tabPage4.Controls.Add(this.cbKeyboard);
 			this.tabPage4.Controls.Add(this.cbMouse);
-			this.tabPage4.Controls.Add(this.btnFirstEvent3);
+			this.tabPage4.Controls.Add(this.btnBrowseEvents);
 			this.tabPage4.Controls.Add(this.tbEventsExport);
 			this.tabPage4.Controls.Add(this.label5);
 			this.tabPage4.Location = new System.Drawing.Point(4, 22);
@@ -533,15 +533,15 @@ namespace KeyLogExport
 			this.cbMouse.TabIndex = 3;
 			this.cbMouse.Text = "Mouse Events";
 			// 
-			// btnFirstEvent3
+			// btnBrowseEvents
 			// 
-			this.btnFirstEvent3.Anchor = ((System.Windows.Forms.AnchorStyles)(System.Windows.Forms.AnchorStyles.Top | System.Windows.Forms.AnchorStyles.Right));
-			this.btnFirstEvent3.Location = new System.Drawing.Point(400, 16);
-			this.btnFirstEvent3.Name = "btnFirstEvent3";
-			this.btnFirstEvent3.Size = new System.Drawing.Size(24, 20);
-			this.btnFirstEvent3.TabIndex = 2;
-			this.btnFirstEvent3.Text = "...";
-			this.btnFirstEvent3.Click += new System.EventHandler(this.btnFirstEvent3_Click);
+			this.btnBrowseEvents.Anchor = ((System.Windows.Forms.AnchorStyles)(System.Windows.Forms.AnchorStyles.Top | System.Windows.Forms.AnchorStyles.Right));
+			this.btnBrowseEvents.Location = new System.Drawing.Point(400, 16);
+			this.btnBrowseEvents.Name = "btnBrowseEvents";
+			this.btnBrowseEvents.Size = new System.Drawing.Size(24, 20);
+			this.btnBrowseEvents.TabIndex = 2;
+			this.btnBrowseEvents.Text = "...";
+			this.btnBrowseEvents.Click += new System.EventHandler(this.btnBrowseEvents_Click);
 			// 
 			// tbEventsExport
 			// 
@@ -875,7 +875,7 @@ namespace KeyLogExport
 			GetCursor();
 		}
 
-		private void btnFirstEvent3_Click(object sender, System.EventArgs e)
+		private void btnBrowseEvents_Click(object sender, System.EventArgs e)
 		{
 			this.dlgSaveFile.FileName = this.tbEventsExport.Text;
 
