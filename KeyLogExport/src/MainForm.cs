@@ -18,7 +18,7 @@ namespace KeyLogExport
 		private System.Windows.Forms.RadioButton rbSentence;
 		private System.Windows.Forms.Button btnBrowseKeyLog;
 		private System.Windows.Forms.TextBox tbOut;
-		private System.Windows.Forms.Label label2;
+		private System.Windows.Forms.Label lbOut;
 		private System.Windows.Forms.TextBox tbData;
 		private System.Windows.Forms.TextBox tbAction;
 		private System.Windows.Forms.TextBox tbFrame;
@@ -29,13 +29,13 @@ namespace KeyLogExport
 		private System.Windows.Forms.Panel panCursor;
 		private System.Windows.Forms.TabPage tabPage4;
 		private System.Windows.Forms.Button btnBrowseEvents;
-		private System.Windows.Forms.Label label5;
+		private System.Windows.Forms.Label lbEventsExport;
 		private System.Windows.Forms.CheckBox cbMouse;
 		private System.Windows.Forms.CheckBox cbKeyboard;
 		private System.Windows.Forms.CheckBox cbMarkers;
 		private System.Windows.Forms.CheckBox cbMousePos;
 		private System.Windows.Forms.CheckBox cbMouseShape;
-		private System.Windows.Forms.Label label7;
+		private System.Windows.Forms.Label lbFBRFile;
 		private System.Windows.Forms.TextBox tbFBRFile;
 		private System.Windows.Forms.Button btnLoad;
 		private System.Windows.Forms.Button btnUnload;
@@ -123,7 +123,7 @@ namespace KeyLogExport
 			this.rbSentence = new System.Windows.Forms.RadioButton();
 			this.btnBrowseKeyLog = new System.Windows.Forms.Button();
 			this.tbOut = new System.Windows.Forms.TextBox();
-			this.label2 = new System.Windows.Forms.Label();
+			this.lbOut = new System.Windows.Forms.Label();
 			this.tabPage3 = new System.Windows.Forms.TabPage();
 			this.btnLast = new System.Windows.Forms.Button();
 			this.btnNext = new System.Windows.Forms.Button();
@@ -142,10 +142,10 @@ namespace KeyLogExport
 			this.cbMouse = new System.Windows.Forms.CheckBox();
 			this.btnBrowseEvents = new System.Windows.Forms.Button();
 			this.tbEventsExport = new System.Windows.Forms.TextBox();
-			this.label5 = new System.Windows.Forms.Label();
+			this.lbEventsExport = new System.Windows.Forms.Label();
 			this.btnOpen = new System.Windows.Forms.Button();
 			this.tbFBRFile = new System.Windows.Forms.TextBox();
-			this.label7 = new System.Windows.Forms.Label();
+			this.lbFBRFile = new System.Windows.Forms.Label();
 			this.btnLoad = new System.Windows.Forms.Button();
 			this.btnUnload = new System.Windows.Forms.Button();
 			this.btnAbout = new System.Windows.Forms.Button();
@@ -300,7 +300,7 @@ namespace KeyLogExport
 			this.tabPage1.Controls.Add(this.rbSentence);
 			this.tabPage1.Controls.Add(this.btnBrowseKeyLog);
 			this.tabPage1.Controls.Add(this.tbOut);
-			this.tabPage1.Controls.Add(this.label2);
+			this.tabPage1.Controls.Add(this.lbOut);
 			this.tabPage1.Location = new System.Drawing.Point(4, 22);
 			this.tabPage1.Name = "tabPage1";
 			this.tabPage1.Size = new System.Drawing.Size(440, 305);
@@ -361,12 +361,12 @@ namespace KeyLogExport
 			this.tbOut.TabIndex = 1;
 			this.tbOut.Text = "";
 			// 
-			// label2
+			// lbOut
 			// 
-			this.label2.Location = new System.Drawing.Point(16, 18);
-			this.label2.Name = "label2";
-			this.label2.TabIndex = 0;
-			this.label2.Text = "Export KeyLog to:";
+			this.lbOut.Location = new System.Drawing.Point(16, 18);
+			this.lbOut.Name = "lbOut";
+			this.lbOut.TabIndex = 0;
+			this.lbOut.Text = "Export KeyLog to:";
 			// 
 			// tabPage3
 			// 
@@ -470,7 +470,7 @@ namespace KeyLogExport
 			this.tabPage4.Controls.Add(this.cbMouse);
 			this.tabPage4.Controls.Add(this.btnBrowseEvents);
 			this.tabPage4.Controls.Add(this.tbEventsExport);
-			this.tabPage4.Controls.Add(this.label5);
+			this.tabPage4.Controls.Add(this.lbEventsExport);
 			this.tabPage4.Location = new System.Drawing.Point(4, 22);
 			this.tabPage4.Name = "tabPage4";
 			this.tabPage4.Size = new System.Drawing.Size(440, 305);
@@ -553,12 +553,12 @@ namespace KeyLogExport
 			this.tbEventsExport.TabIndex = 1;
 			this.tbEventsExport.Text = "";
 			// 
-			// label5
+			// lbEventsExport
 			// 
-			this.label5.Location = new System.Drawing.Point(16, 18);
-			this.label5.Name = "label5";
-			this.label5.TabIndex = 0;
-			this.label5.Text = "Export KeyLog to:";
+			this.lbEventsExport.Location = new System.Drawing.Point(16, 18);
+			this.lbEventsExport.Name = "lbEventsExport";
+			this.lbEventsExport.TabIndex = 0;
+			this.lbEventsExport.Text = "Export KeyLog to:";
 			// 
 			// btnOpen
 			// 
@@ -580,13 +580,13 @@ namespace KeyLogExport
 			this.tbFBRFile.TabIndex = 7;
 			this.tbFBRFile.Text = "";
 			// 
-			// label7
+			// lbFBRFile
 			// 
-			this.label7.Location = new System.Drawing.Point(16, 8);
-			this.label7.Name = "label7";
-			this.label7.Size = new System.Drawing.Size(80, 23);
-			this.label7.TabIndex = 6;
-			this.label7.Text = "FBR filename:";
+			this.lbFBRFile.Location = new System.Drawing.Point(16, 8);
+			this.lbFBRFile.Name = "lbFBRFile";
+			this.lbFBRFile.Size = new System.Drawing.Size(80, 23);
+			this.lbFBRFile.TabIndex = 6;
+			this.lbFBRFile.Text = "FBR filename:";
 			// 
 			// btnLoad
 			// 
@@ -624,7 +624,7 @@ namespace KeyLogExport
 			this.Controls.Add(this.btnLoad);
 			this.Controls.Add(this.btnOpen);
 			this.Controls.Add(this.tbFBRFile);
-			this.Controls.Add(this.label7);
+			this.Controls.Add(this.lbFBRFile);
 			this.Controls.Add(this.tabControl);
 			this.Controls.Add(this.btnClose);
 			this.Icon = ((System.Drawing.Icon)(resources.GetObject("$this.Icon")));
