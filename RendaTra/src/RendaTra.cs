@@ -17,24 +17,24 @@ namespace RendaTra
         /// </summary>
         public int m_dwCookie;
 
-        public void OnLoading(int a, int b)
+        public void OnLoading(int Loaded, int Total)
         {
-            if (m_OnLoadingDelegate != null) m_OnLoadingDelegate(a, b);
+            if (m_OnLoadingDelegate != null) m_OnLoadingDelegate(Loaded, Total);
         }
 
-        public void OnPause(int a)
+        public void OnPause(int FrameNum)
         {
-            if (m_OnPauseDelegate != null) m_OnPauseDelegate(a);
+            if (m_OnPauseDelegate != null) m_OnPauseDelegate(FrameNum);
         }
 
-        public void OnFrameWithObject(int a)
+        public void OnFrameWithObject(int frame)
         {
-            if (m_OnFrameWithObjectDelegate != null) m_OnFrameWithObjectDelegate(a);
+            if (m_OnFrameWithObjectDelegate != null) m_OnFrameWithObjectDelegate(frame);
         }
 
-        public void OnCurrentFrameChanged(int a)
+        public void OnCurrentFrameChanged(int frame)
         {
-            if (m_OnCurrentFrameChangedDelegate != null) m_OnCurrentFrameChangedDelegate(a);
+            if (m_OnCurrentFrameChangedDelegate != null) m_OnCurrentFrameChangedDelegate(frame);
         }
 
         internal _IFBPlayerEvents_SinkHelper()
