@@ -62,15 +62,15 @@ namespace RendaTra
         {
             System.Runtime.InteropServices.ComTypes.IConnectionPoint pCP;
 
-            Guid g = new Guid(new byte[]{
+            Guid eventInterfaceId = new Guid(new byte[]{
             0x2b, 0x7f, 0xe2, 0xc7,
             0x3b, 0x9b,
             0xe4, 0x42,
             0xa2, 0x83, 0xde, 0x04,
             0x30, 0xe0, 0xed, 0x7e,
             });
-            m_ConnectionPointContainer.FindConnectionPoint(ref g, out pCP);
-            m_ConnectionPoint = (System.Runtime.InteropServices.ComTypes.IConnectionPoint)pCP;
+            m_ConnectionPointContainer.FindConnectionPoint(ref eventInterfaceId, out pCP);
+            m_ConnectionPoint = pCP;
 
             m_aEventSinkHelpers = new System.Collections.ArrayList();
         }
@@ -127,7 +127,7 @@ namespace RendaTra
                         // calls Init again and looks up a fresh connection point.
                         if (cnt == 1)
                         {
-                            System.Runtime.InteropServices.Marshal.ReleaseComObject((object)m_ConnectionPoint);
+                            System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
                             m_ConnectionPoint = null;
                             // With the list null, later removes return at once and the next add
                             // rebuilds the list in Init.
@@ -183,7 +183,7 @@ namespace RendaTra
                         m_ConnectionPoint.Unadvise(rcwHelper.m_dwCookie);
                         if (cnt == 1)
                         {
-                            System.Runtime.InteropServices.Marshal.ReleaseComObject((object)m_ConnectionPoint);
+                            System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
                             m_ConnectionPoint = null;
                             m_aEventSinkHelpers = null;
                         }
@@ -236,7 +236,7 @@ namespace RendaTra
                         m_ConnectionPoint.Unadvise(rcwHelper.m_dwCookie);
                         if (cnt == 1)
                         {
-                            System.Runtime.InteropServices.Marshal.ReleaseComObject((object)m_ConnectionPoint);
+                            System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
                             m_ConnectionPoint = null;
                             m_aEventSinkHelpers = null;
                         }
@@ -289,7 +289,7 @@ namespace RendaTra
                         m_ConnectionPoint.Unadvise(rcwHelper.m_dwCookie);
                         if (cnt == 1)
                         {
-                            System.Runtime.InteropServices.Marshal.ReleaseComObject((object)m_ConnectionPoint);
+                            System.Runtime.InteropServices.Marshal.ReleaseComObject(m_ConnectionPoint);
                             m_ConnectionPoint = null;
                             m_aEventSinkHelpers = null;
                         }
