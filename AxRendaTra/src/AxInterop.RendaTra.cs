@@ -1090,8 +1090,7 @@ namespace AxRendaTra
 			{
 				throw new AxHost.InvalidActiveXStateException("GetMovieLengthFromFile", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int result = this.ocx.GetMovieLengthFromFile(filename);
-			return result;
+			return this.ocx.GetMovieLengthFromFile(filename);
 		}
 
 		/// <summary>
@@ -1105,8 +1104,7 @@ namespace AxRendaTra
 			}
 			realtime_value = 0;
 			realtime_zone = 0;
-			bool result = this.ocx.GetFrameRealTime(frameNum, out realtime_value, out realtime_zone);
-			return result;
+			return this.ocx.GetFrameRealTime(frameNum, out realtime_value, out realtime_zone);
 		}
 
 		public virtual bool GotoFrameRealTime(long realtime_value)
@@ -1115,8 +1113,7 @@ namespace AxRendaTra
 			{
 				throw new AxHost.InvalidActiveXStateException("GotoFrameRealTime", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool result = this.ocx.GotoFrameRealTime(realtime_value);
-			return result;
+			return this.ocx.GotoFrameRealTime(realtime_value);
 		}
 
 		public virtual bool GetRealTimeZone(out int zone, out int daylight)
@@ -1127,8 +1124,7 @@ namespace AxRendaTra
 			}
 			zone = 0;
 			daylight = 0;
-			bool result = this.ocx.GetRealTimeZone(out zone, out daylight);
-			return result;
+			return this.ocx.GetRealTimeZone(out zone, out daylight);
 		}
 
 		public virtual void SetPlayerWindow(int hWND)
@@ -1146,8 +1142,7 @@ namespace AxRendaTra
 			{
 				throw new AxHost.InvalidActiveXStateException("GetSDKVersion", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			string result = this.ocx.GetSDKVersion();
-			return result;
+			return this.ocx.GetSDKVersion();
 		}
 
 		public virtual string GetVersion()
@@ -1156,8 +1151,7 @@ namespace AxRendaTra
 			{
 				throw new AxHost.InvalidActiveXStateException("GetVersion", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			string result = this.ocx.GetVersion();
-			return result;
+			return this.ocx.GetVersion();
 		}
 
 		public virtual void CreatePlayerWindow(int parentWindow)
@@ -1175,8 +1169,7 @@ namespace AxRendaTra
 			{
 				throw new AxHost.InvalidActiveXStateException("CopyCurrentFrameBitmap", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool result = this.ocx.CopyCurrentFrameBitmap(hDC);
-			return result;
+			return this.ocx.CopyCurrentFrameBitmap(hDC);
 		}
 
 		public virtual bool GotoMarkerID(int iD)
@@ -1185,8 +1178,7 @@ namespace AxRendaTra
 			{
 				throw new AxHost.InvalidActiveXStateException("GotoMarkerID", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool result = this.ocx.GotoMarkerID(iD);
-			return result;
+			return this.ocx.GotoMarkerID(iD);
 		}
 
 		public virtual int GetMarkerID(int index)
@@ -1195,8 +1187,7 @@ namespace AxRendaTra
 			{
 				throw new AxHost.InvalidActiveXStateException("GetMarkerID", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int result = this.ocx.GetMarkerID(index);
-			return result;
+			return this.ocx.GetMarkerID(index);
 		}
 
 		public virtual void UpdateSize()
@@ -1262,8 +1253,7 @@ namespace AxRendaTra
 			{
 				throw new AxHost.InvalidActiveXStateException("GetMarkerText", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			string result = this.ocx.GetMarkerText(index);
-			return result;
+			return this.ocx.GetMarkerText(index);
 		}
 
 		public virtual void GotoMarker(string text)
@@ -1290,8 +1280,7 @@ namespace AxRendaTra
 			{
 				throw new AxHost.InvalidActiveXStateException("FrameWithMarker", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool result = this.ocx.FrameWithMarker(frameNum);
-			return result;
+			return this.ocx.FrameWithMarker(frameNum);
 		}
 
 		public virtual bool FrameWithPause(int frameNum)
@@ -1300,8 +1289,7 @@ namespace AxRendaTra
 			{
 				throw new AxHost.InvalidActiveXStateException("FrameWithPause", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool result = this.ocx.FrameWithPause(frameNum);
-			return result;
+			return this.ocx.FrameWithPause(frameNum);
 		}
 
 		public virtual string GetFrameMarkerText(int frameNum)
@@ -1310,8 +1298,7 @@ namespace AxRendaTra
 			{
 				throw new AxHost.InvalidActiveXStateException("GetFrameMarkerText", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			string result = this.ocx.GetFrameMarkerText(frameNum);
-			return result;
+			return this.ocx.GetFrameMarkerText(frameNum);
 		}
 
 		public virtual int GetMarkerFrameNum(int markerNum)
@@ -1320,8 +1307,7 @@ namespace AxRendaTra
 			{
 				throw new AxHost.InvalidActiveXStateException("GetMarkerFrameNum", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int result = this.ocx.GetMarkerFrameNum(markerNum);
-			return result;
+			return this.ocx.GetMarkerFrameNum(markerNum);
 		}
 
 		public virtual void SetUserPause(int frameNum, int pauseID)
@@ -1357,8 +1343,7 @@ namespace AxRendaTra
 			{
 				throw new AxHost.InvalidActiveXStateException("FrameWithUserPause", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool result = this.ocx.FrameWithUserPause(frameNum);
-			return result;
+			return this.ocx.FrameWithUserPause(frameNum);
 		}
 
 		public virtual int GetFrameUserPauseId(int frameNum)
@@ -1367,8 +1352,7 @@ namespace AxRendaTra
 			{
 				throw new AxHost.InvalidActiveXStateException("GetFrameUserPauseId", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			int result = this.ocx.GetFrameUserPauseId(frameNum);
-			return result;
+			return this.ocx.GetFrameUserPauseId(frameNum);
 		}
 
 		public virtual bool LoadFile()
@@ -1377,8 +1361,7 @@ namespace AxRendaTra
 			{
 				throw new AxHost.InvalidActiveXStateException("LoadFile", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool result = this.ocx.LoadFile();
-			return result;
+			return this.ocx.LoadFile();
 		}
 
 		public virtual bool Play()
@@ -1387,8 +1370,7 @@ namespace AxRendaTra
 			{
 				throw new AxHost.InvalidActiveXStateException("Play", AxHost.ActiveXInvokeKind.MethodInvoke);
 			}
-			bool result = this.ocx.Play();
-			return result;
+			return this.ocx.Play();
 		}
 
 		public virtual void FirstFrame()
