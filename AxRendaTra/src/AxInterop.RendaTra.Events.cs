@@ -130,22 +130,22 @@ namespace AxRendaTra
     }
     
     /// <summary>
-    ///OnLoading Event Arguments
+    ///OnLoading Event Handler
     ///</summary>
     public delegate void _IFBPlayerEvents_OnLoadingEventHandler(object sender, _IFBPlayerEvents_OnLoadingEvent e);
     
     /// <summary>
-    ///OnPause Event Arguments
+    ///OnPause Event Handler
     ///</summary>
     public delegate void _IFBPlayerEvents_OnPauseEventHandler(object sender, _IFBPlayerEvents_OnPauseEvent e);
     
     /// <summary>
-    ///OnFrameWithObject Event Arguments
+    ///OnFrameWithObject Event Handler
     ///</summary>
     public delegate void _IFBPlayerEvents_OnFrameWithObjectEventHandler(object sender, _IFBPlayerEvents_OnFrameWithObjectEvent e);
     
     /// <summary>
-    ///OnCurrentFrameChanged Event Arguments
+    ///OnCurrentFrameChanged Event Handler
     ///</summary>
     public delegate void _IFBPlayerEvents_OnCurrentFrameChangedEventHandler(object sender, _IFBPlayerEvents_OnCurrentFrameChangedEvent e);
 }
