@@ -54,16 +54,16 @@ Partial Class MainForm
         Me.lblSoundSource = New System.Windows.Forms.Label()
         Me.cbDevices = New System.Windows.Forms.ComboBox()
         Me.lblSoundDevice = New System.Windows.Forms.Label()
-        Me.groupBox1 = New System.Windows.Forms.GroupBox()
+        Me.gbRecordingOptions = New System.Windows.Forms.GroupBox()
         Me.chkAddWndToList = New System.Windows.Forms.CheckBox()
         Me.cmbMonitor = New System.Windows.Forms.ComboBox()
-        Me.label3 = New System.Windows.Forms.Label()
-        Me.label2 = New System.Windows.Forms.Label()
+        Me.lblMonitor = New System.Windows.Forms.Label()
+        Me.lblFrameRate = New System.Windows.Forms.Label()
         Me.nudFrameRate = New System.Windows.Forms.NumericUpDown()
         Me.chkDisableHardwareAcceleration = New System.Windows.Forms.CheckBox()
         Me.chkMouseVisible = New System.Windows.Forms.CheckBox()
         Me.btnRegion = New System.Windows.Forms.Button()
-        Me.label1 = New System.Windows.Forms.Label()
+        Me.lblRecordMode = New System.Windows.Forms.Label()
         Me.cbRecordMode = New System.Windows.Forms.ComboBox()
         Me.tSoundInput = New System.Windows.Forms.Timer(Me.components)
         Me.saveFileDialog = New System.Windows.Forms.SaveFileDialog()
@@ -74,7 +74,7 @@ Partial Class MainForm
         CType(Me.axFBRecorder, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.gbRecording.SuspendLayout()
         Me.gbSound.SuspendLayout()
-        Me.groupBox1.SuspendLayout()
+        Me.gbRecordingOptions.SuspendLayout()
         CType(Me.nudFrameRate, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
@@ -345,24 +345,24 @@ Partial Class MainForm
         Me.lblSoundDevice.TabIndex = 2
         Me.lblSoundDevice.Text = "Sound Device:"
         '
-        'groupBox1
+        'gbRecordingOptions
         '
-        Me.groupBox1.Controls.Add(Me.chkAddWndToList)
-        Me.groupBox1.Controls.Add(Me.cmbMonitor)
-        Me.groupBox1.Controls.Add(Me.label3)
-        Me.groupBox1.Controls.Add(Me.label2)
-        Me.groupBox1.Controls.Add(Me.nudFrameRate)
-        Me.groupBox1.Controls.Add(Me.chkDisableHardwareAcceleration)
-        Me.groupBox1.Controls.Add(Me.chkMouseVisible)
-        Me.groupBox1.Controls.Add(Me.btnRegion)
-        Me.groupBox1.Controls.Add(Me.label1)
-        Me.groupBox1.Controls.Add(Me.cbRecordMode)
-        Me.groupBox1.Location = New System.Drawing.Point(9, 142)
-        Me.groupBox1.Name = "groupBox1"
-        Me.groupBox1.Size = New System.Drawing.Size(332, 121)
-        Me.groupBox1.TabIndex = 2
-        Me.groupBox1.TabStop = False
-        Me.groupBox1.Text = "Recording Options"
+        Me.gbRecordingOptions.Controls.Add(Me.chkAddWndToList)
+        Me.gbRecordingOptions.Controls.Add(Me.cmbMonitor)
+        Me.gbRecordingOptions.Controls.Add(Me.lblMonitor)
+        Me.gbRecordingOptions.Controls.Add(Me.lblFrameRate)
+        Me.gbRecordingOptions.Controls.Add(Me.nudFrameRate)
+        Me.gbRecordingOptions.Controls.Add(Me.chkDisableHardwareAcceleration)
+        Me.gbRecordingOptions.Controls.Add(Me.chkMouseVisible)
+        Me.gbRecordingOptions.Controls.Add(Me.btnRegion)
+        Me.gbRecordingOptions.Controls.Add(Me.lblRecordMode)
+        Me.gbRecordingOptions.Controls.Add(Me.cbRecordMode)
+        Me.gbRecordingOptions.Location = New System.Drawing.Point(9, 142)
+        Me.gbRecordingOptions.Name = "gbRecordingOptions"
+        Me.gbRecordingOptions.Size = New System.Drawing.Size(332, 121)
+        Me.gbRecordingOptions.TabIndex = 2
+        Me.gbRecordingOptions.TabStop = False
+        Me.gbRecordingOptions.Text = "Recording Options"
         '
         'chkAddWndToList
         '
@@ -383,23 +383,23 @@ Partial Class MainForm
         Me.cmbMonitor.Size = New System.Drawing.Size(57, 21)
         Me.cmbMonitor.TabIndex = 9
         '
-        'label3
+        'lblMonitor
         '
-        Me.label3.AutoSize = True
-        Me.label3.Location = New System.Drawing.Point(185, 94)
-        Me.label3.Name = "label3"
-        Me.label3.Size = New System.Drawing.Size(45, 13)
-        Me.label3.TabIndex = 8
-        Me.label3.Text = "Monitor:"
+        Me.lblMonitor.AutoSize = True
+        Me.lblMonitor.Location = New System.Drawing.Point(185, 94)
+        Me.lblMonitor.Name = "lblMonitor"
+        Me.lblMonitor.Size = New System.Drawing.Size(45, 13)
+        Me.lblMonitor.TabIndex = 8
+        Me.lblMonitor.Text = "Monitor:"
         '
-        'label2
+        'lblFrameRate
         '
-        Me.label2.AutoSize = True
-        Me.label2.Location = New System.Drawing.Point(6, 94)
-        Me.label2.Name = "label2"
-        Me.label2.Size = New System.Drawing.Size(65, 13)
-        Me.label2.TabIndex = 6
-        Me.label2.Text = "Frame Rate:"
+        Me.lblFrameRate.AutoSize = True
+        Me.lblFrameRate.Location = New System.Drawing.Point(6, 94)
+        Me.lblFrameRate.Name = "lblFrameRate"
+        Me.lblFrameRate.Size = New System.Drawing.Size(65, 13)
+        Me.lblFrameRate.TabIndex = 6
+        Me.lblFrameRate.Text = "Frame Rate:"
         '
         'nudFrameRate
         '
@@ -440,14 +440,14 @@ Partial Class MainForm
         Me.btnRegion.Text = "Region"
         Me.btnRegion.UseVisualStyleBackColor = True
         '
-        'label1
+        'lblRecordMode
         '
-        Me.label1.AutoSize = True
-        Me.label1.Location = New System.Drawing.Point(6, 22)
-        Me.label1.Name = "label1"
-        Me.label1.Size = New System.Drawing.Size(75, 13)
-        Me.label1.TabIndex = 0
-        Me.label1.Text = "Record Mode:"
+        Me.lblRecordMode.AutoSize = True
+        Me.lblRecordMode.Location = New System.Drawing.Point(6, 22)
+        Me.lblRecordMode.Name = "lblRecordMode"
+        Me.lblRecordMode.Size = New System.Drawing.Size(75, 13)
+        Me.lblRecordMode.TabIndex = 0
+        Me.lblRecordMode.Text = "Record Mode:"
         '
         'cbRecordMode
         '
@@ -494,7 +494,7 @@ Partial Class MainForm
         Me.Controls.Add(Me.btnMute)
         Me.Controls.Add(Me.gbSound)
         Me.Controls.Add(Me.pbSoundInput)
-        Me.Controls.Add(Me.groupBox1)
+        Me.Controls.Add(Me.gbRecordingOptions)
         Me.Controls.Add(Me.axFBRecorder)
         Me.Controls.Add(Me.gbDriver)
         Me.Controls.Add(Me.tbStatus)
@@ -517,8 +517,8 @@ Partial Class MainForm
         Me.gbRecording.ResumeLayout(False)
         Me.gbSound.ResumeLayout(False)
         Me.gbSound.PerformLayout()
-        Me.groupBox1.ResumeLayout(False)
-        Me.groupBox1.PerformLayout()
+        Me.gbRecordingOptions.ResumeLayout(False)
+        Me.gbRecordingOptions.PerformLayout()
         CType(Me.nudFrameRate, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()
@@ -536,16 +536,16 @@ Partial Class MainForm
     Private WithEvents lblSoundSource As System.Windows.Forms.Label
     Private WithEvents cbDevices As System.Windows.Forms.ComboBox
     Private WithEvents lblSoundDevice As System.Windows.Forms.Label
-    Private WithEvents groupBox1 As System.Windows.Forms.GroupBox
+    Private WithEvents gbRecordingOptions As System.Windows.Forms.GroupBox
     Private WithEvents chkAddWndToList As System.Windows.Forms.CheckBox
     Private WithEvents cmbMonitor As System.Windows.Forms.ComboBox
-    Private WithEvents label3 As System.Windows.Forms.Label
-    Private WithEvents label2 As System.Windows.Forms.Label
+    Private WithEvents lblMonitor As System.Windows.Forms.Label
+    Private WithEvents lblFrameRate As System.Windows.Forms.Label
     Private WithEvents nudFrameRate As System.Windows.Forms.NumericUpDown
     Private WithEvents chkDisableHardwareAcceleration As System.Windows.Forms.CheckBox
     Private WithEvents chkMouseVisible As System.Windows.Forms.CheckBox
     Private WithEvents btnRegion As System.Windows.Forms.Button
-    Private WithEvents label1 As System.Windows.Forms.Label
+    Private WithEvents lblRecordMode As System.Windows.Forms.Label
     Private WithEvents cbRecordMode As System.Windows.Forms.ComboBox
     Private WithEvents tSoundInput As System.Windows.Forms.Timer
     Private WithEvents saveFileDialog As System.Windows.Forms.SaveFileDialog
