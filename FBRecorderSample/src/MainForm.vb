@@ -104,7 +104,7 @@ Public Partial Class MainForm
     ''' Opens, appends to and closes samplelog.txt in the current directory for every line. This
     ''' per-line cost is what the File Log warning refers to.
     ''' </summary>
-    Private Sub fblog_LogInfo(ByVal logstr As System.String) Handles recorderLog.LogInfo
+    Private Sub recorderLog_LogInfo(ByVal logstr As System.String) Handles recorderLog.LogInfo
         If chkFileLog.Checked Then
             Using w As StreamWriter = File.AppendText("samplelog.txt")
                 w.WriteLine(logstr)
@@ -154,8 +154,8 @@ Public Partial Class MainForm
             If (chkAddWndToList.Checked) Then
                 ' ToInt32 throws OverflowException for a handle above the Int32 range. The catch
                 ' below then logs the error and Start is not called.
-                Dim b As Boolean = axFBRecorder.AddWndToList(Me.Handle.ToInt32())
-                LogInfo("axFBRecorder.AddWndToList returned: " + b.ToString())
+                Dim added As Boolean = axFBRecorder.AddWndToList(Me.Handle.ToInt32())
+                LogInfo("axFBRecorder.AddWndToList returned: " + added.ToString())
             End If
             If Not axFBRecorder.Start() Then
                 LogError("axFBRecorder.Start failed")
@@ -268,20 +268,20 @@ Public Partial Class MainForm
 
     Private Sub btnInstall_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnInstall.Click
         Dim result As String
-        Dim i As Integer
+        Dim packed As Integer
 
         Try
             LogInfo("btnInstall_Click")
             ' InstallDriver returns a packed value and only its high 16 bits are read here. 0 or 2
             ' means installed, 1 means installed but a reboot is needed, 3 means failed, and 4096
             ' means the driver was refused and not installed.
-            i = CInt(axFBRecorder.InstallDriver)
+            packed = CInt(axFBRecorder.InstallDriver)
 
-            If HiWord(i) = 1 Then
+            If HiWord(packed) = 1 Then
                 MessageBox.Show("Successfully installed, but PC needs to be rebooted for the driver to be fully operational.", "Driver installation.")
-            ElseIf HiWord(i) = 2 Or HiWord(i) = 0 Then
+            ElseIf HiWord(packed) = 2 Or HiWord(packed) = 0 Then
                 MessageBox.Show("Successfully installed.", "Driver installation.")
-            ElseIf HiWord(i) = 4096 Then
+            ElseIf HiWord(packed) = 4096 Then
                 result = "WARNING - your PC has the ASUS Enhanced Display Driver installed." + vbCrLf
                 result += "This software is known to cause severe system instability when the BB" + vbCrLf
                 result += "FlashBack capture driver is installed on the same PC." + vbCrLf
@@ -292,13 +292,13 @@ Public Partial Class MainForm
                 result += "usually offers performance advantages over alternative methods of" + vbCrLf
                 result += "recording."
                 MessageBox.Show(result, "Driver installation", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            ElseIf HiWord(i) = 3 Then
+            ElseIf HiWord(packed) = 3 Then
                 MessageBox.Show("Installation failed", "Driver installation", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
 
             ' Only codes 0 to 2 switch the buttons to the installed state. Code 3, 4096 or any
             ' other value leaves Install enabled so it can be tried again.
-            If HiWord(i) >= 0 And HiWord(i) <= 2 Then
+            If HiWord(packed) >= 0 And HiWord(packed) <= 2 Then
                 SetInstallUI(1)
             End If
         Catch ex As Exception
@@ -308,24 +308,24 @@ Public Partial Class MainForm
     End Sub
 
     Private Sub btnUninstall_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnUninstall.Click
-        Dim i As Integer
+        Dim packed As Integer
         Try
             LogInfo("btnUninstall_Click")
-            i = CInt(axFBRecorder.UninstallDriver())
+            packed = CInt(axFBRecorder.UninstallDriver())
 
-            If HiWord(i) = 1 Then
+            If HiWord(packed) = 1 Then
                 MessageBox.Show("Successfully uninstalled, but PC needs to be rebooted for the process to be completed.", "Driver installation.")
-            ElseIf HiWord(i) = 2 Or HiWord(i) = 0 Then
+            ElseIf HiWord(packed) = 2 Or HiWord(packed) = 0 Then
                 MessageBox.Show("Successfully uninstalled.", "Driver installation.")
-            ElseIf HiWord(i) = 3 Then
+            ElseIf HiWord(packed) = 3 Then
                 MessageBox.Show("Uninstall failed", "Driver installation", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
 
             ' Logs the whole packed value, including the low word that the checks above ignore.
-            LogInfo("axFBRecorder.UninstallDriver returned " + i.ToString())
+            LogInfo("axFBRecorder.UninstallDriver returned " + packed.ToString())
 
             ' Same rule as for install: only codes 0 to 2 mark the driver as removed.
-            If HiWord(i) >= 0 And HiWord(i) <= 2 Then
+            If HiWord(packed) >= 0 And HiWord(packed) <= 2 Then
                 SetInstallUI(2)
             End If
         Catch ex As Exception
@@ -657,9 +657,9 @@ Public Partial Class MainForm
     ''' because the timer stops updating it.
     ''' </summary>
     Private Sub UpdateSoundInput()
-        Dim b As Boolean = chkRecordSound.Checked
-        axFBRecorder.EnableSoundInputQuery = b
-        If Not b Then
+        Dim recordSound As Boolean = chkRecordSound.Checked
+        axFBRecorder.EnableSoundInputQuery = recordSound
+        If Not recordSound Then
             pbSoundInput.Value = 0
         End If
     End Sub
