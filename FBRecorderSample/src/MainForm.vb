@@ -275,7 +275,7 @@ Public Partial Class MainForm
             ' InstallDriver returns a packed value and only its high 16 bits are read here. 0 or 2
             ' means installed, 1 means installed but a reboot is needed, 3 means failed, and 4096
             ' means the driver was refused and not installed.
-            packed = CInt(axFBRecorder.InstallDriver)
+            packed = axFBRecorder.InstallDriver
 
             If HiWord(packed) = 1 Then
                 MessageBox.Show("Successfully installed, but PC needs to be rebooted for the driver to be fully operational.", "Driver installation.")
@@ -311,7 +311,7 @@ Public Partial Class MainForm
         Dim packed As Integer
         Try
             LogInfo("btnUninstall_Click")
-            packed = CInt(axFBRecorder.UninstallDriver())
+            packed = axFBRecorder.UninstallDriver()
 
             If HiWord(packed) = 1 Then
                 MessageBox.Show("Successfully uninstalled, but PC needs to be rebooted for the process to be completed.", "Driver installation.")
@@ -367,7 +367,7 @@ Public Partial Class MainForm
                 ' nudFrameRate keeps the default range of 0 to 100, and a FramesPerSec outside it
                 ' makes this assignment throw. Inside the range, the value-changed handler writes
                 ' the same value back.
-                nudFrameRate.Value = CDec(axFBRecorder.FramesPerSec)
+                nudFrameRate.Value = axFBRecorder.FramesPerSec
             Case "VistaRecordDualSources"
                 chkRecordDualSource.Checked = axFBRecorder.VistaRecordDualSources
         End Select
