@@ -67,7 +67,7 @@ Public Partial Class MainForm
             ' again.
             cmbMonitor.SelectedIndex = axFBRecorder.GetCurrentMonitor()
 
-            If Me.IsVista Then
+            If Me.IsVistaOrLater Then
                 cbRecordMode.SelectedIndex = 2
             End If
 
@@ -141,7 +141,7 @@ Public Partial Class MainForm
     ''' <summary>
     ''' True for every Windows version with major number 6 or above, not only Vista.
     ''' </summary>
-    Private ReadOnly Property IsVista() As Boolean
+    Private ReadOnly Property IsVistaOrLater() As Boolean
         Get
             Return Environment.OSVersion.Version.Major >= 6
         End Get
@@ -392,7 +392,7 @@ Public Partial Class MainForm
                 axFBRecorder.RecordMode = 1
             Case 1
                 axFBRecorder.RecordMode = 0
-                If Me.IsVista Then
+                If Me.IsVistaOrLater Then
                     MessageBox.Show("DirectX recording mode is not supported by FB SDK on Vista.")
                     ' Setting the index inside this handler runs the handler again with index 2,
                     ' which applies GDI mode.
@@ -444,9 +444,9 @@ Public Partial Class MainForm
     ''' repeated device name is added again.
     ''' </summary>
     Private Sub FillSoundSourceList()
-        LogInfo("FillSoundSourceList IsVista: " + IsVista.ToString())
+        LogInfo("FillSoundSourceList IsVista: " + IsVistaOrLater.ToString())
 
-        If IsVista Then
+        If IsVistaOrLater Then
             Dim vistaSoundSourcesCount As Integer = axFBRecorder.VistaSoundSourcesCount
             LogInfo("vistaSoundSourcesCount: " + vistaSoundSourcesCount.ToString())
 
@@ -525,7 +525,7 @@ Public Partial Class MainForm
                 LogInfo("SoundSource: " + s.ToString())
                 If s.deviceName = deviceName Then
                     Dim ok As Boolean = True
-                    If Me.IsVista Then
+                    If Me.IsVistaOrLater Then
                         LogInfo("chkRecordDualSource.Checked: " + _
                         chkRecordDualSource.Checked.ToString())
                         LogInfo("s.waveID: " + s.waveID.ToString())
@@ -554,7 +554,7 @@ Public Partial Class MainForm
         lblMic.Enabled = chkRecordDualSource.Checked
         cbMic.Enabled = chkRecordDualSource.Checked
 
-        If (Me.IsVista And chkRecordDualSource.Checked) Then
+        If (Me.IsVistaOrLater And chkRecordDualSource.Checked) Then
             For Each s As SoundSource In soundSources
                 LogInfo("SoundSource: " + s.ToString())
                 ' Only entries whose componentType equals 4099 are offered as microphones.
@@ -578,7 +578,7 @@ Public Partial Class MainForm
 
         If Not s Is Nothing Then
             LogInfo("SoundSource: " + s.ToString())
-            If Me.IsVista Then
+            If Me.IsVistaOrLater Then
                 LogInfo("s.waveID: " + s.waveID.ToString())
                 ' A waveID of -1 entry is selected by its full name, and any other entry by
                 ' waveID.
@@ -635,13 +635,13 @@ Public Partial Class MainForm
         LogInfo("UpdateSoundPanel")
         Dim recordSound As Boolean = chkRecordSound.Checked
 
-        chkRecordDualSource.Enabled = recordSound And Me.IsVista
+        chkRecordDualSource.Enabled = recordSound And Me.IsVistaOrLater
         lblSoundDevice.Enabled = recordSound
         lblSoundSource.Enabled = recordSound
         axFBRecorder.RecordSound = recordSound
         ' The microphone choice is enabled only when sound recording is on, the major version is 6
         ' or above, and dual source is checked.
-        cbMic.Enabled = recordSound And Me.IsVista And chkRecordDualSource.Checked
+        cbMic.Enabled = recordSound And Me.IsVistaOrLater And chkRecordDualSource.Checked
         lblMic.Enabled = cbMic.Enabled
         cbSoundSource.Enabled = recordSound
         cbDevices.Enabled = recordSound
@@ -692,7 +692,7 @@ Public Partial Class MainForm
     Private Sub btnMute_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnMute.Click
         Dim  s As SoundSource = cbSoundSource.SelectedItem
         If Not s Is nothing Then
-            If Me.IsVista Then
+            If Me.IsVistaOrLater Then
                 axFBRecorder.SetVistaSoundVolumeValue(s.waveID, 0)
             Else
                 axFBRecorder.SetSoundLineVolume(s.soundDeviceId, s.lineID, 0)
