@@ -31,13 +31,13 @@ Partial Class MainForm
         Me.miDelete = New System.Windows.Forms.MenuItem
         Me.miFile = New System.Windows.Forms.MenuItem
         Me.miSave = New System.Windows.Forms.MenuItem
-        Me.menuItem5 = New System.Windows.Forms.MenuItem
+        Me.miSeparator = New System.Windows.Forms.MenuItem
         Me.miExit = New System.Windows.Forms.MenuItem
         Me.openFileDialog = New System.Windows.Forms.OpenFileDialog
         Me.saveFileDialog = New System.Windows.Forms.SaveFileDialog
         Me.lbFiles = New System.Windows.Forms.ListBox
-        Me.mainMenu1 = New System.Windows.Forms.MainMenu(Me.components)
-        Me.MenuItem1 = New System.Windows.Forms.MenuItem
+        Me.mainMenu = New System.Windows.Forms.MainMenu(Me.components)
+        Me.miHelp = New System.Windows.Forms.MenuItem
         Me.miAbout = New System.Windows.Forms.MenuItem
         Me.SuspendLayout()
         '
@@ -85,7 +85,7 @@ Partial Class MainForm
         'miFile
         '
         Me.miFile.Index = 0
-        Me.miFile.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.miOpen, Me.miClose, Me.miSave, Me.menuItem5, Me.miExit})
+        Me.miFile.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.miOpen, Me.miClose, Me.miSave, Me.miSeparator, Me.miExit})
         Me.miFile.Text = "File"
         '
         'miSave
@@ -93,10 +93,10 @@ Partial Class MainForm
         Me.miSave.Index = 2
         Me.miSave.Text = "Save"
         '
-        'menuItem5
+        'miSeparator
         '
-        Me.menuItem5.Index = 3
-        Me.menuItem5.Text = "-"
+        Me.miSeparator.Index = 3
+        Me.miSeparator.Text = "-"
         '
         'miExit
         '
@@ -118,15 +118,15 @@ Partial Class MainForm
         Me.lbFiles.Size = New System.Drawing.Size(427, 329)
         Me.lbFiles.TabIndex = 1
         '
-        'mainMenu1
+        'mainMenu
         '
-        Me.mainMenu1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.miFile, Me.miEditGroup, Me.MenuItem1})
+        Me.mainMenu.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.miFile, Me.miEditGroup, Me.miHelp})
         '
-        'MenuItem1
+        'miHelp
         '
-        Me.MenuItem1.Index = 2
-        Me.MenuItem1.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.miAbout})
-        Me.MenuItem1.Text = "Help"
+        Me.miHelp.Index = 2
+        Me.miHelp.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.miAbout})
+        Me.miHelp.Text = "Help"
         '
         'miAbout
         '
@@ -139,7 +139,7 @@ Partial Class MainForm
         Me.ClientSize = New System.Drawing.Size(427, 333)
         Me.Controls.Add(Me.lbFiles)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
-        Me.Menu = Me.mainMenu1
+        Me.Menu = Me.mainMenu
         Me.Name = "MainForm"
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "BB FlashBack SDK - VB Visual Studio 2008 Virtual Disk Sample"
@@ -153,15 +153,15 @@ Partial Class MainForm
     Friend WithEvents miEdit As System.Windows.Forms.MenuItem
     Friend WithEvents miDelete As System.Windows.Forms.MenuItem
     Friend WithEvents miSave As System.Windows.Forms.MenuItem
-    Friend WithEvents menuItem5 As System.Windows.Forms.MenuItem
+    Friend WithEvents miSeparator As System.Windows.Forms.MenuItem
     Friend WithEvents miExit As System.Windows.Forms.MenuItem
     Friend WithEvents openFileDialog As System.Windows.Forms.OpenFileDialog
     Friend WithEvents saveFileDialog As System.Windows.Forms.SaveFileDialog
-    Friend WithEvents mainMenu1 As System.Windows.Forms.MainMenu
+    Friend WithEvents mainMenu As System.Windows.Forms.MainMenu
     Friend WithEvents miFile As System.Windows.Forms.MenuItem
     Friend WithEvents miEditGroup As System.Windows.Forms.MenuItem
     Friend WithEvents miClose As System.Windows.Forms.MenuItem
     Friend WithEvents lbFiles As System.Windows.Forms.ListBox
-    Friend WithEvents MenuItem1 As System.Windows.Forms.MenuItem
+    Friend WithEvents miHelp As System.Windows.Forms.MenuItem
     Friend WithEvents miAbout As System.Windows.Forms.MenuItem
 End Class
