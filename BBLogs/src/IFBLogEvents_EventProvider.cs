@@ -3,7 +3,7 @@ namespace BBLogs
 	internal sealed partial class IFBLogEvents_EventProvider
 	{
 		/// <summary>Unadvises every sink still connected (Dispose calls it).</summary>
-		void Finalize()
+		void UnadviseAll()
 		{
 			lock (this)
 			{

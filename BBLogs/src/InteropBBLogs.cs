@@ -323,7 +323,7 @@ namespace BBLogs{
 		// Implementation
 		public void Dispose()
 		{
-			this.Finalize();
+			this.UnadviseAll();
 			GC.SuppressFinalize(this);
 		}
 	}
