@@ -308,7 +308,7 @@ namespace RendaTra
 
         public void Dispose()
         {
-            Finalize();
+            UnadviseAll();
             GC.SuppressFinalize(this);
         }
     }

@@ -4,7 +4,7 @@ namespace RendaTra
 
     /// <summary>
     /// The event provider's other part: its add_/remove_ methods as the events of
-    /// _IFBPlayerEvents_Event, and the Finalize that Dispose calls.
+    /// _IFBPlayerEvents_Event, and the UnadviseAll that Dispose calls.
     /// </summary>
     internal sealed partial class _IFBPlayerEvents_EventProvider
     {
@@ -16,7 +16,7 @@ namespace RendaTra
         /// <summary>
         /// Unadvises every sink still connected and forgets the connection point.
         /// </summary>
-        private void Finalize()
+        private void UnadviseAll()
         {
             lock (this)
             {
