@@ -98,9 +98,9 @@ namespace MidaRa {
         /// </summary>
         public int m_dwCookie;
         
-        public void SetProgressorCaption(string pCaption) {
+        public void SetProgressorCaption(string caption) {
             if ((this.m_SetProgressorCaptionDelegate != null)) {
-                this.m_SetProgressorCaptionDelegate(pCaption);
+                this.m_SetProgressorCaptionDelegate(caption);
               }
         }
         
@@ -117,38 +117,38 @@ namespace MidaRa {
         }
         
         /// <summary>
-        /// RetVal is ref here but out for the handler. When a handler exists it must assign RetVal.
+        /// cancel is ref here but out for the handler. When a handler exists it must assign cancel.
         /// Without one, the value the component passed in goes back unchanged.
         /// </summary>
-        public void ProgressorEvent(int dPercentComplete, int dDirection, ref bool RetVal) {
+        public void ProgressorEvent(int Count, int current, ref bool cancel) {
             if ((this.m_ProgressorEventDelegate != null)) {
-                this.m_ProgressorEventDelegate(dPercentComplete, dDirection, out RetVal);
+                this.m_ProgressorEventDelegate(Count, current, out cancel);
               }
         }
         
         /// <summary>
-        /// RetVal follows the same rule as in ProgressorEvent. Without a handler the component gets
+        /// EventResult follows the rule of cancel in ProgressorEvent. Without a handler the component gets
         /// back the value it passed.
         /// </summary>
-        public void ShowMessage(string sMessage, string sCaption, int dButtonType, ref int RetVal) {
+        public void ShowMessage(string text, string caption, int type, ref int EventResult) {
             if ((this.m_ShowMessageDelegate != null)) {
-                this.m_ShowMessageDelegate(sMessage, sCaption, dButtonType, out RetVal);
+                this.m_ShowMessageDelegate(text, caption, type, out EventResult);
               }
         }
         
-        public void PlayEvent(int FirstFrame, int Direction) {
+        public void PlayEvent(int current, int Count) {
             if ((this.m_PlayEventDelegate != null)) {
-                this.m_PlayEventDelegate(FirstFrame, Direction);
+                this.m_PlayEventDelegate(current, Count);
               }
         }
         
         /// <summary>
-        /// RetVal follows the same rule as in ProgressorEvent. A handler must assign it, and
+        /// DoPause follows the rule of cancel in ProgressorEvent. A handler must assign it, and
         /// without one it keeps its incoming value.
         /// </summary>
-        public void PauseEvent(ref bool RetVal) {
+        public void PauseEvent(ref bool DoPause) {
             if ((this.m_PauseEventDelegate != null)) {
-                this.m_PauseEventDelegate(out RetVal);
+                this.m_PauseEventDelegate(out DoPause);
               }
         }
         
@@ -158,50 +158,50 @@ namespace MidaRa {
               }
         }
         
-        public void OnMouseDown(bool shift, bool ctrl, bool alt, bool rightButton, bool leftButton, bool doubleClick, int x, int y) {
+        public void OnMouseDown(bool mbLeft, bool mbRight, bool mbMiddle, bool ssShift, bool ssAlt, bool ssCtrl, int x, int y) {
             if ((this.m_OnMouseDownDelegate != null)) {
-                this.m_OnMouseDownDelegate(shift, ctrl, alt, rightButton, leftButton, doubleClick, x, y);
+                this.m_OnMouseDownDelegate(mbLeft, mbRight, mbMiddle, ssShift, ssAlt, ssCtrl, x, y);
               }
         }
         
-        public void OnMouseMove(bool shift, bool ctrl, bool alt, int x, int y) {
+        public void OnMouseMove(bool ssShift, bool ssAlt, bool ssCtrl, int x, int y) {
             if ((this.m_OnMouseMoveDelegate != null)) {
-                this.m_OnMouseMoveDelegate(shift, ctrl, alt, x, y);
+                this.m_OnMouseMoveDelegate(ssShift, ssAlt, ssCtrl, x, y);
               }
         }
         
-        public void OnMouseUp(bool shift, bool ctrl, bool alt, bool rightButton, bool leftButton, bool doubleClick, int x, int y) {
+        public void OnMouseUp(bool mbLeft, bool mbRight, bool mbMiddle, bool ssShift, bool ssAlt, bool ssCtrl, int x, int y) {
             if ((this.m_OnMouseUpDelegate != null)) {
-                this.m_OnMouseUpDelegate(shift, ctrl, alt, rightButton, leftButton, doubleClick, x, y);
+                this.m_OnMouseUpDelegate(mbLeft, mbRight, mbMiddle, ssShift, ssAlt, ssCtrl, x, y);
               }
         }
         
         /// <summary>
-        /// Unlike the RetVal methods, xChanged is passed by ref, so the handler sees the incoming
-        /// value and may leave it as it is. Without a handler the result is 0 and xChanged is not
+        /// DontAskChecked is ref for the handler too, not out as above, so the handler sees the incoming
+        /// value and may leave it as it is. Without a handler the result is 0 and DontAskChecked is not
         /// touched.
         /// </summary>
-        public int ShowDialog(string title, string dialogResource, string sNoteName, int dItemCount, ref bool xChanged, bool toggle) {
+        public int ShowDialog(string Title, string text, string CheckboxText, int Options, ref bool DontAskChecked, bool StayOnTop) {
             if ((this.m_ShowDialogDelegate != null)) {
-                return this.m_ShowDialogDelegate(title, dialogResource, sNoteName, dItemCount, ref xChanged, toggle);
+                return this.m_ShowDialogDelegate(Title, text, CheckboxText, Options, ref DontAskChecked, StayOnTop);
               }
             else {
                 return 0;
             }
         }
         
-        public void OnStop(bool reset) {
+        public void OnStop(bool EndOfMovie) {
             if ((this.m_OnStopDelegate != null)) {
-                this.m_OnStopDelegate(reset);
+                this.m_OnStopDelegate(EndOfMovie);
               }
         }
         
         /// <summary>
-        /// RetVal follows the same rule as in ProgressorEvent, and EventId is forwarded unchanged.
+        /// cancel follows the same rule as in ProgressorEvent, and id is forwarded unchanged.
         /// </summary>
-        public void ProgressorEventEx(int dPercentComplete, int dDirection, ref bool RetVal, FBProgressorEventIDs EventId) {
+        public void ProgressorEventEx(int Count, int current, ref bool cancel, FBProgressorEventIDs id) {
             if ((this.m_ProgressorEventExDelegate != null)) {
-                this.m_ProgressorEventExDelegate(dPercentComplete, dDirection, out RetVal, EventId);
+                this.m_ProgressorEventExDelegate(Count, current, out cancel, id);
               }
         }
         
