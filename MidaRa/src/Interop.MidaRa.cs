@@ -33,7 +33,7 @@ namespace MidaRa {
             System.Runtime.InteropServices.ComTypes.IConnectionPoint tmp;
             tmp = null;
             System.Guid tmpGuid;
-            tmpGuid = new System.Guid(new byte[] { 188, 5, 110, 229, 34, 118, 177, 66, 139, 80, 42, 83, 104, 129, 237, 199 });
+            tmpGuid = typeof(IFBMovieEvents).GUID;
             // A failed lookup surfaces as an exception, and m_ConnectionPoint and the list then
             // stay unset.
             this.m_ConnectionPointContainer.FindConnectionPoint(ref tmpGuid, out tmp);
@@ -241,7 +241,7 @@ namespace MidaRa {
             System.Guid tmpGuid;
             // The GUID picks which outgoing interface's connection point FindConnectionPoint
             // returns. The helpers advised on that point implement IFBEditorEvents.
-            tmpGuid = new System.Guid(new byte[] { 127, 93, 186, 245, 102, 195, 150, 64, 152, 224, 39, 250, 209, 148, 102, 131 });
+            tmpGuid = typeof(IFBEditorEvents).GUID;
             // The interop signature turns a failed lookup into an exception. The add that
             // triggered Init then fails before any helper is created.
             this.m_ConnectionPointContainer.FindConnectionPoint(ref tmpGuid, out tmp);
