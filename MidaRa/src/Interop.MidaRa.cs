@@ -37,7 +37,7 @@ namespace MidaRa {
             // A failed lookup surfaces as an exception, and m_ConnectionPoint and the list then
             // stay unset.
             this.m_ConnectionPointContainer.FindConnectionPoint(ref tmpGuid, out tmp);
-            this.m_ConnectionPoint = ((System.Runtime.InteropServices.ComTypes.IConnectionPoint)(tmp));
+            this.m_ConnectionPoint = tmp;
             this.m_aEventSinkHelpers = new ArrayList();
         }
         
@@ -245,7 +245,7 @@ namespace MidaRa {
             // The interop signature turns a failed lookup into an exception. The add that
             // triggered Init then fails before any helper is created.
             this.m_ConnectionPointContainer.FindConnectionPoint(ref tmpGuid, out tmp);
-            this.m_ConnectionPoint = ((System.Runtime.InteropServices.ComTypes.IConnectionPoint)(tmp));
+            this.m_ConnectionPoint = tmp;
             // Init runs only while m_ConnectionPoint is null. The shown code pairs that state with
             // a null list, so replacing the list drops no registrations.
             this.m_aEventSinkHelpers = new ArrayList();
@@ -305,7 +305,7 @@ namespace MidaRa {
                             // delegate built from the same method and instance matches the stored
                             // one.
                             if (((sinkHelper.m_SetProgressorCaptionDelegate != null) 
-                                        && (((System.Delegate)(sinkHelper.m_SetProgressorCaptionDelegate)).Equals(value) == true))) {
+                                        && (sinkHelper.m_SetProgressorCaptionDelegate.Equals(value)))) {
                                 // The helper leaves the list before Unadvise runs. If Unadvise
                                 // throws, the list no longer holds the helper, and its cookie is
                                 // kept nowhere else.
@@ -380,7 +380,7 @@ namespace MidaRa {
                             IFBEditorEvents_SinkHelper sinkHelper;
                             sinkHelper = ((IFBEditorEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
                             if (((sinkHelper.m_GetProgressorCaptionDelegate != null) 
-                                        && (((System.Delegate)(sinkHelper.m_GetProgressorCaptionDelegate)).Equals(value) == true))) {
+                                        && (sinkHelper.m_GetProgressorCaptionDelegate.Equals(value)))) {
                                 this.m_aEventSinkHelpers.RemoveAt(i);
                                 this.m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
                                 if ((helperCount == 1)) {
@@ -443,7 +443,7 @@ namespace MidaRa {
                             IFBEditorEvents_SinkHelper sinkHelper;
                             sinkHelper = ((IFBEditorEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
                             if (((sinkHelper.m_ProgressorEventDelegate != null) 
-                                        && (((System.Delegate)(sinkHelper.m_ProgressorEventDelegate)).Equals(value) == true))) {
+                                        && (sinkHelper.m_ProgressorEventDelegate.Equals(value)))) {
                                 this.m_aEventSinkHelpers.RemoveAt(i);
                                 this.m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
                                 if ((helperCount == 1)) {
@@ -506,7 +506,7 @@ namespace MidaRa {
                             IFBEditorEvents_SinkHelper sinkHelper;
                             sinkHelper = ((IFBEditorEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
                             if (((sinkHelper.m_ShowMessageDelegate != null) 
-                                        && (((System.Delegate)(sinkHelper.m_ShowMessageDelegate)).Equals(value) == true))) {
+                                        && (sinkHelper.m_ShowMessageDelegate.Equals(value)))) {
                                 this.m_aEventSinkHelpers.RemoveAt(i);
                                 this.m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
                                 if ((helperCount == 1)) {
@@ -569,7 +569,7 @@ namespace MidaRa {
                             IFBEditorEvents_SinkHelper sinkHelper;
                             sinkHelper = ((IFBEditorEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
                             if (((sinkHelper.m_PlayEventDelegate != null) 
-                                        && (((System.Delegate)(sinkHelper.m_PlayEventDelegate)).Equals(value) == true))) {
+                                        && (sinkHelper.m_PlayEventDelegate.Equals(value)))) {
                                 this.m_aEventSinkHelpers.RemoveAt(i);
                                 this.m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
                                 if ((helperCount == 1)) {
@@ -632,7 +632,7 @@ namespace MidaRa {
                             IFBEditorEvents_SinkHelper sinkHelper;
                             sinkHelper = ((IFBEditorEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
                             if (((sinkHelper.m_PauseEventDelegate != null) 
-                                        && (((System.Delegate)(sinkHelper.m_PauseEventDelegate)).Equals(value) == true))) {
+                                        && (sinkHelper.m_PauseEventDelegate.Equals(value)))) {
                                 this.m_aEventSinkHelpers.RemoveAt(i);
                                 this.m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
                                 if ((helperCount == 1)) {
@@ -694,7 +694,7 @@ namespace MidaRa {
                             IFBEditorEvents_SinkHelper sinkHelper;
                             sinkHelper = ((IFBEditorEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
                             if (((sinkHelper.m_OnClickDelegate != null) 
-                                        && (((System.Delegate)(sinkHelper.m_OnClickDelegate)).Equals(value) == true))) {
+                                        && (sinkHelper.m_OnClickDelegate.Equals(value)))) {
                                 this.m_aEventSinkHelpers.RemoveAt(i);
                                 this.m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
                                 if ((helperCount == 1)) {
@@ -757,7 +757,7 @@ namespace MidaRa {
                             IFBEditorEvents_SinkHelper sinkHelper;
                             sinkHelper = ((IFBEditorEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
                             if (((sinkHelper.m_OnMouseDownDelegate != null) 
-                                        && (((System.Delegate)(sinkHelper.m_OnMouseDownDelegate)).Equals(value) == true))) {
+                                        && (sinkHelper.m_OnMouseDownDelegate.Equals(value)))) {
                                 this.m_aEventSinkHelpers.RemoveAt(i);
                                 this.m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
                                 if ((helperCount == 1)) {
@@ -820,7 +820,7 @@ namespace MidaRa {
                             IFBEditorEvents_SinkHelper sinkHelper;
                             sinkHelper = ((IFBEditorEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
                             if (((sinkHelper.m_OnMouseMoveDelegate != null) 
-                                        && (((System.Delegate)(sinkHelper.m_OnMouseMoveDelegate)).Equals(value) == true))) {
+                                        && (sinkHelper.m_OnMouseMoveDelegate.Equals(value)))) {
                                 this.m_aEventSinkHelpers.RemoveAt(i);
                                 this.m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
                                 if ((helperCount == 1)) {
@@ -883,7 +883,7 @@ namespace MidaRa {
                             IFBEditorEvents_SinkHelper sinkHelper;
                             sinkHelper = ((IFBEditorEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
                             if (((sinkHelper.m_OnMouseUpDelegate != null) 
-                                        && (((System.Delegate)(sinkHelper.m_OnMouseUpDelegate)).Equals(value) == true))) {
+                                        && (sinkHelper.m_OnMouseUpDelegate.Equals(value)))) {
                                 this.m_aEventSinkHelpers.RemoveAt(i);
                                 this.m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
                                 if ((helperCount == 1)) {
@@ -946,7 +946,7 @@ namespace MidaRa {
                             IFBEditorEvents_SinkHelper sinkHelper;
                             sinkHelper = ((IFBEditorEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
                             if (((sinkHelper.m_ShowDialogDelegate != null) 
-                                        && (((System.Delegate)(sinkHelper.m_ShowDialogDelegate)).Equals(value) == true))) {
+                                        && (sinkHelper.m_ShowDialogDelegate.Equals(value)))) {
                                 this.m_aEventSinkHelpers.RemoveAt(i);
                                 this.m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
                                 if ((helperCount == 1)) {
@@ -1008,7 +1008,7 @@ namespace MidaRa {
                             IFBEditorEvents_SinkHelper sinkHelper;
                             sinkHelper = ((IFBEditorEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
                             if (((sinkHelper.m_OnStopDelegate != null) 
-                                        && (((System.Delegate)(sinkHelper.m_OnStopDelegate)).Equals(value) == true))) {
+                                        && (sinkHelper.m_OnStopDelegate.Equals(value)))) {
                                 this.m_aEventSinkHelpers.RemoveAt(i);
                                 this.m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
                                 if ((helperCount == 1)) {
@@ -1071,7 +1071,7 @@ namespace MidaRa {
                             IFBEditorEvents_SinkHelper sinkHelper;
                             sinkHelper = ((IFBEditorEvents_SinkHelper)(this.m_aEventSinkHelpers[i]));
                             if (((sinkHelper.m_ProgressorEventExDelegate != null) 
-                                        && (((System.Delegate)(sinkHelper.m_ProgressorEventExDelegate)).Equals(value) == true))) {
+                                        && (sinkHelper.m_ProgressorEventExDelegate.Equals(value)))) {
                                 this.m_aEventSinkHelpers.RemoveAt(i);
                                 this.m_ConnectionPoint.Unadvise(sinkHelper.m_dwCookie);
                                 if ((helperCount == 1)) {
