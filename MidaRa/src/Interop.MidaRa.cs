@@ -246,8 +246,8 @@ namespace MidaRa {
             // triggered Init then fails before any helper is created.
             this.m_ConnectionPointContainer.FindConnectionPoint(ref tmpGuid, out tmp);
             this.m_ConnectionPoint = tmp;
-            // Init runs only while m_ConnectionPoint is null. The shown code pairs that state with
-            // a null list, so replacing the list drops no registrations.
+            // Init runs only while m_ConnectionPoint is null, and the list is null then too (before
+            // the first add, after the last remove), so replacing the list drops no registrations.
             this.m_aEventSinkHelpers = new ArrayList();
         }
         
@@ -1101,8 +1101,8 @@ namespace MidaRa {
         
         public void Dispose() {
             // This calls Object.Finalize on this instance through reflection, then suppresses
-            // finalization so the runtime does not finalize it later. Connections that are still
-            // advised are released only by the remove methods.
+            // finalization so the runtime does not finalize it later. The call reaches the
+            // finalizer, which unadvises every helper still connected.
             typeof(object).GetMethod("Finalize", System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic).Invoke(this, null);
             GC.SuppressFinalize(this);
         }

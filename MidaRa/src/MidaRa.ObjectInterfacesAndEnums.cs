@@ -25,7 +25,7 @@ namespace MidaRa
         [MethodImpl(MethodImplOptions.InternalCall)]
         bool DeleteByID([In] int id);
         /// <summary>
-        /// Each index-based member has a ByID twin. Indexes address the current list position,
+        /// Delete, GetProperties and Resynchronise have ByID twins. Indexes address the current list position,
         /// while IDs from GetID can be checked with IDExists and used with the ByID twins.
         /// </summary>
         [MethodImpl(MethodImplOptions.InternalCall)]

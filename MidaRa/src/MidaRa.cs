@@ -6,8 +6,7 @@ namespace MidaRa
 
     /// <summary>
     /// COM coclass for one sound's properties; ClassInterface None means callers reach members only
-    /// through the implemented interfaces, and each extern call is forwarded to the COM object by
-    /// the runtime.
+    /// through the implemented interfaces.
     /// </summary>
     [Guid("521F8306-6A41-4068-8AF7-6A0AF84B5973"), ClassInterface(ClassInterfaceType.None), TypeLibType(TypeLibTypeFlags.FCanCreate)]
     public partial class FBSoundPropertiesClass : IFBSoundProperties, FBSoundProperties
