@@ -123,7 +123,7 @@ namespace BBLogs{
 			IConnectionPoint ppCP = null;
 			// FindConnectionPoint looks up the outgoing interface by this IID. A failing HRESULT
 			// surfaces as an exception, so add then fails before any sink exists.
-			Guid riid = new Guid(new byte[] {  0x53, 0xa1, 0x27, 0x29, 0x37, 0x92, 0xe6, 0x4e, 0xb5, 0x11, 0x79, 0xa6, 0x3a, 0x2f, 0xa9, 0x16 });
+			Guid riid = typeof(IFBLogEvents).GUID;
 			this.m_ConnectionPointContainer.FindConnectionPoint(ref riid, out ppCP);
 			this.m_ConnectionPoint = ppCP;
 			this.m_aEventSinkHelpers = new ArrayList();

@@ -62,13 +62,7 @@ namespace RendaTra
         {
             System.Runtime.InteropServices.ComTypes.IConnectionPoint pCP;
 
-            Guid eventInterfaceId = new Guid(new byte[]{
-            0x2b, 0x7f, 0xe2, 0xc7,
-            0x3b, 0x9b,
-            0xe4, 0x42,
-            0xa2, 0x83, 0xde, 0x04,
-            0x30, 0xe0, 0xed, 0x7e,
-            });
+            Guid eventInterfaceId = typeof(_IFBPlayerEvents).GUID;
             m_ConnectionPointContainer.FindConnectionPoint(ref eventInterfaceId, out pCP);
             m_ConnectionPoint = pCP;
 
