@@ -10,8 +10,8 @@ namespace KeyLogExport
 	/// </summary>
 	public class MainForm : System.Windows.Forms.Form
 	{
-		private System.Windows.Forms.TabPage tabPage1;
-		private System.Windows.Forms.TabPage tabPage2;
+		private System.Windows.Forms.TabPage tabKeyLog;
+		private System.Windows.Forms.TabPage tabEventsBrowser;
 		private System.Windows.Forms.Button btnShowKeyLog;
 		private System.Windows.Forms.Button btnExportKeyLog;
 		private System.Windows.Forms.RadioButton rbRaw;
@@ -24,10 +24,10 @@ namespace KeyLogExport
 		private System.Windows.Forms.TextBox tbFrame;
 		private System.Windows.Forms.Label lbAction;
 		private System.Windows.Forms.Label lbFrame;
-		private System.Windows.Forms.TabPage tabPage3;
+		private System.Windows.Forms.TabPage tabMouseCursor;
 		private System.Windows.Forms.TextBox tbCursor;
 		private System.Windows.Forms.Panel panCursor;
-		private System.Windows.Forms.TabPage tabPage4;
+		private System.Windows.Forms.TabPage tabEventsExport;
 		private System.Windows.Forms.Button btnBrowseEvents;
 		private System.Windows.Forms.Label lbEventsExport;
 		private System.Windows.Forms.CheckBox cbMouse;
@@ -106,7 +106,7 @@ namespace KeyLogExport
 			this.dlgOpenFile = new System.Windows.Forms.OpenFileDialog();
 			this.dlgSaveFile = new System.Windows.Forms.SaveFileDialog();
 			this.tabControl = new System.Windows.Forms.TabControl();
-			this.tabPage2 = new System.Windows.Forms.TabPage();
+			this.tabEventsBrowser = new System.Windows.Forms.TabPage();
 			this.btnLastEvent = new System.Windows.Forms.Button();
 			this.btnNextEvent = new System.Windows.Forms.Button();
 			this.btnPrevEvent = new System.Windows.Forms.Button();
@@ -116,7 +116,7 @@ namespace KeyLogExport
 			this.tbFrame = new System.Windows.Forms.TextBox();
 			this.lbAction = new System.Windows.Forms.Label();
 			this.lbFrame = new System.Windows.Forms.Label();
-			this.tabPage1 = new System.Windows.Forms.TabPage();
+			this.tabKeyLog = new System.Windows.Forms.TabPage();
 			this.btnShowKeyLog = new System.Windows.Forms.Button();
 			this.btnExportKeyLog = new System.Windows.Forms.Button();
 			this.rbRaw = new System.Windows.Forms.RadioButton();
@@ -124,7 +124,7 @@ namespace KeyLogExport
 			this.btnBrowseKeyLog = new System.Windows.Forms.Button();
 			this.tbOut = new System.Windows.Forms.TextBox();
 			this.lbOut = new System.Windows.Forms.Label();
-			this.tabPage3 = new System.Windows.Forms.TabPage();
+			this.tabMouseCursor = new System.Windows.Forms.TabPage();
 			this.btnLast = new System.Windows.Forms.Button();
 			this.btnNext = new System.Windows.Forms.Button();
 			this.btnPrev = new System.Windows.Forms.Button();
@@ -133,7 +133,7 @@ namespace KeyLogExport
 			this.tbCursor = new System.Windows.Forms.TextBox();
 			this.tbMouseFrame = new System.Windows.Forms.TextBox();
 			this.lbMouseFrame = new System.Windows.Forms.Label();
-			this.tabPage4 = new System.Windows.Forms.TabPage();
+			this.tabEventsExport = new System.Windows.Forms.TabPage();
 			this.cbMouseShape = new System.Windows.Forms.CheckBox();
 			this.cbMousePos = new System.Windows.Forms.CheckBox();
 			this.btnExport = new System.Windows.Forms.Button();
@@ -150,10 +150,10 @@ namespace KeyLogExport
 			this.btnUnload = new System.Windows.Forms.Button();
 			this.btnAbout = new System.Windows.Forms.Button();
 			this.tabControl.SuspendLayout();
-			this.tabPage2.SuspendLayout();
-			this.tabPage1.SuspendLayout();
-			this.tabPage3.SuspendLayout();
-			this.tabPage4.SuspendLayout();
+			this.tabEventsBrowser.SuspendLayout();
+			this.tabKeyLog.SuspendLayout();
+			this.tabMouseCursor.SuspendLayout();
+			this.tabEventsExport.SuspendLayout();
 			this.SuspendLayout();
 			// 
 			// btnClose
@@ -180,32 +180,32 @@ namespace KeyLogExport
 			this.tabControl.Anchor = ((System.Windows.Forms.AnchorStyles)((((System.Windows.Forms.AnchorStyles.Top | System.Windows.Forms.AnchorStyles.Bottom)
 				| System.Windows.Forms.AnchorStyles.Left)
 				| System.Windows.Forms.AnchorStyles.Right)));
-			this.tabControl.Controls.Add(this.tabPage2);
-			this.tabControl.Controls.Add(this.tabPage1);
-			this.tabControl.Controls.Add(this.tabPage3);
-			this.tabControl.Controls.Add(this.tabPage4);
+			this.tabControl.Controls.Add(this.tabEventsBrowser);
+			this.tabControl.Controls.Add(this.tabKeyLog);
+			this.tabControl.Controls.Add(this.tabMouseCursor);
+			this.tabControl.Controls.Add(this.tabEventsExport);
 			this.tabControl.Location = new System.Drawing.Point(8, 75);
 			this.tabControl.Name = "tabControl";
 			this.tabControl.SelectedIndex = 0;
 			this.tabControl.Size = new System.Drawing.Size(448, 331);
 			this.tabControl.TabIndex = 3;
 			// 
-			// tabPage2
+			// tabEventsBrowser
 			// 
-			this.tabPage2.Controls.Add(this.btnLastEvent);
-			this.tabPage2.Controls.Add(this.btnNextEvent);
-			this.tabPage2.Controls.Add(this.btnPrevEvent);
-			this.tabPage2.Controls.Add(this.btnFirstEvent);
-			this.tabPage2.Controls.Add(this.tbData);
-			this.tabPage2.Controls.Add(this.tbAction);
-			this.tabPage2.Controls.Add(this.tbFrame);
-			this.tabPage2.Controls.Add(this.lbAction);
-			this.tabPage2.Controls.Add(this.lbFrame);
-			this.tabPage2.Location = new System.Drawing.Point(4, 22);
-			this.tabPage2.Name = "tabPage2";
-			this.tabPage2.Size = new System.Drawing.Size(440, 305);
-			this.tabPage2.TabIndex = 1;
-			this.tabPage2.Text = "Events Browser";
+			this.tabEventsBrowser.Controls.Add(this.btnLastEvent);
+			this.tabEventsBrowser.Controls.Add(this.btnNextEvent);
+			this.tabEventsBrowser.Controls.Add(this.btnPrevEvent);
+			this.tabEventsBrowser.Controls.Add(this.btnFirstEvent);
+			this.tabEventsBrowser.Controls.Add(this.tbData);
+			this.tabEventsBrowser.Controls.Add(this.tbAction);
+			this.tabEventsBrowser.Controls.Add(this.tbFrame);
+			this.tabEventsBrowser.Controls.Add(this.lbAction);
+			this.tabEventsBrowser.Controls.Add(this.lbFrame);
+			this.tabEventsBrowser.Location = new System.Drawing.Point(4, 22);
+			this.tabEventsBrowser.Name = "tabEventsBrowser";
+			this.tabEventsBrowser.Size = new System.Drawing.Size(440, 305);
+			this.tabEventsBrowser.TabIndex = 1;
+			this.tabEventsBrowser.Text = "Events Browser";
 			// 
 			// btnLastEvent
 			// 
@@ -292,20 +292,20 @@ namespace KeyLogExport
 			this.lbFrame.TabIndex = 0;
 			this.lbFrame.Text = "Frame number (0):";
 			// 
-			// tabPage1
+			// tabKeyLog
 			// 
-			this.tabPage1.Controls.Add(this.btnShowKeyLog);
-			this.tabPage1.Controls.Add(this.btnExportKeyLog);
-			this.tabPage1.Controls.Add(this.rbRaw);
-			this.tabPage1.Controls.Add(this.rbSentence);
-			this.tabPage1.Controls.Add(this.btnBrowseKeyLog);
-			this.tabPage1.Controls.Add(this.tbOut);
-			this.tabPage1.Controls.Add(this.lbOut);
-			this.tabPage1.Location = new System.Drawing.Point(4, 22);
-			this.tabPage1.Name = "tabPage1";
-			this.tabPage1.Size = new System.Drawing.Size(440, 305);
-			this.tabPage1.TabIndex = 0;
-			this.tabPage1.Text = "KeyLog";
+			this.tabKeyLog.Controls.Add(this.btnShowKeyLog);
+			this.tabKeyLog.Controls.Add(this.btnExportKeyLog);
+			this.tabKeyLog.Controls.Add(this.rbRaw);
+			this.tabKeyLog.Controls.Add(this.rbSentence);
+			this.tabKeyLog.Controls.Add(this.btnBrowseKeyLog);
+			this.tabKeyLog.Controls.Add(this.tbOut);
+			this.tabKeyLog.Controls.Add(this.lbOut);
+			this.tabKeyLog.Location = new System.Drawing.Point(4, 22);
+			this.tabKeyLog.Name = "tabKeyLog";
+			this.tabKeyLog.Size = new System.Drawing.Size(440, 305);
+			this.tabKeyLog.TabIndex = 0;
+			this.tabKeyLog.Text = "KeyLog";
 			// 
 			// btnShowKeyLog
 			// 
@@ -368,21 +368,21 @@ namespace KeyLogExport
 			this.lbOut.TabIndex = 0;
 			this.lbOut.Text = "Export KeyLog to:";
 			// 
-			// tabPage3
+			// tabMouseCursor
 			// 
-			this.tabPage3.Controls.Add(this.btnLast);
-			this.tabPage3.Controls.Add(this.btnNext);
-			this.tabPage3.Controls.Add(this.btnPrev);
-			this.tabPage3.Controls.Add(this.btnFirst);
-			this.tabPage3.Controls.Add(this.panCursor);
-			this.tabPage3.Controls.Add(this.tbCursor);
-			this.tabPage3.Controls.Add(this.tbMouseFrame);
-			this.tabPage3.Controls.Add(this.lbMouseFrame);
-			this.tabPage3.Location = new System.Drawing.Point(4, 22);
-			this.tabPage3.Name = "tabPage3";
-			this.tabPage3.Size = new System.Drawing.Size(440, 305);
-			this.tabPage3.TabIndex = 2;
-			this.tabPage3.Text = "Mouse Cursor";
+			this.tabMouseCursor.Controls.Add(this.btnLast);
+			this.tabMouseCursor.Controls.Add(this.btnNext);
+			this.tabMouseCursor.Controls.Add(this.btnPrev);
+			this.tabMouseCursor.Controls.Add(this.btnFirst);
+			this.tabMouseCursor.Controls.Add(this.panCursor);
+			this.tabMouseCursor.Controls.Add(this.tbCursor);
+			this.tabMouseCursor.Controls.Add(this.tbMouseFrame);
+			this.tabMouseCursor.Controls.Add(this.lbMouseFrame);
+			this.tabMouseCursor.Location = new System.Drawing.Point(4, 22);
+			this.tabMouseCursor.Name = "tabMouseCursor";
+			this.tabMouseCursor.Size = new System.Drawing.Size(440, 305);
+			this.tabMouseCursor.TabIndex = 2;
+			this.tabMouseCursor.Text = "Mouse Cursor";
 			// 
 			// btnLast
 			// 
@@ -460,22 +460,22 @@ namespace KeyLogExport
 			this.lbMouseFrame.TabIndex = 0;
 			this.lbMouseFrame.Text = "Frame number (max 0):";
 			// 
-			// tabPage4
+			// tabEventsExport
 			// 
-			this.tabPage4.Controls.Add(this.cbMouseShape);
-			this.tabPage4.Controls.Add(this.cbMousePos);
-			this.tabPage4.Controls.Add(this.btnExport);
-			this.tabPage4.Controls.Add(this.cbMarkers);
-			this.tabPage4.Controls.Add(this.cbKeyboard);
-			this.tabPage4.Controls.Add(this.cbMouse);
-			this.tabPage4.Controls.Add(this.btnBrowseEvents);
-			this.tabPage4.Controls.Add(this.tbEventsExport);
-			this.tabPage4.Controls.Add(this.lbEventsExport);
-			this.tabPage4.Location = new System.Drawing.Point(4, 22);
-			this.tabPage4.Name = "tabPage4";
-			this.tabPage4.Size = new System.Drawing.Size(440, 305);
-			this.tabPage4.TabIndex = 3;
-			this.tabPage4.Text = "Events Export";
+			this.tabEventsExport.Controls.Add(this.cbMouseShape);
+			this.tabEventsExport.Controls.Add(this.cbMousePos);
+			this.tabEventsExport.Controls.Add(this.btnExport);
+			this.tabEventsExport.Controls.Add(this.cbMarkers);
+			this.tabEventsExport.Controls.Add(this.cbKeyboard);
+			this.tabEventsExport.Controls.Add(this.cbMouse);
+			this.tabEventsExport.Controls.Add(this.btnBrowseEvents);
+			this.tabEventsExport.Controls.Add(this.tbEventsExport);
+			this.tabEventsExport.Controls.Add(this.lbEventsExport);
+			this.tabEventsExport.Location = new System.Drawing.Point(4, 22);
+			this.tabEventsExport.Name = "tabEventsExport";
+			this.tabEventsExport.Size = new System.Drawing.Size(440, 305);
+			this.tabEventsExport.TabIndex = 3;
+			this.tabEventsExport.Text = "Events Export";
 			// 
 			// cbMouseShape
 			// 
@@ -632,10 +632,10 @@ namespace KeyLogExport
 			this.Text = "BB FlashBack SDK - C# Visual Studio 2003 KeyLogExport Sample";
 			this.Load += new System.EventHandler(this.MainForm_Load);
 			this.tabControl.ResumeLayout(false);
-			this.tabPage2.ResumeLayout(false);
-			this.tabPage1.ResumeLayout(false);
-			this.tabPage3.ResumeLayout(false);
-			this.tabPage4.ResumeLayout(false);
+			this.tabEventsBrowser.ResumeLayout(false);
+			this.tabKeyLog.ResumeLayout(false);
+			this.tabMouseCursor.ResumeLayout(false);
+			this.tabEventsExport.ResumeLayout(false);
 			this.ResumeLayout(false);
 
 		}
