@@ -30,7 +30,7 @@ Public Class MainForm
         InitializeComponent()
         logs = New ArrayList
         fbLog = New FBLogClass
-        AddHandler fbLog.LogInfo, AddressOf fbLogSys_LogInfo
+        AddHandler fbLog.LogInfo, AddressOf fbLog_LogInfo
         Try
             fbEditor = New FBEditorClass
             fbEditor.SetRuntimeLicence("YOUR_RUNTIME_LICENCE_KEY")
@@ -82,7 +82,7 @@ Public Class MainForm
     ''' The log is capped by dropping every entry once more than 10000 are held, not only the
     ''' oldest. After that the list restarts with the new line.
     ''' </summary>
-    Public Sub fbLogSys_LogInfo(ByVal s As String)
+    Public Sub fbLog_LogInfo(ByVal s As String)
         If logs.Count > 10000 Then
             logs.Clear()
         End If
@@ -117,7 +117,7 @@ Public Class MainForm
     Private Sub fbEditor_PauseEvent(ByRef pause As Boolean)
         pausedTillClick = True
         pause = True
-        Me.BeginInvoke(New System.EventHandler(AddressOf EditorPausedTiilClick), New Object() {Me, New EventArgs()})
+        Me.BeginInvoke(New System.EventHandler(AddressOf EditorPausedTillClick), New Object() {Me, New EventArgs()})
     End Sub
 
     ''' <summary>
@@ -127,7 +127,7 @@ Public Class MainForm
     Private Sub fbEditor_OnClick()
         If pausedTillClick Then
             pausedTillClick = False
-            Me.BeginInvoke(New System.EventHandler(AddressOf miPlay1_Click), New Object() {Me, New EventArgs()})
+            Me.BeginInvoke(New System.EventHandler(AddressOf miPlay_Click), New Object() {Me, New EventArgs()})
             miFirstFrame.Enabled = True
             miLastFrame.Enabled = True
         End If
@@ -136,7 +136,7 @@ Public Class MainForm
     ''' While waiting for a click, only Play is offered. Stop and first or last frame navigation
     ''' stay off until the click resumes.
     ''' </summary>
-    Private Sub EditorPausedTiilClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub EditorPausedTillClick(ByVal sender As Object, ByVal e As System.EventArgs)
         miPlay.Enabled = True
         tbtnPlay.Enabled = True
         miPause.Enabled = False
@@ -370,7 +370,7 @@ Public Class MainForm
         If isPlaying = True Then fbEditor.Play()
     End Sub
 
-    Private Sub miPlay1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miPlay.Click, tbtnPlay.Click
+    Private Sub miPlay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miPlay.Click, tbtnPlay.Click
         PlayMode = MoviePlayMode.Playing
         UpdateControls_MoviePlay()
         fbEditor.Play()
@@ -403,7 +403,7 @@ Public Class MainForm
     ''' <summary>
     ''' Frames are zero-based, so the last frame is FrameCount - 1.
     ''' </summary>
-    Private Sub lastFraMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miLastFrame.Click
+    Private Sub miLastFrame_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miLastFrame.Click
         FbTrackCotrol.SelectedFrame = FbTrackCotrol.FrameCount - 1
     End Sub
 

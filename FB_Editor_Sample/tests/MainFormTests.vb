@@ -394,10 +394,10 @@ Public Class MainFormTests
         form = Editor()
         Dim logs = Field(Of ArrayList)(form, "logs")
         For i = logs.Count To 10000
-            form.fbLogSys_LogInfo("line")
+            form.fbLog_LogInfo("line")
         Next
         Assert.Equal(10001, logs.Count)
-        form.fbLogSys_LogInfo("last")
+        form.fbLog_LogInfo("last")
         Assert.Equal({"last"}, logs.Cast(Of String)())
     End Sub
 
