@@ -9,10 +9,7 @@ Public Class LogsForm
 
 	End Sub
 
-	''' <summary>
-	''' Wired by the Handles clause, so the method name can change freely.
-	''' </summary>
-	Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnClose.Click
+	Private Sub btnClose_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnClose.Click
 		Me.Close()
 	End Sub
 
