@@ -336,36 +336,36 @@ Public Class MainForm
         If fbEditor.IsPlaying And pausedTillClick = False Then
             isPlaying = True
         End If
-        Dim s As Double
-        s = 1.0
+        Dim zoom As Double
+        zoom = 1.0
         If fbMovie IsNot Nothing Then
             ' These cases match the designer's menu texts exactly. A renamed item falls through
             ' and leaves the size unchanged.
             Select Case senderItem.Text
                 Case "25%"
                     fbEditor.MovieSize = MovieSizes.MovieSize_25
-                    s = 0.25
+                    zoom = 0.25
                     ' Changing SelectedIndex raises tbtnZoom_SelectedIndexChanged, which calls
                     ' back here with the same item. The index is then unchanged, so the callback
                     ' does not repeat.
                     tbtnZoom.SelectedIndex = 0
                 Case "50%"
                     fbEditor.MovieSize = MovieSizes.MovieSize_50
-                    s = 0.5
+                    zoom = 0.5
                     tbtnZoom.SelectedIndex = 1
                 Case "75%"
                     fbEditor.MovieSize = MovieSizes.MovieSize_75
-                    s = 0.75
+                    zoom = 0.75
                     tbtnZoom.SelectedIndex = 2
                 Case "100%"
                     fbEditor.MovieSize = MovieSizes.MovieSize_100
-                    s = 1
+                    zoom = 1
                     tbtnZoom.SelectedIndex = 3
             End Select
             ' The panel is scaled from the movie's native size. An 800x600 movie at 75% gives
             ' 600x450.
-            movePanel.Height = Convert.ToInt32(fbMovie.Height * s)
-            movePanel.Width = Convert.ToInt32(fbMovie.Width * s)
+            movePanel.Height = Convert.ToInt32(fbMovie.Height * zoom)
+            movePanel.Width = Convert.ToInt32(fbMovie.Width * zoom)
         End If
         If isPlaying = True Then fbEditor.Play()
     End Sub
@@ -673,27 +673,21 @@ Public Class MainForm
     ''' copied into a managed bitmap and saved as GIF.
     ''' </summary>
     Private Sub miSaveCursor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miSaveCursor.Click
-        Dim cursorNum As Integer, cursorW As Integer, cursorH As Integer
+        Dim frameNum As Integer, cursorW As Integer, cursorH As Integer
         Dim backBmp As FBGDIBitmap, dstBmp As System.Drawing.Bitmap, capBmp As System.Drawing.Bitmap
         Dim dstG As System.Drawing.Graphics
 
 
         If dlgSaveCursor.ShowDialog() = DialogResult.OK Then
-            cursorNum = fbEditor.CurrentFrame
+            frameNum = fbEditor.CurrentFrame
             Dim fb As FBFrames = fbEditor.GetFrames
 
-            Dim ecursorW As Integer
-            Dim ecursorH As Integer
-            fb.GetCursorSize(cursorNum, ecursorW, ecursorH)
-
-
-            cursorW = ecursorW
-            cursorH = ecursorH
+            fb.GetCursorSize(frameNum, cursorW, cursorH)
 
 
             backBmp = New FBGDIBitmap
             backBmp.Create(cursorW, cursorH, 32)
-            fb.DrawCursor(cursorNum, 0, 0, backBmp.GetContext)
+            fb.DrawCursor(frameNum, 0, 0, backBmp.GetContext)
 
 
             dstBmp = New System.Drawing.Bitmap(cursorW, cursorH, System.Drawing.Imaging.PixelFormat.Format32bppRgb)
@@ -843,8 +837,7 @@ Public Class MainForm
     Private Sub miSplitMovie_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miSplitMovie.Click
         If dlgSaveFile.ShowDialog = DialogResult.OK Then
 
-            Dim fmovie As FBMovie = fbMovie
-            If fmovie.SaveFramesAsNewMovie(dlgSaveFile.FileName, 0, fbEditor.CurrentFrame) Then
+            If fbMovie.SaveFramesAsNewMovie(dlgSaveFile.FileName, 0, fbEditor.CurrentFrame) Then
                 MessageBox.Show("First part of movie has been saved.", "BB Flashback Editor")
             Else
                 MessageBox.Show("SaveFramesAsNewMovie failed for first part.", "BB Flashback Editor")
@@ -852,8 +845,7 @@ Public Class MainForm
         End If
         If dlgSaveFile.ShowDialog = DialogResult.OK Then
 
-            Dim fmovie As FBMovie = fbMovie
-            If fmovie.SaveFramesAsNewMovie(dlgSaveFile.FileName, fbEditor.CurrentFrame, fbMovie.Frames - 1) Then
+            If fbMovie.SaveFramesAsNewMovie(dlgSaveFile.FileName, fbEditor.CurrentFrame, fbMovie.Frames - 1) Then
                 MessageBox.Show("Second part of movie has been saved.", "BB Flashback Editor")
             Else
                 MessageBox.Show("SaveFramesAsNewMovie failed for second part", "BB Flashback Editor")
@@ -878,8 +870,7 @@ Public Class MainForm
     ''' Indexes follow the combo items "25%", "50%", "75%" and "100%" in that order.
     ''' </summary>
     Private Sub tbtnZoom_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbtnZoom.SelectedIndexChanged
-        Dim index As Integer = tbtnZoom.SelectedIndex
-        Select Case index
+        Select Case tbtnZoom.SelectedIndex
             Case 0
                 miZoom_Click(miZoom25, e)
             Case 1
