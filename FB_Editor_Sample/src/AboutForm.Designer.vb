@@ -19,13 +19,13 @@ Partial Class AboutForm
 	End Sub
 
 	Friend WithEvents lblSDKVersion As System.Windows.Forms.Label
-	Friend WithEvents label2 As System.Windows.Forms.Label
-	Friend WithEvents label1 As System.Windows.Forms.Label
+	Friend WithEvents lblCopyright As System.Windows.Forms.Label
+	Friend WithEvents lblTitle As System.Windows.Forms.Label
 	Friend WithEvents btnOk As System.Windows.Forms.Button
 	Private Sub InitializeComponent()
 		Me.lblSDKVersion = New System.Windows.Forms.Label
-		Me.label2 = New System.Windows.Forms.Label
-		Me.label1 = New System.Windows.Forms.Label
+		Me.lblCopyright = New System.Windows.Forms.Label
+		Me.lblTitle = New System.Windows.Forms.Label
 		Me.btnOk = New System.Windows.Forms.Button
 		Me.SuspendLayout()
 		'
@@ -38,23 +38,23 @@ Partial Class AboutForm
 		Me.lblSDKVersion.Text = "SDK version: "
 		Me.lblSDKVersion.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
 		'
-		'label2
+		'lblCopyright
 		'
-		Me.label2.Location = New System.Drawing.Point(18, 41)
-		Me.label2.Name = "label2"
-		Me.label2.Size = New System.Drawing.Size(352, 24)
-		Me.label2.TabIndex = 7
-		Me.label2.Text = "Copyright 2010 Contoso Corp."
-		Me.label2.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+		Me.lblCopyright.Location = New System.Drawing.Point(18, 41)
+		Me.lblCopyright.Name = "lblCopyright"
+		Me.lblCopyright.Size = New System.Drawing.Size(352, 24)
+		Me.lblCopyright.TabIndex = 7
+		Me.lblCopyright.Text = "Copyright 2010 Contoso Corp."
+		Me.lblCopyright.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
 		'
-		'label1
+		'lblTitle
 		'
-		Me.label1.Location = New System.Drawing.Point(17, 9)
-		Me.label1.Name = "label1"
-		Me.label1.Size = New System.Drawing.Size(352, 24)
-		Me.label1.TabIndex = 6
-		Me.label1.Text = "FlashBack SDK VB Visual Studio 2008 Editor Sample"
-		Me.label1.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
+		Me.lblTitle.Location = New System.Drawing.Point(17, 9)
+		Me.lblTitle.Name = "lblTitle"
+		Me.lblTitle.Size = New System.Drawing.Size(352, 24)
+		Me.lblTitle.TabIndex = 6
+		Me.lblTitle.Text = "FlashBack SDK VB Visual Studio 2008 Editor Sample"
+		Me.lblTitle.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
 		'
 		'btnOk
 		'
@@ -71,8 +71,8 @@ Partial Class AboutForm
 		Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
 		Me.ClientSize = New System.Drawing.Size(381, 140)
 		Me.Controls.Add(Me.lblSDKVersion)
-		Me.Controls.Add(Me.label2)
-		Me.Controls.Add(Me.label1)
+		Me.Controls.Add(Me.lblCopyright)
+		Me.Controls.Add(Me.lblTitle)
 		Me.Controls.Add(Me.btnOk)
 		Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
 		Me.MaximizeBox = False
