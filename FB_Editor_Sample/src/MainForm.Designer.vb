@@ -53,7 +53,7 @@ Partial Class MainForm
     Friend WithEvents MenuItem5 As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItem7 As System.Windows.Forms.MenuItem
     Friend WithEvents MenuItem12 As System.Windows.Forms.MenuItem
-    Friend WithEvents MenuItem13 As System.Windows.Forms.MenuItem
+    Friend WithEvents miHelp As System.Windows.Forms.MenuItem
     Friend WithEvents progressBar As System.Windows.Forms.ProgressBar
     Friend WithEvents statusBar1 As System.Windows.Forms.StatusBar
     Friend WithEvents statusBarPanel1 As System.Windows.Forms.StatusBarPanel
@@ -174,7 +174,7 @@ Partial Class MainForm
         Me.miInsertZoomPan = New System.Windows.Forms.MenuItem()
         Me.miLog = New System.Windows.Forms.MenuItem()
         Me.miViewLog = New System.Windows.Forms.MenuItem()
-        Me.MenuItem13 = New System.Windows.Forms.MenuItem()
+        Me.miHelp = New System.Windows.Forms.MenuItem()
         Me.miAbout = New System.Windows.Forms.MenuItem()
         Me.imageList = New System.Windows.Forms.ImageList(Me.components)
         Me.dlgSaveFile = New System.Windows.Forms.SaveFileDialog()
@@ -216,7 +216,7 @@ Partial Class MainForm
         '
         'mainMenu
         '
-        Me.mainMenu.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.miFile, Me.miEdit, Me.miView, Me.miPlayGroup, Me.miCurrentFrame, Me.miLog, Me.MenuItem13})
+        Me.mainMenu.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.miFile, Me.miEdit, Me.miView, Me.miPlayGroup, Me.miCurrentFrame, Me.miLog, Me.miHelp})
         '
         'miFile
         '
@@ -535,11 +535,11 @@ Partial Class MainForm
         Me.miViewLog.Index = 0
         Me.miViewLog.Text = "View Log..."
         '
-        'MenuItem13
+        'miHelp
         '
-        Me.MenuItem13.Index = 6
-        Me.MenuItem13.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.miAbout})
-        Me.MenuItem13.Text = "Help"
+        Me.miHelp.Index = 6
+        Me.miHelp.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.miAbout})
+        Me.miHelp.Text = "Help"
         '
         'miAbout
         '
