@@ -55,9 +55,9 @@ Partial Class MainForm
     Friend WithEvents MenuItem12 As System.Windows.Forms.MenuItem
     Friend WithEvents miHelp As System.Windows.Forms.MenuItem
     Friend WithEvents progressBar As System.Windows.Forms.ProgressBar
-    Friend WithEvents statusBar1 As System.Windows.Forms.StatusBar
-    Friend WithEvents statusBarPanel1 As System.Windows.Forms.StatusBarPanel
-    Friend WithEvents statusBarPanel2 As System.Windows.Forms.StatusBarPanel
+    Friend WithEvents statusBar As System.Windows.Forms.StatusBar
+    Friend WithEvents statusTextPanel As System.Windows.Forms.StatusBarPanel
+    Friend WithEvents progressPanel As System.Windows.Forms.StatusBarPanel
     Friend WithEvents miOptimise As System.Windows.Forms.MenuItem
     Friend WithEvents miApplyEffects As System.Windows.Forms.MenuItem
     Friend WithEvents miSaveAsFormat As System.Windows.Forms.MenuItem
@@ -179,9 +179,9 @@ Partial Class MainForm
         Me.imageList = New System.Windows.Forms.ImageList(Me.components)
         Me.dlgSaveFile = New System.Windows.Forms.SaveFileDialog()
         Me.progressBar = New System.Windows.Forms.ProgressBar()
-        Me.statusBar1 = New System.Windows.Forms.StatusBar()
-        Me.statusBarPanel1 = New System.Windows.Forms.StatusBarPanel()
-        Me.statusBarPanel2 = New System.Windows.Forms.StatusBarPanel()
+        Me.statusBar = New System.Windows.Forms.StatusBar()
+        Me.statusTextPanel = New System.Windows.Forms.StatusBarPanel()
+        Me.progressPanel = New System.Windows.Forms.StatusBarPanel()
         Me.dlgSaveSounds = New System.Windows.Forms.SaveFileDialog()
         Me.dlgSaveFrame = New System.Windows.Forms.SaveFileDialog()
         Me.dlgSaveCursor = New System.Windows.Forms.SaveFileDialog()
@@ -204,8 +204,8 @@ Partial Class MainForm
         Me.graphicPanel = New System.Windows.Forms.Panel()
         Me.movePanel = New System.Windows.Forms.Panel()
         Me.FbTrackCotrol = New FB_Editor_Sample.fbTrackControl()
-        CType(Me.statusBarPanel1, System.ComponentModel.ISupportInitialize).BeginInit()
-        CType(Me.statusBarPanel2, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.statusTextPanel, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.progressPanel, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.toolStrip.SuspendLayout()
         Me.graphicPanel.SuspendLayout()
         Me.SuspendLayout()
@@ -580,27 +580,27 @@ Partial Class MainForm
         Me.progressBar.Size = New System.Drawing.Size(198, 22)
         Me.progressBar.TabIndex = 3
         '
-        'statusBar1
+        'statusBar
         '
-        Me.statusBar1.Location = New System.Drawing.Point(0, 409)
-        Me.statusBar1.Name = "statusBar1"
-        Me.statusBar1.Panels.AddRange(New System.Windows.Forms.StatusBarPanel() {Me.statusBarPanel1, Me.statusBarPanel2})
-        Me.statusBar1.ShowPanels = True
-        Me.statusBar1.Size = New System.Drawing.Size(664, 24)
-        Me.statusBar1.TabIndex = 2
+        Me.statusBar.Location = New System.Drawing.Point(0, 409)
+        Me.statusBar.Name = "statusBar"
+        Me.statusBar.Panels.AddRange(New System.Windows.Forms.StatusBarPanel() {Me.statusTextPanel, Me.progressPanel})
+        Me.statusBar.ShowPanels = True
+        Me.statusBar.Size = New System.Drawing.Size(664, 24)
+        Me.statusBar.TabIndex = 2
         '
-        'statusBarPanel1
+        'statusTextPanel
         '
-        Me.statusBarPanel1.AutoSize = System.Windows.Forms.StatusBarPanelAutoSize.Spring
-        Me.statusBarPanel1.Name = "statusBarPanel1"
-        Me.statusBarPanel1.Text = "Ready"
-        Me.statusBarPanel1.Width = 447
+        Me.statusTextPanel.AutoSize = System.Windows.Forms.StatusBarPanelAutoSize.Spring
+        Me.statusTextPanel.Name = "statusTextPanel"
+        Me.statusTextPanel.Text = "Ready"
+        Me.statusTextPanel.Width = 447
         '
-        'statusBarPanel2
+        'progressPanel
         '
-        Me.statusBarPanel2.MinWidth = 70
-        Me.statusBarPanel2.Name = "statusBarPanel2"
-        Me.statusBarPanel2.Width = 200
+        Me.progressPanel.MinWidth = 70
+        Me.progressPanel.Name = "progressPanel"
+        Me.progressPanel.Width = 200
         '
         'dlgSaveSounds
         '
@@ -793,13 +793,13 @@ Partial Class MainForm
         Me.Controls.Add(Me.FbTrackCotrol)
         Me.Controls.Add(Me.toolStrip)
         Me.Controls.Add(Me.progressBar)
-        Me.Controls.Add(Me.statusBar1)
+        Me.Controls.Add(Me.statusBar)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.Menu = Me.mainMenu
         Me.Name = "MainForm"
         Me.Text = "BB FlashBack SDK - VB Visual Studio 2008 Editor Sample"
-        CType(Me.statusBarPanel1, System.ComponentModel.ISupportInitialize).EndInit()
-        CType(Me.statusBarPanel2, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.statusTextPanel, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.progressPanel, System.ComponentModel.ISupportInitialize).EndInit()
         Me.toolStrip.ResumeLayout(False)
         Me.toolStrip.PerformLayout()
         Me.graphicPanel.ResumeLayout(False)

@@ -145,14 +145,14 @@ Public Class MainForm
         miStop.Enabled = False
         miFirstFrame.Enabled = False
         miLastFrame.Enabled = False
-        statusBarPanel1.Text = "Paused"
+        statusTextPanel.Text = "Paused"
     End Sub
     ''' <summary>
     ''' Returns the UI to the stopped state and rewinds the track bar to frame 0.
     ''' </summary>
     Private Sub PlayingFinished()
         fbEditor.Stop()
-        statusBarPanel1.Text = "Ready"
+        statusTextPanel.Text = "Ready"
         miStop.Enabled = False
         tbtnStop.Enabled = False
         miPause.Enabled = False
@@ -258,7 +258,7 @@ Public Class MainForm
         tbtnInsertEvent.Enabled = PlayMode <> MoviePlayMode.Playing
     End Sub
     Private Sub ClearStatusBar()
-        statusBarPanel1.Text = "Ready"
+        statusTextPanel.Text = "Ready"
         progressBar.Value = 0
     End Sub
     Private Sub miExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miExit.Click
@@ -294,13 +294,13 @@ Public Class MainForm
         ' Reaching Count resets the bar and status text so the next operation starts from zero.
         If current = Count Then
             progressBar.Value = 0
-            statusBarPanel1.Text = ""
+            statusTextPanel.Text = ""
         End If
 
     End Sub
 
     Private Sub fbEditor_SetProgressorCaption(ByVal caption As String)
-        statusBarPanel1.Text = caption
+        statusTextPanel.Text = caption
         Application.DoEvents()
     End Sub
 
@@ -374,14 +374,14 @@ Public Class MainForm
         PlayMode = MoviePlayMode.Playing
         UpdateControls_MoviePlay()
         fbEditor.Play()
-        statusBarPanel1.Text = "Playing..."
+        statusTextPanel.Text = "Playing..."
 
     End Sub
     Private Sub miStop_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miStop.Click, tbtnStop.Click
         PlayMode = MoviePlayMode.Stopped
         UpdateControls_MoviePlay()
         fbEditor.Stop()
-        statusBarPanel1.Text = "Stopped"
+        statusTextPanel.Text = "Stopped"
         FbTrackCotrol.SelectedFrame = 0
     End Sub
 
@@ -393,7 +393,7 @@ Public Class MainForm
         PlayMode = MoviePlayMode.Paused
         UpdateControls_MoviePlay()
         fbEditor.Stop()
-        statusBarPanel1.Text = "Paused"
+        statusTextPanel.Text = "Paused"
     End Sub
 
     Private Sub miFirstFrame_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles miFirstFrame.Click

@@ -112,17 +112,17 @@ Public Class MainFormTests
         Assert.False(form.miPlay.Enabled OrElse form.FbTrackCotrol.Enabled OrElse form.miEdit.Enabled)
         Assert.True(form.miPause.Enabled AndAlso form.miStop.Enabled)
         WaitFor(Function() form.miPlay.Enabled)
-        Assert.Equal("Ready", form.statusBarPanel1.Text)
+        Assert.Equal("Ready", form.statusTextPanel.Text)
         Assert.False(form.miStop.Enabled OrElse EditorOf(form).IsPlaying)
         Assert.Equal(0, form.FbTrackCotrol.SelectedFrame)
 
         form.miPlay.PerformClick()
         form.miPause.PerformClick()
-        Assert.Equal("Paused", form.statusBarPanel1.Text)
+        Assert.Equal("Paused", form.statusTextPanel.Text)
         Assert.True(form.miPlay.Enabled AndAlso form.miStop.Enabled AndAlso form.FbTrackCotrol.Enabled)
         Assert.False(form.miPause.Enabled OrElse EditorOf(form).IsPlaying)
         form.miStop.PerformClick()
-        Assert.Equal("Stopped", form.statusBarPanel1.Text)
+        Assert.Equal("Stopped", form.statusTextPanel.Text)
         Assert.False(form.miStop.Enabled)
 
         form.miLastFrame.PerformClick()
@@ -142,7 +142,7 @@ Public Class MainFormTests
         form = Editor()
         Open(form, movie)
         form.miPlay.PerformClick()
-        WaitFor(Function() form.statusBarPanel1.Text = "Paused")
+        WaitFor(Function() form.statusTextPanel.Text = "Paused")
         Assert.Equal(1, form.FbTrackCotrol.SelectedFrame)
         Assert.Equal(1, EditorOf(form).CurrentFrame)
         Assert.True(form.miPlay.Enabled)
@@ -150,7 +150,7 @@ Public Class MainFormTests
 
         form.movePanel.GetType().GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form.movePanel, {EventArgs.Empty})
         Assert.True(form.miFirstFrame.Enabled AndAlso form.miLastFrame.Enabled)
-        WaitFor(Function() form.statusBarPanel1.Text = "Ready")
+        WaitFor(Function() form.statusTextPanel.Text = "Ready")
         Assert.True(form.miPlay.Enabled)
         Assert.False(EditorOf(form).IsPlaying)
     End Sub
