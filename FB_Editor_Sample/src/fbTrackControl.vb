@@ -54,7 +54,7 @@ Public Class fbTrackControl
 
     Private Sub trackBar_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles trackBar.ValueChanged
         ' Time is frame / frames per second: frame 150 at 30 fps shows "5.00 s".
-        label.Text = Math.Round((trackBar.Value) / rate, 2).ToString("F2") & " s"
+        lblTime.Text = Math.Round((trackBar.Value) / rate, 2).ToString("F2") & " s"
         RaiseEvent OnTrackBarValueChanged(trackBar.Value)
     End Sub
 
