@@ -17,12 +17,12 @@ Partial Class ExportDialog
     'Do not modify it using the code editor.
     Private WithEvents cancelFormButton As System.Windows.Forms.Button
     Private WithEvents exportLabel As System.Windows.Forms.Label
-    Private WithEvents progressBar1 As System.Windows.Forms.ProgressBar
+    Private WithEvents exportProgressBar As System.Windows.Forms.ProgressBar
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.cancelFormButton = New System.Windows.Forms.Button
         Me.exportLabel = New System.Windows.Forms.Label
-        Me.progressBar1 = New System.Windows.Forms.ProgressBar
+        Me.exportProgressBar = New System.Windows.Forms.ProgressBar
         Me.SuspendLayout()
         '
         'cancelFormButton
@@ -41,12 +41,12 @@ Partial Class ExportDialog
         Me.exportLabel.Size = New System.Drawing.Size(352, 16)
         Me.exportLabel.TabIndex = 1
         '
-        'progressBar1
+        'exportProgressBar
         '
-        Me.progressBar1.Location = New System.Drawing.Point(16, 48)
-        Me.progressBar1.Name = "progressBar1"
-        Me.progressBar1.Size = New System.Drawing.Size(352, 32)
-        Me.progressBar1.TabIndex = 2
+        Me.exportProgressBar.Location = New System.Drawing.Point(16, 48)
+        Me.exportProgressBar.Name = "exportProgressBar"
+        Me.exportProgressBar.Size = New System.Drawing.Size(352, 32)
+        Me.exportProgressBar.TabIndex = 2
         '
         'ExportDialog
         '
@@ -55,7 +55,7 @@ Partial Class ExportDialog
         Me.ControlBox = False
         Me.Controls.Add(Me.cancelFormButton)
         Me.Controls.Add(Me.exportLabel)
-        Me.Controls.Add(Me.progressBar1)
+        Me.Controls.Add(Me.exportProgressBar)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.Name = "ExportDialog"
         Me.ShowInTaskbar = False

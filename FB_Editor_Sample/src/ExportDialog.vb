@@ -143,8 +143,8 @@ Partial Public Class ExportDialog
         ' The dialog becomes visible on the first progress tick.
         Me.Visible = True
         ' Maximum is set before Value so that Value stays in range.
-        progressBar1.Maximum = Count
-        progressBar1.Value = current
+        exportProgressBar.Maximum = Count
+        exportProgressBar.Value = current
         exportLabel.Text = infoString + _
                             "            Completed " + (Math.Round(100.0 * current / Count, 2).ToString() + "%")
         ' Passing the flag back through the ByRef parameter is how a cancel reaches the exporter.
@@ -157,7 +157,7 @@ Partial Public Class ExportDialog
     ''' <summary>
     ''' Disabling the button stops repeat clicks. The export stops at its next progress tick.
     ''' </summary>
-    Private Sub cancelButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cancelFormButton.Click
+    Private Sub cancelFormButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cancelFormButton.Click
         cancelFormButton.Enabled = False
         processCancel = True
     End Sub

@@ -8,7 +8,7 @@ namespace TalteBex.BB_FlashBack_Editor
 {
 	public partial class ExportDialog : System.Windows.Forms.Form
 	{
-		private System.Windows.Forms.ProgressBar progressBar1;
+		private System.Windows.Forms.ProgressBar exportProgressBar;
 		private System.Windows.Forms.Button cancelButton;
 		private System.Windows.Forms.Label exportLabel;
 		private string fileName;
@@ -173,8 +173,8 @@ namespace TalteBex.BB_FlashBack_Editor
 		{
 			progressorCount++;
 			this.Visible=true;
-			progressBar1.Maximum=count;
-			progressBar1.Value=current;
+			exportProgressBar.Maximum=count;
+			exportProgressBar.Value=current;
 			exportLabel.Text=infoString+"            Completed "+Math.Round(100*(double)current/(double)count,2).ToString()+"%"; 
 			// Cancel is only handed back here, so a click takes effect at the next progress step.
 			cancel=processCancel;
@@ -195,17 +195,17 @@ namespace TalteBex.BB_FlashBack_Editor
 		#region Windows Form Designer generated code
 		private void InitializeComponent()
 		{
-			this.progressBar1 = new System.Windows.Forms.ProgressBar();
+			this.exportProgressBar = new System.Windows.Forms.ProgressBar();
 			this.cancelButton = new System.Windows.Forms.Button();
 			this.exportLabel = new System.Windows.Forms.Label();
 			this.SuspendLayout();
 			// 
-			// progressBar1
+			// exportProgressBar
 			// 
-			this.progressBar1.Location = new System.Drawing.Point(16, 48);
-			this.progressBar1.Name = "progressBar1";
-			this.progressBar1.Size = new System.Drawing.Size(352, 32);
-			this.progressBar1.TabIndex = 2;
+			this.exportProgressBar.Location = new System.Drawing.Point(16, 48);
+			this.exportProgressBar.Name = "exportProgressBar";
+			this.exportProgressBar.Size = new System.Drawing.Size(352, 32);
+			this.exportProgressBar.TabIndex = 2;
 			// 
 			// cancelButton
 			// 
@@ -232,7 +232,7 @@ namespace TalteBex.BB_FlashBack_Editor
 			this.ControlBox = false;
 			this.Controls.Add(this.exportLabel);
 			this.Controls.Add(this.cancelButton);
-			this.Controls.Add(this.progressBar1);
+			this.Controls.Add(this.exportProgressBar);
 			this.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog;
 			this.MaximizeBox = false;
 			this.MinimizeBox = false;
