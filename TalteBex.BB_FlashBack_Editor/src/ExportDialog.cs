@@ -175,7 +175,7 @@ namespace TalteBex.BB_FlashBack_Editor
 			this.Visible=true;
 			exportProgressBar.Maximum=count;
 			exportProgressBar.Value=current;
-			exportLabel.Text=infoString+"            Completed "+Math.Round(100*(double)current/(double)count,2).ToString()+"%"; 
+			exportLabel.Text=infoString+"            Completed "+Math.Round(100*(double)current/count,2).ToString()+"%"; 
 			// Cancel is only handed back here, so a click takes effect at the next progress step.
 			cancel=processCancel;
 			// Pumps messages so the label repaints and the Cancel click can run while the export
