@@ -20,7 +20,7 @@ Partial Class AddBitMapDialog
     Friend WithEvents loadButton As System.Windows.Forms.Button
     Friend WithEvents opacityLabel As System.Windows.Forms.Label
     Friend WithEvents label5 As System.Windows.Forms.Label
-    Friend WithEvents trackBar1 As System.Windows.Forms.TrackBar
+    Friend WithEvents opacityTrackBar As System.Windows.Forms.TrackBar
     Friend WithEvents groupBox2 As System.Windows.Forms.GroupBox
     Friend WithEvents label3 As System.Windows.Forms.Label
     Friend WithEvents label4 As System.Windows.Forms.Label
@@ -49,7 +49,7 @@ Partial Class AddBitMapDialog
         Me.loadButton = New System.Windows.Forms.Button
         Me.opacityLabel = New System.Windows.Forms.Label
         Me.label5 = New System.Windows.Forms.Label
-        Me.trackBar1 = New System.Windows.Forms.TrackBar
+        Me.opacityTrackBar = New System.Windows.Forms.TrackBar
         Me.groupBox2 = New System.Windows.Forms.GroupBox
         Me.label3 = New System.Windows.Forms.Label
         Me.label4 = New System.Windows.Forms.Label
@@ -67,7 +67,7 @@ Partial Class AddBitMapDialog
         Me.cancelFormButton = New System.Windows.Forms.Button
         Me.insertButton = New System.Windows.Forms.Button
         Me.groupBox3.SuspendLayout()
-        CType(Me.trackBar1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.opacityTrackBar, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.groupBox2.SuspendLayout()
         Me.groupBox1.SuspendLayout()
         CType(Me.showDurationNumericUpDown, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -134,15 +134,15 @@ Partial Class AddBitMapDialog
         Me.label5.TabIndex = 6
         Me.label5.Text = "Opacity"
         '
-        'trackBar1
+        'opacityTrackBar
         '
-        Me.trackBar1.Location = New System.Drawing.Point(368, 240)
-        Me.trackBar1.Maximum = 100
-        Me.trackBar1.Name = "trackBar1"
-        Me.trackBar1.Size = New System.Drawing.Size(127, 42)
-        Me.trackBar1.TabIndex = 7
-        Me.trackBar1.TickStyle = System.Windows.Forms.TickStyle.None
-        Me.trackBar1.Value = 99
+        Me.opacityTrackBar.Location = New System.Drawing.Point(368, 240)
+        Me.opacityTrackBar.Maximum = 100
+        Me.opacityTrackBar.Name = "opacityTrackBar"
+        Me.opacityTrackBar.Size = New System.Drawing.Size(127, 42)
+        Me.opacityTrackBar.TabIndex = 7
+        Me.opacityTrackBar.TickStyle = System.Windows.Forms.TickStyle.None
+        Me.opacityTrackBar.Value = 99
         '
         'groupBox2
         '
@@ -304,7 +304,7 @@ Partial Class AddBitMapDialog
         Me.Controls.Add(Me.groupBox3)
         Me.Controls.Add(Me.opacityLabel)
         Me.Controls.Add(Me.label5)
-        Me.Controls.Add(Me.trackBar1)
+        Me.Controls.Add(Me.opacityTrackBar)
         Me.Controls.Add(Me.groupBox2)
         Me.Controls.Add(Me.groupBox1)
         Me.Controls.Add(Me.cancelFormButton)
@@ -317,7 +317,7 @@ Partial Class AddBitMapDialog
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "Add Bitmap at"
         Me.groupBox3.ResumeLayout(False)
-        CType(Me.trackBar1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.opacityTrackBar, System.ComponentModel.ISupportInitialize).EndInit()
         Me.groupBox2.ResumeLayout(False)
         Me.groupBox1.ResumeLayout(False)
         CType(Me.showDurationNumericUpDown, System.ComponentModel.ISupportInitialize).EndInit()

@@ -32,7 +32,7 @@ Public Class AddBitMapDialog
             topPositionTextBox.Text = bitmapProperties.OriginY.ToString
             widthMaskedTextBox3.Text = bitmapProperties.Width.ToString
             heightMaskedTextBox.Text = bitmapProperties.Height.ToString
-            trackBar1.Value = bitmapProperties.Opacity
+            opacityTrackBar.Value = bitmapProperties.Opacity
             showDurationNumericUpDown.Value = bitmapProperties.Duration / 1000
             insertButton.Enabled = True
         End If
@@ -62,7 +62,7 @@ Public Class AddBitMapDialog
             Return
         End Try
         ' The track bar runs 0 to 100 as a percentage.
-        expMovieProperties.Opacity = trackBar1.Value
+        expMovieProperties.Opacity = opacityTrackBar.Value
         expMovieProperties.Duration = (showDurationNumericUpDown.Value * 1000)
         expMovieProperties.ShowOptions = False
         expMovieProperties.Name = fileName
@@ -113,8 +113,8 @@ Public Class AddBitMapDialog
         secondsLabel.Enabled = Not pauseCheckBox.Checked
     End Sub
 
-    Private Sub trackBar1_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles trackBar1.ValueChanged
-        opacityLabel.Text = trackBar1.Value.ToString & "%"
+    Private Sub opacityTrackBar_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles opacityTrackBar.ValueChanged
+        opacityLabel.Text = opacityTrackBar.Value.ToString & "%"
     End Sub
 
 End Class

@@ -18,7 +18,7 @@ Partial Class AddTextBoxDialog
     Friend WithEvents label5 As System.Windows.Forms.Label
     Friend WithEvents fontNameTextBox As System.Windows.Forms.TextBox
     Friend WithEvents textBoxText As System.Windows.Forms.TextBox
-    Friend WithEvents trackBar1 As System.Windows.Forms.TrackBar
+    Friend WithEvents opacityTrackBar As System.Windows.Forms.TrackBar
     Friend WithEvents groupBox2 As System.Windows.Forms.GroupBox
     Friend WithEvents label3 As System.Windows.Forms.Label
     Friend WithEvents label4 As System.Windows.Forms.Label
@@ -48,7 +48,7 @@ Partial Class AddTextBoxDialog
         Me.label5 = New System.Windows.Forms.Label
         Me.fontNameTextBox = New System.Windows.Forms.TextBox
         Me.textBoxText = New System.Windows.Forms.TextBox
-        Me.trackBar1 = New System.Windows.Forms.TrackBar
+        Me.opacityTrackBar = New System.Windows.Forms.TrackBar
         Me.groupBox2 = New System.Windows.Forms.GroupBox
         Me.label3 = New System.Windows.Forms.Label
         Me.label4 = New System.Windows.Forms.Label
@@ -66,7 +66,7 @@ Partial Class AddTextBoxDialog
         Me.fontChoosButton = New System.Windows.Forms.Button
         Me.insertButton = New System.Windows.Forms.Button
         Me.cancelFormButton = New System.Windows.Forms.Button
-        CType(Me.trackBar1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.opacityTrackBar, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.groupBox2.SuspendLayout()
         Me.groupBox1.SuspendLayout()
         CType(Me.showDurationNumericUpDown, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -117,15 +117,15 @@ Partial Class AddTextBoxDialog
         Me.textBoxText.TabIndex = 5
         Me.textBoxText.Text = "Enter your text here"
         '
-        'trackBar1
+        'opacityTrackBar
         '
-        Me.trackBar1.Location = New System.Drawing.Point(280, 280)
-        Me.trackBar1.Maximum = 100
-        Me.trackBar1.Name = "trackBar1"
-        Me.trackBar1.Size = New System.Drawing.Size(127, 42)
-        Me.trackBar1.TabIndex = 9
-        Me.trackBar1.TickStyle = System.Windows.Forms.TickStyle.None
-        Me.trackBar1.Value = 99
+        Me.opacityTrackBar.Location = New System.Drawing.Point(280, 280)
+        Me.opacityTrackBar.Maximum = 100
+        Me.opacityTrackBar.Name = "opacityTrackBar"
+        Me.opacityTrackBar.Size = New System.Drawing.Size(127, 42)
+        Me.opacityTrackBar.TabIndex = 9
+        Me.opacityTrackBar.TickStyle = System.Windows.Forms.TickStyle.None
+        Me.opacityTrackBar.Value = 99
         '
         'groupBox2
         '
@@ -292,7 +292,7 @@ Partial Class AddTextBoxDialog
         Me.Controls.Add(Me.label5)
         Me.Controls.Add(Me.fontNameTextBox)
         Me.Controls.Add(Me.textBoxText)
-        Me.Controls.Add(Me.trackBar1)
+        Me.Controls.Add(Me.opacityTrackBar)
         Me.Controls.Add(Me.groupBox2)
         Me.Controls.Add(Me.groupBox1)
         Me.Controls.Add(Me.fontChoosButton)
@@ -306,7 +306,7 @@ Partial Class AddTextBoxDialog
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
         Me.Text = "Insert Textbox at"
-        CType(Me.trackBar1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.opacityTrackBar, System.ComponentModel.ISupportInitialize).EndInit()
         Me.groupBox2.ResumeLayout(False)
         Me.groupBox1.ResumeLayout(False)
         CType(Me.showDurationNumericUpDown, System.ComponentModel.ISupportInitialize).EndInit()

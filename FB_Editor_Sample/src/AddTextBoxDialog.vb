@@ -85,7 +85,7 @@ Public Class AddTextBoxDialog
         End Try
 
         'Opacity
-        properties.Opacity = Me.trackBar1.Value
+        properties.Opacity = Me.opacityTrackBar.Value
 
         'pause or not
         properties.WaitClick = Me.pauseCheckBox.Checked
@@ -119,11 +119,11 @@ Public Class AddTextBoxDialog
         Me.secondsLabel.Enabled = Not Me.pauseCheckBox.Checked
     End Sub
 
-    Private Sub trackBar1_ValueChanged(ByVal sender As Object, _
+    Private Sub opacityTrackBar_ValueChanged(ByVal sender As Object, _
         ByVal e As System.EventArgs) _
-        Handles trackBar1.ValueChanged
+        Handles opacityTrackBar.ValueChanged
         'update opacity display
-        Me.opacityLabel.Text = Me.trackBar1.Value.ToString & "%"
+        Me.opacityLabel.Text = Me.opacityTrackBar.Value.ToString & "%"
     End Sub
 
     Private Sub leftPositionTextBox_MouseClick(ByVal sender As Object, _
