@@ -27,7 +27,7 @@ Partial Class AddBitMapDialog
     Friend WithEvents label2 As System.Windows.Forms.Label
     Friend WithEvents label1 As System.Windows.Forms.Label
     Friend WithEvents heightMaskedTextBox As System.Windows.Forms.TextBox
-    Friend WithEvents widthMaskedTextBox3 As System.Windows.Forms.TextBox
+    Friend WithEvents widthMaskedTextBox As System.Windows.Forms.TextBox
     Friend WithEvents topPositionTextBox As System.Windows.Forms.TextBox
     Friend WithEvents leftPositionTextBox As System.Windows.Forms.TextBox
     Friend WithEvents groupBox1 As System.Windows.Forms.GroupBox
@@ -56,7 +56,7 @@ Partial Class AddBitMapDialog
         Me.label2 = New System.Windows.Forms.Label
         Me.label1 = New System.Windows.Forms.Label
         Me.heightMaskedTextBox = New System.Windows.Forms.TextBox
-        Me.widthMaskedTextBox3 = New System.Windows.Forms.TextBox
+        Me.widthMaskedTextBox = New System.Windows.Forms.TextBox
         Me.topPositionTextBox = New System.Windows.Forms.TextBox
         Me.leftPositionTextBox = New System.Windows.Forms.TextBox
         Me.groupBox1 = New System.Windows.Forms.GroupBox
@@ -151,7 +151,7 @@ Partial Class AddBitMapDialog
         Me.groupBox2.Controls.Add(Me.label2)
         Me.groupBox2.Controls.Add(Me.label1)
         Me.groupBox2.Controls.Add(Me.heightMaskedTextBox)
-        Me.groupBox2.Controls.Add(Me.widthMaskedTextBox3)
+        Me.groupBox2.Controls.Add(Me.widthMaskedTextBox)
         Me.groupBox2.Controls.Add(Me.topPositionTextBox)
         Me.groupBox2.Controls.Add(Me.leftPositionTextBox)
         Me.groupBox2.Location = New System.Drawing.Point(328, 48)
@@ -205,13 +205,13 @@ Partial Class AddBitMapDialog
         Me.heightMaskedTextBox.TabIndex = 7
         Me.heightMaskedTextBox.Text = "100"
         '
-        'widthMaskedTextBox3
+        'widthMaskedTextBox
         '
-        Me.widthMaskedTextBox3.Location = New System.Drawing.Point(41, 43)
-        Me.widthMaskedTextBox3.Name = "widthMaskedTextBox3"
-        Me.widthMaskedTextBox3.Size = New System.Drawing.Size(40, 20)
-        Me.widthMaskedTextBox3.TabIndex = 5
-        Me.widthMaskedTextBox3.Text = "100"
+        Me.widthMaskedTextBox.Location = New System.Drawing.Point(41, 43)
+        Me.widthMaskedTextBox.Name = "widthMaskedTextBox"
+        Me.widthMaskedTextBox.Size = New System.Drawing.Size(40, 20)
+        Me.widthMaskedTextBox.TabIndex = 5
+        Me.widthMaskedTextBox.Text = "100"
         '
         'topPositionTextBox
         '

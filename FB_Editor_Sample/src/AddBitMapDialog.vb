@@ -30,7 +30,7 @@ Public Class AddBitMapDialog
             pauseCheckBox.Checked = bitmapProperties.WaitClick
             leftPositionTextBox.Text = bitmapProperties.OriginX.ToString
             topPositionTextBox.Text = bitmapProperties.OriginY.ToString
-            widthMaskedTextBox3.Text = bitmapProperties.Width.ToString
+            widthMaskedTextBox.Text = bitmapProperties.Width.ToString
             heightMaskedTextBox.Text = bitmapProperties.Height.ToString
             opacityTrackBar.Value = bitmapProperties.Opacity
             showDurationNumericUpDown.Value = bitmapProperties.Duration / 1000
@@ -52,7 +52,7 @@ Public Class AddBitMapDialog
         ' stays open to correct it.
         Try
             expMovieProperties.Height = System.Convert.ToInt32(heightMaskedTextBox.Text)
-            expMovieProperties.Width = System.Convert.ToInt32(widthMaskedTextBox3.Text)
+            expMovieProperties.Width = System.Convert.ToInt32(widthMaskedTextBox.Text)
 
             expMovieProperties.WaitClick = pauseCheckBox.Checked
             expMovieProperties.OriginX = System.Convert.ToInt32(leftPositionTextBox.Text)
@@ -99,7 +99,7 @@ Public Class AddBitMapDialog
             If pictureBox.Image IsNot Nothing Then pictureBox.Image.Dispose()
             pictureBox.Image = System.Drawing.Image.FromFile(openFileDialog.FileName)
             heightMaskedTextBox.Text = pictureBox.Image.Height.ToString
-            widthMaskedTextBox3.Text = pictureBox.Image.Width.ToString
+            widthMaskedTextBox.Text = pictureBox.Image.Width.ToString
             insertButton.Enabled = True
             fileName = openFileDialog.FileName
         End If

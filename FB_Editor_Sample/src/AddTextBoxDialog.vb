@@ -72,7 +72,7 @@ Public Class AddTextBoxDialog
 
         Try
             'width and height
-            properties.Width = Convert.ToInt32(Me.widthMaskedTextBox3.Text)
+            properties.Width = Convert.ToInt32(Me.widthMaskedTextBox.Text)
             properties.Height = Convert.ToInt32(Me.heightMaskedTextBox.Text)
             'left and top
             properties.OriginX = Convert.ToInt32(Me.leftPositionTextBox.Text)

@@ -216,10 +216,10 @@ Public Class ObjectsTests
         Dim frameAfterError As Integer
         Modal.OnNext(Sub(f)
                          dlg.fbTrackCotrol1.SelectedFrame = 7
-                         dlg.widthMaskedTextBox3.Text = ""
+                         dlg.widthMaskedTextBox.Text = ""
                          Opening(dlg.insertButton, Sub(box) box.DialogResult = DialogResult.OK, Sub(x)
                                                                                                frameAfterError = editor.CurrentFrame
-                                                                                               dlg.widthMaskedTextBox3.Text = "120"
+                                                                                               dlg.widthMaskedTextBox.Text = "120"
                                                                                                dlg.insertButton.PerformClick()
                                                                                            End Sub)
                      End Sub)
