@@ -1,7 +1,7 @@
 Partial Public Class AddMarkerDialog
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents fbTrackCotrol As FB_Editor_Sample.fbTrackControl
+    Friend WithEvents FbTrackControl As FB_Editor_Sample.fbTrackControl
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
 
@@ -23,7 +23,7 @@ Partial Public Class AddMarkerDialog
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
-        Me.fbTrackCotrol = New FB_Editor_Sample.fbTrackControl
+        Me.FbTrackControl = New FB_Editor_Sample.fbTrackControl
         Me.cancelFormButton = New System.Windows.Forms.Button
         Me.insertButton = New System.Windows.Forms.Button
         Me.pauseCheckBox = New System.Windows.Forms.CheckBox
@@ -31,16 +31,16 @@ Partial Public Class AddMarkerDialog
         Me.label1 = New System.Windows.Forms.Label
         Me.SuspendLayout()
         '
-        'fbTrackCotrol
+        'FbTrackControl
         '
-        Me.fbTrackCotrol.Dock = System.Windows.Forms.DockStyle.Top
-        Me.fbTrackCotrol.FrameCount = 11
-        Me.fbTrackCotrol.Location = New System.Drawing.Point(0, 0)
-        Me.fbTrackCotrol.MovieRate = 0
-        Me.fbTrackCotrol.Name = "fbTrackCotrol"
-        Me.fbTrackCotrol.SelectedFrame = 0
-        Me.fbTrackCotrol.Size = New System.Drawing.Size(339, 37)
-        Me.fbTrackCotrol.TabIndex = 11
+        Me.FbTrackControl.Dock = System.Windows.Forms.DockStyle.Top
+        Me.FbTrackControl.FrameCount = 11
+        Me.FbTrackControl.Location = New System.Drawing.Point(0, 0)
+        Me.FbTrackControl.MovieRate = 0
+        Me.FbTrackControl.Name = "FbTrackControl"
+        Me.FbTrackControl.SelectedFrame = 0
+        Me.FbTrackControl.Size = New System.Drawing.Size(339, 37)
+        Me.FbTrackControl.TabIndex = 11
         '
         'cancelFormButton
         '
@@ -96,7 +96,7 @@ Partial Public Class AddMarkerDialog
         Me.Controls.Add(Me.pauseCheckBox)
         Me.Controls.Add(Me.markerNameTextBox)
         Me.Controls.Add(Me.label1)
-        Me.Controls.Add(Me.fbTrackCotrol)
+        Me.Controls.Add(Me.FbTrackControl)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False
         Me.MinimizeBox = False

@@ -22,15 +22,15 @@ Partial Public Class AddMarkerDialog
         InitializeComponent()
 
         ' Insert any initialization after the InitializeComponent() call.
-        fbTrackCotrol.FrameCount = editor.GetFrames.Count
-        fbTrackCotrol.MovieRate = rate
-        fbTrackCotrol.SelectedFrame = editor.CurrentFrame
+        FbTrackControl.FrameCount = editor.GetFrames.Count
+        FbTrackControl.MovieRate = rate
+        FbTrackControl.SelectedFrame = editor.CurrentFrame
 
         If (Not markerID = -1) = True Then
             Dim mProps As MidaRa.FBMarkerProperties = New MidaRa.FBMarkerPropertiesClass
             editor.GetMarkers.GetPropertiesByID(markerID, mProps)
             insertButton.Text = "Apply"
-            fbTrackCotrol.SelectedFrame = mProps.Frame
+            FbTrackControl.SelectedFrame = mProps.Frame
             ' Setting the text fires TextChanged, which enables the Apply button when the stored
             ' name is not empty.
             markerNameTextBox.Text = mProps.Name
@@ -54,7 +54,7 @@ Partial Public Class AddMarkerDialog
         Dim currFrame As Integer = fbEditor.CurrentFrame
         ' The insert uses the frame chosen in the track control; the editor's own frame is saved
         ' here and restored below.
-        fbEditor.CurrentFrame = fbTrackCotrol.SelectedFrame
+        fbEditor.CurrentFrame = FbTrackControl.SelectedFrame
         ' Insert new marker 
         mProps.Name = markerNameTextBox.Text
         mProps.Pause = pauseCheckBox.Checked

@@ -43,7 +43,7 @@ Partial Class AddTextBoxDialog
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.fontDialog = New System.Windows.Forms.FontDialog
-        Me.fbTrackCotrol1 = New FB_Editor_Sample.fbTrackControl
+        Me.FbTrackControl = New FB_Editor_Sample.fbTrackControl
         Me.opacityLabel = New System.Windows.Forms.Label
         Me.label5 = New System.Windows.Forms.Label
         Me.fontNameTextBox = New System.Windows.Forms.TextBox
@@ -72,15 +72,15 @@ Partial Class AddTextBoxDialog
         CType(Me.showDurationNumericUpDown, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
-        'fbTrackCotrol1
+        'FbTrackControl
         '
-        Me.fbTrackCotrol1.FrameCount = 11
-        Me.fbTrackCotrol1.Location = New System.Drawing.Point(8, 16)
-        Me.fbTrackCotrol1.MovieRate = 0
-        Me.fbTrackCotrol1.Name = "fbTrackCotrol1"
-        Me.fbTrackCotrol1.SelectedFrame = 0
-        Me.fbTrackCotrol1.Size = New System.Drawing.Size(464, 40)
-        Me.fbTrackCotrol1.TabIndex = 2
+        Me.FbTrackControl.FrameCount = 11
+        Me.FbTrackControl.Location = New System.Drawing.Point(8, 16)
+        Me.FbTrackControl.MovieRate = 0
+        Me.FbTrackControl.Name = "FbTrackControl"
+        Me.FbTrackControl.SelectedFrame = 0
+        Me.FbTrackControl.Size = New System.Drawing.Size(464, 40)
+        Me.FbTrackControl.TabIndex = 2
         '
         'opacityLabel
         '
@@ -298,7 +298,7 @@ Partial Class AddTextBoxDialog
         Me.Controls.Add(Me.fontChoosButton)
         Me.Controls.Add(Me.insertButton)
         Me.Controls.Add(Me.cancelFormButton)
-        Me.Controls.Add(Me.fbTrackCotrol1)
+        Me.Controls.Add(Me.FbTrackControl)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False
         Me.MinimizeBox = False
@@ -315,5 +315,5 @@ Partial Class AddTextBoxDialog
     End Sub
 
     Private WithEvents fontDialog As System.Windows.Forms.FontDialog
-    Friend WithEvents fbTrackCotrol1 As fbTrackControl
+    Friend WithEvents FbTrackControl As fbTrackControl
 End Class

@@ -27,11 +27,11 @@ Public Class AddTextBoxDialog
 
         Me.fbEditor = editor
         'change track control
-        Me.fbTrackCotrol1.FrameCount = CType(editor.GetFrames(), MidaRa.IFBFrames).Count
-        Me.fbTrackCotrol1.MovieRate = rate
+        Me.FbTrackControl.FrameCount = CType(editor.GetFrames(), MidaRa.IFBFrames).Count
+        Me.FbTrackControl.MovieRate = rate
 
         'set position to current frame
-        Me.fbTrackCotrol1.SelectedFrame = editor.CurrentFrame
+        Me.FbTrackControl.SelectedFrame = editor.CurrentFrame
 
     End Sub
 
@@ -54,7 +54,7 @@ Public Class AddTextBoxDialog
         'Save the current frame
         Dim frm As Integer = Me.fbEditor.CurrentFrame
         'go to selected frame
-        Me.fbEditor.CurrentFrame = Me.fbTrackCotrol1.SelectedFrame
+        Me.fbEditor.CurrentFrame = Me.FbTrackControl.SelectedFrame
 
         'Create Textbox properties object
         Dim properties As New MidaRa.FBTextBoxPropertiesClass

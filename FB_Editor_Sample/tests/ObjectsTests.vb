@@ -75,12 +75,12 @@ Public Class ObjectsTests
                      End Sub
         If TypeOf f Is AddMarkerDialog Then
             Dim d = CType(f, AddMarkerDialog)
-            d.fbTrackCotrol.SelectedFrame = 7
+            d.FbTrackControl.SelectedFrame = 7
             d.markerNameTextBox.Text = "Intro"
             insert(d.insertButton)
         ElseIf TypeOf f Is AddTextBoxDialog Then
             Dim d = CType(f, AddTextBoxDialog)
-            d.fbTrackCotrol1.SelectedFrame = 7
+            d.FbTrackControl.SelectedFrame = 7
             d.textBoxText.Text = "Hello"
             insert(d.insertButton)
         ElseIf TypeOf f Is AddBitMapDialog Then
@@ -215,7 +215,7 @@ Public Class ObjectsTests
         Dim dlg As New AddTextBoxDialog(editor, 50)
         Dim frameAfterError As Integer
         Modal.OnNext(Sub(f)
-                         dlg.fbTrackCotrol1.SelectedFrame = 7
+                         dlg.FbTrackControl.SelectedFrame = 7
                          dlg.widthMaskedTextBox.Text = ""
                          Opening(dlg.insertButton, Sub(box) box.DialogResult = DialogResult.OK, Sub(x)
                                                                                                frameAfterError = editor.CurrentFrame
