@@ -33,7 +33,7 @@ Partial Class AddTextBoxDialog
     Friend WithEvents showDuringLabel As System.Windows.Forms.Label
     Friend WithEvents showDurationNumericUpDown As System.Windows.Forms.NumericUpDown
     Friend WithEvents pauseCheckBox As System.Windows.Forms.CheckBox
-    Friend WithEvents fontChoosButton As System.Windows.Forms.Button
+    Friend WithEvents fontChooseButton As System.Windows.Forms.Button
     Friend WithEvents insertButton As System.Windows.Forms.Button
     Friend WithEvents cancelFormButton As System.Windows.Forms.Button
 
@@ -63,7 +63,7 @@ Partial Class AddTextBoxDialog
         Me.showDuringLabel = New System.Windows.Forms.Label
         Me.showDurationNumericUpDown = New System.Windows.Forms.NumericUpDown
         Me.pauseCheckBox = New System.Windows.Forms.CheckBox
-        Me.fontChoosButton = New System.Windows.Forms.Button
+        Me.fontChooseButton = New System.Windows.Forms.Button
         Me.insertButton = New System.Windows.Forms.Button
         Me.cancelFormButton = New System.Windows.Forms.Button
         CType(Me.opacityTrackBar, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -259,13 +259,13 @@ Partial Class AddTextBoxDialog
         Me.pauseCheckBox.TabIndex = 0
         Me.pauseCheckBox.Text = "Pause till mouse clicked"
         '
-        'fontChoosButton
+        'fontChooseButton
         '
-        Me.fontChoosButton.Location = New System.Drawing.Point(440, 64)
-        Me.fontChoosButton.Name = "fontChoosButton"
-        Me.fontChoosButton.Size = New System.Drawing.Size(26, 21)
-        Me.fontChoosButton.TabIndex = 4
-        Me.fontChoosButton.Text = "..."
+        Me.fontChooseButton.Location = New System.Drawing.Point(440, 64)
+        Me.fontChooseButton.Name = "fontChooseButton"
+        Me.fontChooseButton.Size = New System.Drawing.Size(26, 21)
+        Me.fontChooseButton.TabIndex = 4
+        Me.fontChooseButton.Text = "..."
         '
         'insertButton
         '
@@ -295,7 +295,7 @@ Partial Class AddTextBoxDialog
         Me.Controls.Add(Me.opacityTrackBar)
         Me.Controls.Add(Me.groupBox2)
         Me.Controls.Add(Me.groupBox1)
-        Me.Controls.Add(Me.fontChoosButton)
+        Me.Controls.Add(Me.fontChooseButton)
         Me.Controls.Add(Me.insertButton)
         Me.Controls.Add(Me.cancelFormButton)
         Me.Controls.Add(Me.FbTrackControl)

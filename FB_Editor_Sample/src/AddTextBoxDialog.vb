@@ -38,9 +38,9 @@ Public Class AddTextBoxDialog
 #End Region
 
 #Region " Event handling "
-    Private Sub fontChoosButton_Click(ByVal sender As System.Object, _
+    Private Sub fontChooseButton_Click(ByVal sender As System.Object, _
         ByVal e As System.EventArgs) _
-        Handles fontChoosButton.Click
+        Handles fontChooseButton.Click
         If Me.fontDialog.ShowDialog = DialogResult.OK Then
             Me.fontNameTextBox.Text = Me.fontDialog.Font.Name & _
                 " size " & Me.fontDialog.Font.Size.ToString & "pt"
