@@ -52,7 +52,7 @@ Public Class AddTextBoxDialog
         Handles insertButton.Click
 
         'Save the current frame
-        Dim frm As Integer = Me.fbEditor.CurrentFrame
+        Dim previousFrame As Integer = Me.fbEditor.CurrentFrame
         'go to selected frame
         Me.fbEditor.CurrentFrame = Me.FbTrackControl.SelectedFrame
 
@@ -80,7 +80,7 @@ Public Class AddTextBoxDialog
         Catch ex As FormatException
             ' A size or position that is not a number: the dialog stays open to correct it.
             MessageBox.Show(ex.Message)
-            Me.fbEditor.CurrentFrame = frm
+            Me.fbEditor.CurrentFrame = previousFrame
             Return
         End Try
 
@@ -101,7 +101,7 @@ Public Class AddTextBoxDialog
         Me.fbEditor.InsertTextBox(properties)
 
         'Return to previous frame
-        Me.fbEditor.CurrentFrame = frm
+        Me.fbEditor.CurrentFrame = previousFrame
 
         'close the form
         Me.DialogResult = DialogResult.OK
