@@ -34,7 +34,7 @@ Public Class EventDialog
     ''' The list is filled before the title is set. Sound tracks have no "add at will" form, so that
     ''' button is turned off.
     ''' </summary>
-    Private Sub MarkerDialog_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub EventDialog_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         UpdateUI()
 
         Select Case dialogType
@@ -111,7 +111,7 @@ Public Class EventDialog
     ''' Inserts an item at the current position. The list is rebuilt and the result set only when
     ''' the insert returns True.
     ''' </summary>
-    Private Sub addButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles curAddButton.Click
+    Private Sub curAddButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles curAddButton.Click
         Select Case dialogType
             Case EventDialogType.Marker
                 Dim newMarkerProps As MidaRa.FBMarkerProperties = New MidaRa.FBMarkerPropertiesClass
@@ -202,7 +202,7 @@ Public Class EventDialog
     ''' Opens the detailed add form for the chosen kind, passing the movie's frame rate. Sound has
     ''' no case here, and its button is off.
     ''' </summary>
-    Private Sub addAtWillButton_Click1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles addAtWillButton.Click
+    Private Sub addAtWillButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles addAtWillButton.Click
         Select Case dialogType
             Case EventDialogType.Marker
                 Dim markerDlg As AddMarkerDialog = New AddMarkerDialog(Me.fbEditor, Me.fbMovie.FramesPerSec, -1)
@@ -230,7 +230,7 @@ Public Class EventDialog
     ''' <summary>
     ''' Items are edited by ID, which is looked up from the selected list position.
     ''' </summary>
-    Private Sub editButton_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles editButton.Click
+    Private Sub editButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles editButton.Click
         Try
             Select Case dialogType
                 Case EventDialogType.Marker
