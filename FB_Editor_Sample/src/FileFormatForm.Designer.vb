@@ -13,27 +13,27 @@ Partial Class FileFormatForm
     ' NOTE: The following procedure is required by the Windows Form Designer
     ' It can be modified using the Windows Form Designer.  
     ' Do not modify it using the code editor.
-    Friend WithEvents button1 As System.Windows.Forms.Button
+    Friend WithEvents okButton As System.Windows.Forms.Button
     Friend WithEvents rb15 As System.Windows.Forms.RadioButton
     Friend WithEvents label1 As System.Windows.Forms.Label
     Friend WithEvents rb20 As System.Windows.Forms.RadioButton
-    Friend WithEvents button2 As System.Windows.Forms.Button
+    Friend WithEvents cancelFormButton As System.Windows.Forms.Button
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
-        Me.button1 = New System.Windows.Forms.Button()
+        Me.okButton = New System.Windows.Forms.Button()
         Me.rb15 = New System.Windows.Forms.RadioButton()
         Me.label1 = New System.Windows.Forms.Label()
         Me.rb20 = New System.Windows.Forms.RadioButton()
-        Me.button2 = New System.Windows.Forms.Button()
+        Me.cancelFormButton = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         '
-        'button1
+        'okButton
         '
-        Me.button1.DialogResult = System.Windows.Forms.DialogResult.OK
-        Me.button1.Location = New System.Drawing.Point(24, 104)
-        Me.button1.Name = "button1"
-        Me.button1.Size = New System.Drawing.Size(75, 25)
-        Me.button1.TabIndex = 0
-        Me.button1.Text = "OK"
+        Me.okButton.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.okButton.Location = New System.Drawing.Point(24, 104)
+        Me.okButton.Name = "okButton"
+        Me.okButton.Size = New System.Drawing.Size(75, 25)
+        Me.okButton.TabIndex = 0
+        Me.okButton.Text = "OK"
         '
         'rb15
         '
@@ -60,24 +60,24 @@ Partial Class FileFormatForm
         Me.rb20.TabIndex = 4
         Me.rb20.Text = "FBR20"
         '
-        'button2
+        'cancelFormButton
         '
-        Me.button2.DialogResult = System.Windows.Forms.DialogResult.Cancel
-        Me.button2.Location = New System.Drawing.Point(120, 104)
-        Me.button2.Name = "button2"
-        Me.button2.Size = New System.Drawing.Size(75, 25)
-        Me.button2.TabIndex = 1
-        Me.button2.Text = "Cancel"
+        Me.cancelFormButton.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.cancelFormButton.Location = New System.Drawing.Point(120, 104)
+        Me.cancelFormButton.Name = "cancelFormButton"
+        Me.cancelFormButton.Size = New System.Drawing.Size(75, 25)
+        Me.cancelFormButton.TabIndex = 1
+        Me.cancelFormButton.Text = "Cancel"
         '
         'FileFormatForm
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.ClientSize = New System.Drawing.Size(216, 141)
-        Me.Controls.Add(Me.button1)
+        Me.Controls.Add(Me.okButton)
         Me.Controls.Add(Me.rb15)
         Me.Controls.Add(Me.label1)
         Me.Controls.Add(Me.rb20)
-        Me.Controls.Add(Me.button2)
+        Me.Controls.Add(Me.cancelFormButton)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.MaximizeBox = False
         Me.MinimizeBox = False
