@@ -108,14 +108,14 @@ Public Class FlashExportOptionsForm
     Private Sub UpdateBitsCount()
         lbBitsCount.Items.Clear()
 
-        Dim formatBits1() As Integer = {8, 16, 32}
-        Dim formatBits2() As Integer = {8, 24}
+        Dim losslessBits() As Integer = {8, 16, 32}
+        Dim lossyBits() As Integer = {8, 24}
 
         Dim formatBits() As Integer
         If rbLossless.Checked Then
-            formatBits = formatBits1
+            formatBits = losslessBits
         Else
-            formatBits = formatBits2
+            formatBits = lossyBits
         End If
 
         Dim iIndex As Integer
