@@ -40,32 +40,32 @@ Public Class AddBitMapDialog
     End Sub
 
     Private Sub insertButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles insertButton.Click
-        Dim expMovieProperties As MidaRa.FBBitmapProperties
-        expMovieProperties = New MidaRa.FBBitmapPropertiesClass
+        Dim newProperties As MidaRa.FBBitmapProperties
+        newProperties = New MidaRa.FBBitmapPropertiesClass
         ' Defaults fill every property not set below.
-        fbEditor.GetDefaultImageProperties(expMovieProperties)
+        fbEditor.GetDefaultImageProperties(newProperties)
 
         ' The spin box holds seconds to one decimal place and Duration takes milliseconds: 2.5 s
         ' gives 2500.
-        expMovieProperties.Duration = 1000 * showDurationNumericUpDown.Value
+        newProperties.Duration = 1000 * showDurationNumericUpDown.Value
         ' Convert.ToInt32 throws on empty or non-numeric text: nothing is changed and the dialog
         ' stays open to correct it.
         Try
-            expMovieProperties.Height = System.Convert.ToInt32(heightMaskedTextBox.Text)
-            expMovieProperties.Width = System.Convert.ToInt32(widthMaskedTextBox.Text)
+            newProperties.Height = System.Convert.ToInt32(heightMaskedTextBox.Text)
+            newProperties.Width = System.Convert.ToInt32(widthMaskedTextBox.Text)
 
-            expMovieProperties.WaitClick = pauseCheckBox.Checked
-            expMovieProperties.OriginX = System.Convert.ToInt32(leftPositionTextBox.Text)
-            expMovieProperties.OriginY = System.Convert.ToInt32(topPositionTextBox.Text)
+            newProperties.WaitClick = pauseCheckBox.Checked
+            newProperties.OriginX = System.Convert.ToInt32(leftPositionTextBox.Text)
+            newProperties.OriginY = System.Convert.ToInt32(topPositionTextBox.Text)
         Catch ex As FormatException
             MessageBox.Show(ex.Message)
             Return
         End Try
         ' The track bar runs 0 to 100 as a percentage.
-        expMovieProperties.Opacity = opacityTrackBar.Value
-        expMovieProperties.Duration = (showDurationNumericUpDown.Value * 1000)
-        expMovieProperties.ShowOptions = False
-        expMovieProperties.Name = fileName
+        newProperties.Opacity = opacityTrackBar.Value
+        newProperties.Duration = (showDurationNumericUpDown.Value * 1000)
+        newProperties.ShowOptions = False
+        newProperties.Name = fileName
         Dim oldProperties As MidaRa.FBBitmapProperties = New MidaRa.FBBitmapPropertiesClass
         If (Not existingBitMapID = -1) Then
             ' An existing bitmap is edited by deleting it and inserting a new one built from the
@@ -78,7 +78,7 @@ Public Class AddBitMapDialog
         ' The insert goes to the editor's current frame, so it is moved to the chosen frame here
         ' and restored below.
         fbEditor.CurrentFrame = FbTrackControl.SelectedFrame
-        If (fbEditor.InsertImage(expMovieProperties)) Then
+        If (fbEditor.InsertImage(newProperties)) Then
             DialogResult = System.Windows.Forms.DialogResult.OK
         Else
             If (Not existingBitMapID = -1) Then
