@@ -43,7 +43,6 @@ Partial Public Class AddMarkerDialog
     Private Sub insertButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles insertButton.Click
         Dim mProps As MidaRa.FBMarkerProperties = New MidaRa.FBMarkerPropertiesClass
         Dim oldProps As MidaRa.FBMarkerProperties = New MidaRa.FBMarkerPropertiesClass
-        ' If marker deleted
         If Not currentMarkerID = -1 Then
             ' Editing replaces the marker: the old one is deleted and a new one is inserted with
             ' the edited values; the old one is put back if the editor refuses the new one.
